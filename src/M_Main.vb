@@ -782,7 +782,7 @@ L0:
         mTime = "1437220286138881540119019103491" & "975817738" & "18541181991026410800236511982120286102641"
         mTime = mTime & "080013102180221901910349197581565213078110611236515401164131641319305"
         mTime = mTime
-        Tools.ShowAmountForm()
+        Tools.ShowAmountForm(RecordCode)
     End Function
     Public Sub RunTool(ByVal mName As String)
         On Error GoTo L0

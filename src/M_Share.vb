@@ -8,7 +8,7 @@ Public Class M_Share
     '使用：mColumn=8,选择第8列单元格赋值为区域,mColumn=0,选择所在列
     '返回：Rng
     Public Function GetSelectColumnToRng(Optional ByVal mColumn As Integer = 0, _
-                                         Optional ByVal mSht = Nothing)
+                                         Optional ByVal mSht As Object = Nothing)
         Dim mC As Integer
         '默认为A表
         If mSht Is Nothing Then

@@ -98,7 +98,7 @@ Partial Public Class ToolMoudle
                 mArray = Split(mStr, "/")
         End Select
 
-        Dim StrArr, jb As Integer
+        Dim StrArr As Object, jb As Integer
         ' Parts join as y/m/d h:m:s; Val drops leading zeros.
         StrArr = New String() {"", "/", "/", " ", ":", ":"}
         For jb = 0 To UBound(mArray)
@@ -118,7 +118,7 @@ Partial Public Class ToolMoudle
     '英文拼写检查
     Public Sub m英文拼写检查()
 
-        Dim MyDict, MyDictB, i As Integer
+        Dim MyDict, MyDictB As Object, i As Integer
         Dim LanStr As String
         Dim Rng As Object, ts As String, arrLs As Object, LS As String, Rng0 As Object
         Dim Addr As String, MatchStr As String, Words As Object, g As Integer
