@@ -120,6 +120,9 @@ Public Class ToolsName
     Public Sub 去重复筛选()
         Call New ToolMoudle().m去重复筛选()
     End Sub
+    Public Sub 撤消工具修改()
+        xlApp.Run("Excel工具.xla!GetXmlRng")
+    End Sub
     Public Sub 快速选择到最上一行()
         xlApp.Range(xlApp.Selection, xlApp.Cells(1, xlApp.ActiveCell.Column)).Select()
     End Sub

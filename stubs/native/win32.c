@@ -1,0 +1,96 @@
+/* Stand-in for the Win32 functions the add-in's Declare statements name (user32, kernel32, shell32,
+ * shlwapi), for Mono on Linux. Keys and pointer come from the X server; the window functions are plain calls.
+ * Not Windows; see README. Built by stubs/Stubs.vbproj as libuser32.so, libkernel32.so, libshell32.so and
+ * libshlwapi.so. */
+#include <X11/Xlib.h>
+#include <X11/keysym.h>
+#include <stdlib.h>
+#include <string.h>
+#include <unistd.h>
+#include <sys/stat.h>
+
+static Display *display(void) {
+    static Display *d;
+    static int tried;
+    if (!tried) { tried = 1; d = XOpenDisplay(NULL); }
+    return d;
+}
+
+static int key_down(Display *d, const char *keys, KeySym sym) {
+    KeyCode code = XKeysymToKeycode(d, sym);
+    return code && (keys[code / 8] & (1 << (code % 8)));
+}
+
+/* Bit 15 set (a negative short) while the virtual key is held down. */
+short GetKeyState(int vk) {
+    Display *d = display();
+    char keys[32];
+    KeySym a = 0, b = 0;
+    if (!d) return 0;
+    XQueryKeymap(d, keys);
+    switch (vk) {
+    case 16: a = XK_Shift_L; b = XK_Shift_R; break;
+    case 17: a = XK_Control_L; b = XK_Control_R; break;
+    case 18: a = XK_Alt_L; b = XK_Alt_R; break;
+    default:
+        if (vk >= 'A' && vk <= 'Z') a = XK_a + (vk - 'A');
+        else if (vk >= '0' && vk <= '9') a = XK_0 + (vk - '0');
+        else return 0;
+    }
+    return (key_down(d, keys, a) || (b && key_down(d, keys, b))) ? (short)0x8000 : 0;
+}
+
+short GetAsyncKeyState(int vk) { return GetKeyState(vk); }
+
+typedef struct { int x, y; } POINT;
+
+int GetCursorPos(POINT *p) {
+    Display *d = display();
+    Window root, child;
+    int wx, wy;
+    unsigned int mask;
+    p->x = p->y = 0;
+    if (!d) return 0;
+    return XQueryPointer(d, DefaultRootWindow(d), &root, &child, &p->x, &p->y, &wx, &wy, &mask) ? 1 : 0;
+}
+
+/* Windows paths: backslashes become slashes. */
+static char *local_path(const char *s) {
+    char *p = strdup(s ? s : ""), *c;
+    for (c = p; *c; c++) if (*c == '\\') *c = '/';
+    return p;
+}
+
+int PathFileExistsA(const char *path) {
+    struct stat st;
+    char *p = local_path(path);
+    int ok = stat(p, &st) == 0;
+    free(p);
+    return ok;
+}
+
+/* Opens the file, folder or address with xdg-open where present; above 32 means success. */
+int ShellExecuteA(int hwnd, const char *op, const char *file, const char *params, const char *dir, int show) {
+    char *p = local_path(file);
+    pid_t pid;
+    if (access("/usr/bin/xdg-open", X_OK) != 0) { free(p); return 2; }
+    pid = fork();
+    if (pid == 0) {
+        execl("/usr/bin/xdg-open", "xdg-open", p, (char *)NULL);
+        _exit(127);
+    }
+    free(p);
+    return pid > 0 ? 42 : 2;
+}
+
+void Sleep(int ms) { usleep((useconds_t)ms * 1000); }
+
+int SetActiveWindow(int hwnd) { return hwnd; }
+int ReleaseCapture(void) { return 1; }
+int SendMessageA(int hwnd, int msg, int wparam, int lparam) { return 0; }
+static int window_long;
+int GetWindowLongA(int hwnd, int index) { return window_long; }
+int SetWindowLongA(int hwnd, int index, int value) { int old = window_long; window_long = value; return old; }
+int GetWindowLong(int hwnd, int index) { return GetWindowLongA(hwnd, index); }
+int SetWindowLong(int hwnd, int index, int value) { return SetWindowLongA(hwnd, index, value); }
+int SetLayeredWindowAttributes(int hwnd, int key, int alpha, int flags) { return 1; }
