@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.Office.Interop
 
 Partial Public Class ToolMoudle
-    Dim new_Share As M_Share
+    Dim new_Share As New M_Share
 
 #Region "单元格操作"
     ''' <summary>

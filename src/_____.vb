@@ -175,7 +175,7 @@ Public Class 单元格分列
 
     Sub 按字符拆分()
         Dim mSplit As String = SplitText.Text, mVbArr As Object, mRng As Object
-        Dim i As Integer, j As Byte, mVal As String, wArr(0, 0), mMaxVal, max As Byte
+        Dim i As Integer, j As Byte, mVal As String, wArr(0, 0), mMaxVal As Object, max As Byte
         If mSplit = "" Then
             Msgboxa("请先输入做为分割的字符", 1)
             Exit Sub
@@ -245,7 +245,7 @@ Public Class 单元格分列
 
     Sub 按字数拆分()
         Dim mNum As String, mRng As Object
-        Dim i As Integer, j As Byte, mVal As String, mVbArr, wArr(0, 0), mMaxVal, max As Byte
+        Dim i As Integer, j As Byte, mVal As String, mVbArr, wArr(0, 0), mMaxVal As Object, max As Byte
         If Blank_Check.Checked Then
             ' With spaces ignored, each piece is 1 to n non-space characters, so a shorter last
             ' piece is kept. The ".{n}" pattern matches only full n-character runs.

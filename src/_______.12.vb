@@ -27,7 +27,7 @@ Public Class 高亮显示关键字 : Dim mToolName As String, new_Share As New M
         On Error GoTo mErr
         Dim mResult, mColor, mRng, myValue$, mIndex
         If Words_Com.Text = "" Then Msgboxa("请先输入查找的关键字", 1) : Exit Sub
-        Dim xlFont As Object, str$, REG As Object
+        Dim xlFont As Object, str As String, REG As Object
         str = Words_Com.Text
         ' Global must be True, or Execute returns only the first match in each cell. The box text
         ' is used as a regular expression, so characters such as "." or "(" act as pattern syntax.

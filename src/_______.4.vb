@@ -163,7 +163,7 @@ L0:
     ''' capturing group.
     ''' </summary>
     Private Function RegexSubMatch(ByVal mText As String, ByVal mPattern As String) As String
-        Dim mdic, Matches, i As Integer, s As String, Regex
+        Dim mdic, Matches As Object, i As Integer, s As String, Regex
         mdic = CreateObject("scripting.dictionary")
         s = ""
         Regex = CreateObject("VBSCRIPT.REGEXP")

@@ -59,7 +59,7 @@ Public Class 批量新建工作表
                 ' Sheet names are cut to 30 characters. Names that come out the same after
                 ' cleaning collapse into one dictionary key, so fewer sheets than preview rows may
                 ' be made.
-                ShtName = Left(Reg.RegexReplace(ShtName, "[[?\\*/\|\<\>:\""]]", ""), 30)
+                ShtName = Strings.Left(Reg.RegexReplace(ShtName, "[[?\\*/\|\<\>:\""]]", ""), 30)
                 ' When adding to the open workbook, names it already has are skipped, so the
                 ' renaming below never hits an existing name.
                 If vAllshts.exists(ShtName) = False Then

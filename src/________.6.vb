@@ -166,7 +166,7 @@ Public Class 根据内容提取文件
             End If
         Next
         ' Names from the column that never matched a file go to the not-found list.
-        For Each val In dics.keys
+        For Each val As Object In dics.keys
             If ExtDic.exists(val.ToString) = False Then
                 Cdicf(val.ToString) = 0
             End If

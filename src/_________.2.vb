@@ -129,7 +129,7 @@ Err_:
     ''' Joins the displayed texts with JoinT and skips empty cells, so separators never double up.
     ''' If every cell is empty, the result is "".
     ''' </summary>
-    Function 合并(ByVal JoinT As String, ByVal MergRng) As Object
+    Function 合并(ByVal JoinT As String, ByVal MergRng As Object) As Object
         Dim RT As String = ""
         Dim rngT As String
         Dim rngItem

@@ -111,7 +111,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public ReadOnly Property Windows As Object
             Get
-                Return New Windows(Me)
+                Return New WindowList(Me)
             End Get
         End Property
         Public ReadOnly Property Cells As Object

@@ -64,3 +64,13 @@ Namespace Microsoft.Office.Interop.Excel
         xlShiftToRight = -4161
     End Enum
 End Namespace
+
+Namespace Microsoft.Office.Interop.Excel
+    ''' <summary>Excel's constants as plain names (xlDown), for code that uses them without a type.</summary>
+    Public Module XlConstants
+        Public Const xlDown As Integer = XlDirection.xlDown
+        Public Const xlUp As Integer = XlDirection.xlUp
+        Public Const xlToLeft As Integer = XlDirection.xlToLeft
+        Public Const xlToRight As Integer = XlDirection.xlToRight
+    End Module
+End Namespace

@@ -162,7 +162,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public ReadOnly Property Windows(Optional ByVal Index As Object = Nothing) As Object
             Get
-                If Index Is Nothing Then Return New Windows(App, Me)
+                If Index Is Nothing Then Return New WindowList(App, Me)
                 Return Win
             End Get
         End Property
@@ -335,7 +335,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
     End Class
 
-    Public Class Windows
+    Public Class WindowList
         Implements IEnumerable
         Private ReadOnly mItems As List(Of Window)
 

@@ -84,6 +84,34 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return t
         End Function
+
+        ''' <summary>Not one of Excel's WorksheetFunction members (its VBA callers use the LEFT worksheet function): the
+        ''' first Num_chars characters, as LEFT gives them.</summary>
+        Public Function Left(ByVal Text As Object, Optional ByVal Num_chars As Object = 1) As String
+            Return Strings.Left(CStr(If(TypeOf Text Is Range, CType(Text, Range).Text, Text)), CInt(Num_chars))
+        End Function
+
+        ''' <summary>Rounds half away from zero, as Excel does.</summary>
+        Public Function Round(ByVal Arg1 As Object, ByVal Arg2 As Object) As Double
+            Return Math.Round(CDbl(Arg1), CInt(Arg2), MidpointRounding.AwayFromZero)
+        End Function
+
+        Public Function Proper(ByVal Arg1 As Object) As String
+            Dim s As String = CStr(Arg1).ToLowerInvariant()
+            Dim sb As New Text.StringBuilder(s)
+            For i As Integer = 0 To s.Length - 1
+                If Char.IsLetter(s(i)) AndAlso (i = 0 OrElse Not Char.IsLetter(s(i - 1))) Then sb(i) = Char.ToUpperInvariant(s(i))
+            Next
+            Return sb.ToString()
+        End Function
+
+        ''' <summary>The most frequent number (the first to reach that count); error 1004 when no number repeats.</summary>
+        Public Function Mode(ByVal ParamArray Args() As Object) As Double
+            Dim n = Numbers(Args)
+            Dim best = n.GroupBy(Function(x) x).Where(Function(g) g.Count() > 1).OrderByDescending(Function(g) g.Count()).FirstOrDefault()
+            If best Is Nothing Then Throw Application.ExcelError("无法取得类'WorksheetFunction'的 Mode 属性")
+            Return best.Key
+        End Function
     End Class
 
 End Namespace

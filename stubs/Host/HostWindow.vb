@@ -26,6 +26,7 @@ Namespace ExcelHost
         Private mFileMenuCount As Integer
         Private mStamp As Integer = -1
         Private mSyncing As Boolean
+        Private ReadOnly mDynamic As New Dictionary(Of ToolStripItem, Action)
 
         Public Sub New(ByVal app As Excel.Application)
             Me.App = app
@@ -270,6 +271,7 @@ Namespace ExcelHost
         End Function
 
         Private Sub BuildRibbon()
+            mDynamic.Clear()
             Do While Menus.Items.Count > mFileMenuCount
                 Menus.Items.RemoveAt(mFileMenuCount)
             Loop
@@ -327,6 +329,7 @@ Namespace ExcelHost
                     item.DropDownItems.Add("...")
                     Dim getContent As String = Attr(e, "getContent")
                     AddHandler item.DropDownOpening, Sub() FillDynamic(item, getContent, ctl)
+                    mDynamic(item) = Sub() FillDynamic(item, getContent, ctl)
                 Case Else
                     If action IsNot Nothing Then AddHandler item.Click, Sub() RunCallback(action, ctl)
             End Select
@@ -344,6 +347,19 @@ Namespace ExcelHost
             If xml Is Nothing OrElse xml.Trim() = "" Then Exit Sub
             AddChildren(item.DropDownItems, XElement.Parse(xml))
         End Sub
+
+        ''' <summary>The menu item at a path of captions, opening each menu on the way as a click does.</summary>
+        Public Function MenuItem(ByVal ParamArray path() As String) As ToolStripMenuItem
+            Dim items As ToolStripItemCollection = Menus.Items
+            Dim found As ToolStripMenuItem = Nothing
+            For Each caption As String In path
+                found = items.OfType(Of ToolStripMenuItem)().FirstOrDefault(Function(i) i.Text = caption OrElse i.Name = caption)
+                If found Is Nothing Then Return Nothing
+                If mDynamic.ContainsKey(found) Then mDynamic(found)()
+                items = found.DropDownItems
+            Next
+            Return found
+        End Function
 
         Private Sub RunCallback(ByVal name As String, ByVal ParamArray args() As Object)
             If name Is Nothing Then Exit Sub

@@ -1,0 +1,61 @@
+Imports Microsoft.Office.Interop
+Imports NUnit.Framework
+
+''' <summary>Starts the add-in once, as the launcher does, inside a fresh trial; each test gets one new workbook.</summary>
+<SetUpFixture>
+Public Class Harness
+    Public Shared Window As ExcelHost.HostWindow
+    Public Shared Temp As String
+
+    Public Shared ReadOnly Property App As Excel.Application
+        Get
+            Return Window.App
+        End Get
+    End Property
+
+    <OneTimeSetUp>
+    Public Sub StartAddIn()
+        Temp = IO.Path.Combine(IO.Path.GetTempPath(), "excel-tool-tests-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(Temp)
+        Global.Excel工具.M_Main.mSaveSetting("参数设置_自动备份路径", IO.Path.Combine(Temp, "Backup"))
+        Window = Launcher.Launcher.Start(New String() {})
+        Window.Show()
+        Application.DoEvents()
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub StopAddIn()
+        Window.Close()
+    End Sub
+
+    ''' <summary>Closes every workbook and opens one new one, as a user starting afresh.</summary>
+    Public Shared Function NewBook() As Excel.Workbook
+        For Each b As Excel.Workbook In App.Workbooks.Cast(Of Excel.Workbook)().ToList()
+            b.Close(False)
+        Next
+        Return App.Workbooks.Add()
+    End Function
+
+    ''' <summary>Answers the dialogs that open next, in order: a message box by the caption of a button to press
+    ''' ("Yes", "No", "OK"), any other form by closing it.</summary>
+    Public Shared Function Answer(ByVal ParamArray buttons() As String) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim queue As New Queue(Of String)(buttons)
+        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               If queue.Count = 0 Then
+                                   t.Stop()
+                                   Exit Sub
+                               End If
+                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso Not known.Contains(x) AndAlso x.Modal)
+                               If f Is Nothing Then Exit Sub
+                               Dim reply As String = queue.Dequeue()
+                               seen.Add(f.Text & "|" & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                               Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = reply)
+                               If b IsNot Nothing Then b.PerformClick() Else f.Close()
+                           End Sub
+        t.Start()
+        Return seen
+    End Function
+End Class
