@@ -37,14 +37,16 @@ Public Class Harness
     End Function
 
     ''' <summary>Answers the dialogs that open next, in order: a message box by the caption of a button to press
-    ''' ("Yes", "No", "OK"), any other form by closing it.</summary>
+    ''' ("Yes", "No", "OK"), a file dialog by "file:" and the path, any other form by closing it.</summary>
     Public Shared Function Answer(ByVal ParamArray buttons() As String) As List(Of String)
         Dim seen As New List(Of String)
         Dim queue As New Queue(Of String)(buttons)
         Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim t As New Timer With {.Interval = 150}
+        Dim ticks As Integer
         AddHandler t.Tick, Sub()
-                               If queue.Count = 0 Then
+                               ticks += 1
+                               If queue.Count = 0 OrElse ticks > 100 Then
                                    t.Stop()
                                    Exit Sub
                                End If
@@ -52,6 +54,10 @@ Public Class Harness
                                If f Is Nothing Then Exit Sub
                                Dim reply As String = queue.Dequeue()
                                seen.Add(f.Text & "|" & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                               If reply.StartsWith("file:") Then
+                                   f.Controls.OfType(Of ComboBox)().First(Function(x) x.GetType() Is GetType(ComboBox) AndAlso x.DropDownStyle = ComboBoxStyle.DropDown).Text = reply.Substring(5)
+                                   reply = If(f.Text = "Save As", "Save", "Open")
+                               End If
                                Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = reply)
                                If b IsNot Nothing Then b.PerformClick() Else f.Close()
                            End Sub

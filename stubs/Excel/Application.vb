@@ -317,8 +317,16 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         Public Function ConvertFormula(ByVal Formula As Object, ByVal FromReferenceStyle As Object, Optional ByVal ToReferenceStyle As Object = Nothing, Optional ByVal ToAbsolute As Object = Nothing, Optional ByVal RelativeTo As Object = Nothing) As Object
-            Throw New NotSupportedException("ConvertFormula")
+            Dim kind As Integer = If(Excel.Range.None(ToAbsolute), 1, CInt(ToAbsolute))
+            Dim parts() As String = CStr(Formula).Split(""""c)
+            For i As Integer = 0 To parts.Length - 1 Step 2
+                parts(i) = CellRef.Replace(parts(i), Function(m) If(kind = 1 OrElse kind = 3, "$", "") & m.Groups(2).Value & If(kind = 1 OrElse kind = 2, "$", "") & m.Groups(4).Value)
+            Next
+            Return String.Join("""", parts)
         End Function
+
+        ''' <summary>An A1 reference outside a name or function call: $A$1, A$1, $A1, A1.</summary>
+        Private Shared ReadOnly CellRef As New Text.RegularExpressions.Regex("(?<![A-Za-z0-9_.])(\$?)([A-Za-z]{1,3})(\$?)(\d+)(?![A-Za-z0-9_(])")
 
         Friend CustomLists As New List(Of String())
         Public Sub AddCustomList(ByVal ListArray As Object, Optional ByVal ByRow As Object = Nothing)

@@ -540,6 +540,7 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                 Next
                 Clipboard.SetText(lines.ToString())
+                CopySource = Me
                 Application.CutCopyMode = 1
                 Exit Sub
             End If

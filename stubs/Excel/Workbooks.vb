@@ -176,6 +176,7 @@ Namespace Microsoft.Office.Interop.Excel
             For i As Integer = 0 To SheetList.Count - 1
                 SheetList(i).WS.Position = i + 1
             Next
+            Saved = False
             Application.Stamp += 1
         End Sub
 
@@ -228,8 +229,18 @@ Namespace Microsoft.Office.Interop.Excel
             Saved = True
         End Sub
 
+        ''' <summary>Without SaveChanges, a changed workbook asks whether to save while DisplayAlerts is on.</summary>
         Public Sub Close(Optional ByVal SaveChanges As Object = Nothing, Optional ByVal Filename As Object = Nothing)
-            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then Save()
+            If Range.None(SaveChanges) Then
+                If Not Saved AndAlso App.DisplayAlerts AndAlso Not IsAddin Then
+                    Select Case MsgBox("是否保存对'" & Name & "'的更改?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation, "Microsoft Excel")
+                        Case MsgBoxResult.Yes : Save()
+                        Case MsgBoxResult.Cancel : Exit Sub
+                    End Select
+                End If
+            ElseIf CBool(SaveChanges) Then
+                Save()
+            End If
             App.Workbooks.Remove(Me)
         End Sub
     End Class
