@@ -37,7 +37,8 @@ Public Class Harness
     End Function
 
     ''' <summary>Answers the dialogs that open next, in order: a message box by the caption of a button to press
-    ''' ("Yes", "No", "OK"), a file dialog by "file:" and the path, any other form by closing it.</summary>
+    ''' ("Yes", "No", "OK"), an input box by "text:" and what to type, a file dialog by "file:" and the path, any
+    ''' other form by closing it.</summary>
     Public Shared Function Answer(ByVal ParamArray buttons() As String) As List(Of String)
         Dim seen As New List(Of String)
         Dim queue As New Queue(Of String)(buttons)
@@ -50,11 +51,14 @@ Public Class Harness
                                    t.Stop()
                                    Exit Sub
                                End If
-                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso Not known.Contains(x) AndAlso x.Modal)
+                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso Not known.Contains(x) AndAlso (x.Modal OrElse TypeOf x Is Excel.InputBoxForm))
                                If f Is Nothing Then Exit Sub
                                Dim reply As String = queue.Dequeue()
                                seen.Add(f.Text & "|" & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                               If reply.StartsWith("file:") Then
+                               If reply.StartsWith("text:") Then
+                                   f.Controls.OfType(Of TextBox)().First().Text = reply.Substring(5)
+                                   reply = f.Controls.OfType(Of Button)().First(Function(x) x.Text = "OK" OrElse x.Text = "确定").Text
+                               ElseIf reply.StartsWith("file:") Then
                                    f.Controls.OfType(Of ComboBox)().First(Function(x) x.GetType() Is GetType(ComboBox) AndAlso x.DropDownStyle = ComboBoxStyle.DropDown).Text = reply.Substring(5)
                                    reply = If(f.Text = "Save As", "Save", "Open")
                                End If

@@ -159,12 +159,19 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Type 8 returns a Range typed or picked as an address; Cancel returns False.</summary>
         Public Function InputBox(ByVal Prompt As String, Optional ByVal Title As Object = Nothing, Optional ByVal [Default] As Object = Nothing, Optional ByVal Left As Object = Nothing, Optional ByVal Top As Object = Nothing, Optional ByVal HelpFile As Object = Nothing, Optional ByVal HelpContextID As Object = Nothing, Optional ByVal Type As Object = Nothing) As Object
-            Dim def As String = If([Default] Is Nothing, "", CStr([Default]))
-            If Val(Type) = 8 AndAlso def = "" Then def = Selection.Address
-            Dim s As String = Interaction.InputBox(Prompt, If(Title Is Nothing, "Microsoft Excel", CStr(Title)), def)
-            If s = "" Then Return False
-            If Val(Type) = 8 Then Return ParseReference(s)
-            Return s
+            Dim isRef As Boolean = Not Excel.Range.None(Type) AndAlso CInt(Type) = 8
+            Dim def As String = If(Excel.Range.None([Default]), "", CStr([Default]))
+            If isRef AndAlso def = "" AndAlso TypeOf Selection Is Range Then def = Selection.Address
+            Using f As New InputBoxForm(Prompt, If(Excel.Range.None(Title), "Microsoft Excel", CStr(Title)), def, If(isRef, Me, Nothing))
+                If Not f.Ask() Then Return False
+                If Not isRef Then Return f.Answer.Text
+                Try
+                    Return ParseReference(f.Answer.Text)
+                Catch
+                    MsgBox("输入的引用无效。", MsgBoxStyle.Exclamation, "Microsoft Excel")
+                    Return False
+                End Try
+            End Using
         End Function
 
         Friend Function ParseReference(ByVal s As String) As Range
