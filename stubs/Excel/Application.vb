@@ -89,6 +89,8 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim sh As Worksheet = ActiveSheet
                 If sh Is Nothing Then Return Nothing
+                If sh.SelectedShapes IsNot Nothing AndAlso sh.SelectedShapes.Count = 1 Then Return sh.SelectedShapes(0)
+                If sh.SelectedShapes IsNot Nothing AndAlso sh.SelectedShapes.Count > 1 Then Return New ShapeRange(sh, sh.SelectedShapes)
                 Return sh.Selected
             End Get
         End Property

@@ -3,7 +3,7 @@ Imports ClosedXML.Excel
 
 Namespace Microsoft.Office.Interop.Excel
 
-    Public Class Worksheet
+    Partial Public Class Worksheet
         Friend Const MaxRow As Integer = 1048576
         Friend Const MaxCol As Integer = 16384
         Friend ReadOnly Book As Workbook
@@ -74,6 +74,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub SetSelection(ByVal sel As Range, ByVal active As Range)
             mSel = sel
             mActive = active
+            SelectedShapes = Nothing
             Application.Stamp += 1
         End Sub
 
