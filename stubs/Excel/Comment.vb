@@ -6,21 +6,21 @@ Imports System.Reflection.Emit
 
 Namespace Microsoft.Office.Interop.Excel
 
-    Public Module CommentOps
-        Private mType As Type
+    Public NotInheritable Class CommentOps
+        Private Shared mType As Type
 
-        Friend Function NewComment(ByVal cell As Range) As Object
+        Friend Shared Function NewComment(ByVal cell As Range) As Object
             If mType Is Nothing Then mType = Build()
             Return Activator.CreateInstance(mType, cell)
         End Function
 
-        Private Function XL(ByVal cell As Object) As IXLComment
+        Private Shared Function XL(ByVal cell As Object) As IXLComment
             Dim r As Range = cell
             Return r.Cell(r.Row, r.Column).Comment
         End Function
 
         ''' <summary>With no argument, the comment's text; with Text, replaces it (or puts it at Start).</summary>
-        Public Function Text(ByVal cell As Object, ByVal newText As Object, ByVal Start As Object, ByVal Overwrite As Object) As String
+        Public Shared Function Text(ByVal cell As Object, ByVal newText As Object, ByVal Start As Object, ByVal Overwrite As Object) As String
             Dim com As IXLComment = XL(cell)
             If Not Range.None(newText) Then
                 Dim old As String = com.Text
@@ -33,19 +33,19 @@ Namespace Microsoft.Office.Interop.Excel
             Return com.Text
         End Function
 
-        Public Function Shape(ByVal cell As Object) As Object
+        Public Shared Function Shape(ByVal cell As Object) As Object
             Return New Shape(CType(cell, Range).Sheet, "Comment", 4)
         End Function
 
-        Public Function Parent(ByVal cell As Object) As Object
+        Public Shared Function Parent(ByVal cell As Object) As Object
             Return cell
         End Function
 
-        Public Sub Delete(ByVal cell As Object)
+        Public Shared Sub Delete(ByVal cell As Object)
             CType(cell, Range).ClearComments()
         End Sub
 
-        Private Function Build() As Type
+        Private Shared Function Build() As Type
             Dim asm As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("ExcelComment"), AssemblyBuilderAccess.Run)
             Dim tb As TypeBuilder = asm.DefineDynamicModule("ExcelComment").DefineType("Comment", TypeAttributes.Public)
             Dim field As FieldBuilder = tb.DefineField("cell", GetType(Object), FieldAttributes.Private)
@@ -67,7 +67,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>A public method (or property getter) that passes the cell and its optional arguments on to the
         ''' method of this module of the same name.</summary>
-        Private Function Forward(ByVal tb As TypeBuilder, ByVal field As FieldInfo, ByVal name As String, ByVal result As Type, ByVal params() As String, ByVal getter As Boolean) As MethodBuilder
+        Private Shared Function Forward(ByVal tb As TypeBuilder, ByVal field As FieldInfo, ByVal name As String, ByVal result As Type, ByVal params() As String, ByVal getter As Boolean) As MethodBuilder
             Dim attrs As MethodAttributes = MethodAttributes.Public Or If(getter, MethodAttributes.SpecialName Or MethodAttributes.HideBySig, CType(0, MethodAttributes))
             Dim mb As MethodBuilder = tb.DefineMethod(If(getter, "get_" & name, name), attrs, result, params.Select(Function(p) GetType(Object)).ToArray())
             For i As Integer = 0 To params.Length - 1
@@ -83,6 +83,6 @@ Namespace Microsoft.Office.Interop.Excel
             il.Emit(OpCodes.Ret)
             Return mb
         End Function
-    End Module
+    End Class
 
 End Namespace

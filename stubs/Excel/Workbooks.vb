@@ -101,7 +101,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
-    Public Class Workbook
+    Partial Public Class Workbook
         Friend ReadOnly App As Application
         Friend ReadOnly XL As XLWorkbook
         Friend ReadOnly SheetList As New List(Of Worksheet)

@@ -42,6 +42,10 @@ Namespace ExcelHost
             AddHandler Grid.CellValueNeeded, AddressOf Grid_CellValueNeeded
             AddHandler Grid.CellValuePushed, AddressOf Grid_CellValuePushed
             AddHandler Grid.SelectionChanged, AddressOf Grid_SelectionChanged
+            AddHandler Grid.CellFormatting, AddressOf Grid_CellFormatting
+            AddHandler Grid.CellPainting, AddressOf Grid_CellPainting
+            AddHandler Grid.CellMouseDown, AddressOf Grid_CellMouseDown
+            AddHandler KeyDown, AddressOf Host_KeyDown
             AddHandler mTimer.Tick, Sub() Refresh_IfChanged()
             AddHandler CommandBars.Popup, AddressOf ShowCommandBar
             AddHandler Microsoft.Office.Tools.CustomTaskPaneCollection.Changed, AddressOf DockPanes
@@ -106,7 +110,10 @@ Namespace ExcelHost
                 If s.Visible <> -1 Then Continue For
                 Dim sh As Excel.Worksheet = s
                 Dim b As New ToolStripButton(s.Name) With {.Checked = s Is Sheet}
-                AddHandler b.Click, Sub() Run(Sub() sh.Activate())
+                AddHandler b.MouseDown, Sub(o, e)
+                                            Run(Sub() sh.Activate())
+                                            If e.Button = MouseButtons.Right Then ShowCommandBar(App.CommandBars("ply"))
+                                        End Sub
                 mTabs.Items.Add(b)
             Next
             Dim used As Excel.Range = Sheet.UsedRange
@@ -123,6 +130,10 @@ Namespace ExcelHost
             If Grid.RowCount <> rows Then Grid.RowCount = rows
             For r As Integer = 0 To Math.Min(rows, 500) - 1
                 Grid.Rows(r).HeaderCell.Value = CStr(r + 1)
+                Grid.Rows(r).Visible = Not CBool(Sheet.Rows(r + 1).Hidden) OrElse (Grid.CurrentCell IsNot Nothing AndAlso Grid.CurrentCell.RowIndex = r)
+            Next
+            For c As Integer = 0 To cols - 1
+                Grid.Columns(c).Visible = Not CBool(Sheet.Columns(c + 1).Hidden) OrElse (Grid.CurrentCell IsNot Nothing AndAlso Grid.CurrentCell.ColumnIndex = c)
             Next
             ShowSelection()
             mSyncing = False
@@ -147,6 +158,93 @@ Namespace ExcelHost
         Private Sub Grid_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs)
             If App.ActiveSheet Is Nothing Then Exit Sub
             e.Value = Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Text
+        End Sub
+
+        ''' <summary>A cell's fill and font colour, bold, italic and underline.</summary>
+        Private Sub Grid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+            If App.ActiveSheet Is Nothing OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+            Dim c As Excel.Range = Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1)
+            If CInt(c.Interior.ColorIndex) <> -4142 Then e.CellStyle.BackColor = ColorTranslator.FromOle(CInt(c.Interior.Color))
+            e.CellStyle.ForeColor = ColorTranslator.FromOle(CInt(c.Font.Color))
+            Dim style As FontStyle = If(CBool(c.Font.Bold), FontStyle.Bold, FontStyle.Regular) Or If(CBool(c.Font.Italic), FontStyle.Italic, FontStyle.Regular) Or If(CInt(c.Font.Underline) = 2, FontStyle.Underline, FontStyle.Regular)
+            If style <> FontStyle.Regular Then e.CellStyle.Font = New Font(Grid.Font, style)
+            Select Case CInt(c.HorizontalAlignment)
+                Case -4108 : e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                Case -4152 : e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            End Select
+        End Sub
+
+        ''' <summary>A merged area shows as one box with its first cell's text; a cell with a comment gets a red corner.</summary>
+        Private Sub Grid_CellPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs)
+            If App.ActiveSheet Is Nothing OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+            Dim c As Excel.Range = Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1)
+            Dim hasComment As Boolean = c.Comment IsNot Nothing
+            If CBool(c.MergeCells) Then
+                Dim m As Excel.Range = c.MergeArea
+                Dim isFirst As Boolean = m.Row = c.Row AndAlso m.Column = c.Column
+                e.PaintBackground(e.CellBounds, e.State.HasFlag(DataGridViewElementStates.Selected))
+                If isFirst Then e.PaintContent(e.CellBounds)
+                Dim b As System.Drawing.Rectangle = e.CellBounds
+                Dim lastRow As Boolean = c.Row = m.Row + m.Rows.Count - 1, lastCol As Boolean = c.Column = m.Column + m.Columns.Count - 1
+                Using back As New SolidBrush(e.CellStyle.BackColor)
+                    If Not lastRow Then e.Graphics.FillRectangle(back, b.Left, b.Bottom - 1, b.Width - 1, 1)
+                    If Not lastCol Then e.Graphics.FillRectangle(back, b.Right - 1, b.Top, 1, b.Height - 1)
+                End Using
+                e.Handled = True
+            ElseIf hasComment Then
+                e.Paint(e.CellBounds, DataGridViewPaintParts.All)
+                e.Handled = True
+            End If
+            If hasComment Then
+                Dim b As System.Drawing.Rectangle = e.CellBounds
+                e.Graphics.FillPolygon(Brushes.Red, {New Point(b.Right - 7, b.Top), New Point(b.Right - 1, b.Top), New Point(b.Right - 1, b.Top + 6)})
+            End If
+        End Sub
+
+        ''' <summary>A right click shows Excel's right-click bar: "cell" on a cell, "row" on a row header, "column" on a
+        ''' column header; a click outside the selection first selects the clicked cell.</summary>
+        Private Sub Grid_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+            If e.Button <> MouseButtons.Right OrElse App.ActiveSheet Is Nothing Then Exit Sub
+            Dim bar As String
+            If e.RowIndex < 0 AndAlso e.ColumnIndex >= 0 Then
+                bar = "column"
+                Sheet.Columns(e.ColumnIndex + 1).Select()
+            ElseIf e.ColumnIndex < 0 AndAlso e.RowIndex >= 0 Then
+                bar = "row"
+                Sheet.Rows(e.RowIndex + 1).Select()
+            ElseIf e.RowIndex >= 0 Then
+                bar = "cell"
+                If Not Grid(e.ColumnIndex, e.RowIndex).Selected Then Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Select()
+            Else
+                Exit Sub
+            End If
+            Refresh_IfChanged()
+            ShowCommandBar(App.CommandBars(bar))
+        End Sub
+
+        ''' <summary>Hot keys set with OnKey ("^+{a}", "{f8}": ^ Ctrl, + Shift, % Alt) run their macro; Ctrl+Z is Undo.</summary>
+        Private Sub Host_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+            If Grid.IsCurrentCellInEditMode Then Exit Sub
+            Dim name As String
+            Select Case e.KeyCode
+                Case Keys.A To Keys.Z : name = ChrW(AscW("a"c) + e.KeyCode - Keys.A)
+                Case Keys.F1 To Keys.F24 : name = "f" & (e.KeyCode - Keys.F1 + 1)
+                Case Keys.Up, Keys.Down, Keys.Left, Keys.Right : name = e.KeyCode.ToString().ToLowerInvariant()
+                Case Else : Exit Sub
+            End Select
+            Dim key As String = If(e.Control, "^", "") & If(e.Shift, "+", "") & If(e.Alt, "%", "") & name
+            Dim proc As String = Nothing
+            For Each kv In App.Keys
+                If kv.Key.Replace("{", "").Replace("}", "").ToLowerInvariant() = key Then proc = kv.Value
+            Next
+            If proc IsNot Nothing Then
+                e.Handled = True
+                e.SuppressKeyPress = True
+                Run(Sub() App.Run(proc))
+            ElseIf key = "^z" Then
+                e.Handled = True
+                Run(Sub() App.Undo())
+            End If
         End Sub
 
         Private Sub Grid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs)

@@ -82,15 +82,45 @@ Namespace Microsoft.Office.Core
             RaiseEvent Popup(bar)
         End Sub
 
-        Public Function GetEnabledMso(ByVal idMso As String) As Boolean
-            Return False
+        Private ReadOnly Property Sel As Object
+            Get
+                Return CType(App, Microsoft.Office.Interop.Excel.Application).Selection
+            End Get
+        End Property
+
+        ''' <summary>The built-in commands the stand-in performs (those ControlIdMso.ini lists), on the selection.</summary>
+        Private Function Commands() As Dictionary(Of String, Action)
+            Dim xl As Microsoft.Office.Interop.Excel.Application = App
+            Return New Dictionary(Of String, Action)(StringComparer.OrdinalIgnoreCase) From {
+                {"Copy", Sub() Sel.Copy()},
+                {"Bold", Sub() Sel.Font.Bold = Not CBool(Sel.Font.Bold)},
+                {"Italic", Sub() Sel.Font.Italic = Not CBool(Sel.Font.Italic)},
+                {"Underline", Sub() Sel.Font.Underline = If(CInt(Sel.Font.Underline) = 2, -4142, 2)},
+                {"MergeCenter", Sub()
+                                    Sel.Merge()
+                                    Sel.HorizontalAlignment = -4108
+                                End Sub},
+                {"SortAscendingExcel", Sub() Sel.Sort(xl.ActiveCell, 1)},
+                {"SortDescendingExcel", Sub() Sel.Sort(xl.ActiveCell, 2)},
+                {"FileSave", Sub() xl.ActiveWorkbook.Save()},
+                {"SheetInsert", Sub() xl.Sheets.Add()}}
         End Function
 
+        ''' <summary>Whether a built-in command can run now: one the stand-in performs, while a workbook is open.</summary>
+        Public Function GetEnabledMso(ByVal idMso As String) As Boolean
+            Return Commands().ContainsKey(idMso) AndAlso CType(App, Microsoft.Office.Interop.Excel.Application).ActiveWorkbook IsNot Nothing
+        End Function
+
+        ''' <summary>Runs a built-in command; an unknown one raises an error.</summary>
         Public Sub ExecuteMso(ByVal idMso As String)
+            Dim run As Action = Nothing
+            If Not Commands().TryGetValue(idMso, run) Then Throw New ArgumentException("无效的过程调用或参数: " & idMso)
+            run()
         End Sub
 
+        ''' <summary>A blank picture of the asked size (there are no Office icons here).</summary>
         Public Function GetImageMso(ByVal idMso As String, ByVal Width As Integer, ByVal Height As Integer) As stdole.IPictureDisp
-            Return Nothing
+            Return New BlankPicture(Width, Height)
         End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
@@ -226,4 +256,38 @@ Namespace Microsoft.Office.Core
         End Sub
     End Class
 
+End Namespace
+
+Namespace Microsoft.Office.Core
+    Friend Class BlankPicture
+        Implements stdole.IPictureDisp
+        Private ReadOnly mWidth, mHeight As Integer
+        Friend Sub New(ByVal w As Integer, ByVal h As Integer)
+            mWidth = w
+            mHeight = h
+        End Sub
+        Public ReadOnly Property Handle As Integer Implements stdole.IPictureDisp.Handle
+            Get
+                Return 0
+            End Get
+        End Property
+        Public Property hPal As Integer Implements stdole.IPictureDisp.hPal
+        Public ReadOnly Property Type As Short Implements stdole.IPictureDisp.Type
+            Get
+                Return 1
+            End Get
+        End Property
+        Public ReadOnly Property Width As Integer Implements stdole.IPictureDisp.Width
+            Get
+                Return mWidth * 2540 \ 96
+            End Get
+        End Property
+        Public ReadOnly Property Height As Integer Implements stdole.IPictureDisp.Height
+            Get
+                Return mHeight * 2540 \ 96
+            End Get
+        End Property
+        Public Sub Render(ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal cxSrc As Integer, ByVal cySrc As Integer, ByVal prcWBounds As IntPtr) Implements stdole.IPictureDisp.Render
+        End Sub
+    End Class
 End Namespace
