@@ -27,7 +27,7 @@ Module M_Main
     Public Const VK_MENU = 18 '   ALT   
     Public Const MK_LBUTTON = 1 '   鼠标左键按下
     Private FileDic
-    Declare Function PathFileExists Lib "shlwapi.dll" Alias "PathFileExistsA" (ByVal pszPath As String) As Integer
+    Declare Function PathFileExists Lib "shlwapi.dll" Alias "PathFileExistsA" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal pszPath As String) As Integer
     Public Sub SetHighlightColor()
         Dim mColor As String = mGetSetting("参数设置_防止看错行颜色", "-8372160")
         mHighlightColor = System.Drawing.Color.FromArgb(mColor)
@@ -581,10 +581,10 @@ L0:
     Private Declare Function ShellExecute Lib "shell32.dll" _
     Alias "ShellExecuteA" _
     (ByVal hwnd As Integer, _
-     ByVal lpOperation As String, _
-     ByVal lpFile As String, _
-     ByVal lpParameters As String, _
-     ByVal lpDirectory As String, _
+     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpOperation As String, _
+     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpFile As String, _
+     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpParameters As String, _
+     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpDirectory As String, _
      ByVal nShowCmd As Integer) As Integer
 
     Public Function StrToNum(ByVal mStr As String) As String

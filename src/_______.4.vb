@@ -1,6 +1,6 @@
 Imports office = Microsoft.Office.Core
 Public Class 多功能文本处理
-    Private Declare Function LCMapString Lib "kernel32" Alias "LCMapStringA" (ByVal Locale As Int32, ByVal dwMapFlags As Int32, ByVal lpSrcStr As String, ByVal cchSrc As Int32, ByVal lpDestStr As String, ByVal cchDest As Int32) As Int32
+    Private Declare Function LCMapString Lib "kernel32" Alias "LCMapStringA" (ByVal Locale As Int32, ByVal dwMapFlags As Int32, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpSrcStr As String, ByVal cchSrc As Int32, ByVal lpDestStr As String, ByVal cchDest As Int32) As Int32
 
     Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         With Me

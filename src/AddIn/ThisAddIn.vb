@@ -8,6 +8,19 @@ Public Class ThisAddIn
         xlApp = Application
         SetHotKey()
         TimeLimit()
+        RefreshMenus()
+        SetHighlightColor()
+        AddBar()
+        显示标签()
+        If mGetSetting("功能提示开关", "0") <> "1" Then
+            Dim mTip As New 功能提醒
+            mTip.Show()
+        End If
+    End Sub
+
+    ''' <summary>Every workbook opened goes to the recent files (RecentUseBook).</summary>
+    Private Sub Application_WorkbookOpen(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook) Handles Application.WorkbookOpen
+        If Wb.Path <> "" Then AddTextToRegistry("RecentUseBook", Wb.FullName)
     End Sub
 
     Private Sub ThisAddIn_Shutdown() Handles Me.Shutdown

@@ -120,6 +120,196 @@ Public Class ToolsName
     Public Sub 去重复筛选()
         Call New ToolMoudle().m去重复筛选()
     End Sub
+    Public Sub 重新打开当前表格()
+        Dim mBook As Object = xlApp.ActiveWorkbook
+        If mBook.Path = "" Then
+            Msgboxa("当前表格还没有保存过，无法重新打开", 1)
+            Exit Sub
+        End If
+        Dim mPath As String = mBook.FullName
+        mBook.Close(False)
+        xlApp.Workbooks.Open(mPath)
+    End Sub
+    Public Sub 关闭其他表格()
+        Dim mActive As Object = xlApp.ActiveWorkbook
+        For Each mBook As Object In xlApp.Workbooks
+            If Not mBook Is mActive Then mBook.Close()
+        Next
+    End Sub
+    Public Sub 显示隐藏侧边标签()
+        mSaveSetting("显示侧边标签", Not CBool(mGetSetting("显示侧边标签", False)))
+        显示标签()
+    End Sub
+    Public Sub 打开当前表格所在文件夹()
+        If xlApp.ActiveWorkbook.Path = "" Then
+            Msgboxa("当前表格还没有保存过", 1)
+        Else
+            OpenFolder(xlApp.ActiveWorkbook.Path)
+        End If
+    End Sub
+    Public Sub 打开工具文件夹()
+        OpenFolder(GetToolsPath())
+    End Sub
+    Public Sub 打开备份文件夹()
+        OpenFolder(GetBackupPath())
+    End Sub
+    Public Sub 打开Excel启动文件夹()
+        OpenFolder(xlApp.StartupPath)
+    End Sub
+    Public Sub 打开自己工具文件夹()
+        If Dir(GetToolsPath() & "myTool", vbDirectory) = "" Then MkDir(GetToolsPath() & "myTool")
+        OpenFolder(GetToolsPath() & "myTool")
+    End Sub
+    Public Sub 添加当前表格所在文件夹为常用()
+        If xlApp.ActiveWorkbook.Path = "" Then
+            Msgboxa("当前表格还没有保存过", 1)
+            Exit Sub
+        End If
+        AddTextToRegistry("Excel工具_常用文件夹", xlApp.ActiveWorkbook.Path)
+        InvalidateButton("sysMenu-0")
+        Msgboxa("已添加到常用文件夹", 1)
+    End Sub
+    Public Sub 添加常用文件夹()
+        Dim mPath As String = getFolderPath("请选择要添加为常用的文件夹")
+        If mPath = "" Then Exit Sub
+        AddTextToRegistry("Excel工具_常用文件夹", mPath)
+        InvalidateButton("sysMenu-0")
+        Msgboxa("已添加到常用文件夹", 1)
+    End Sub
+    Public Sub 添加当前表格为常用()
+        If xlApp.ActiveWorkbook.Path = "" Then
+            Msgboxa("当前表格还没有保存过", 1)
+            Exit Sub
+        End If
+        AddTextToRegistry("Excel工具_常用文件", xlApp.ActiveWorkbook.FullName)
+        InvalidateButton("sysMenu-1")
+        Msgboxa("已添加到常用文件", 1)
+    End Sub
+    Public Sub 添加常用文件()
+        Dim mFiles As Object = getFilePath("请选择要添加为常用的表格")
+        If Not IsArray(mFiles) Then Exit Sub
+        For Each mFile As Object In mFiles
+            AddTextToRegistry("Excel工具_常用文件", mFile.ToString())
+        Next
+        InvalidateButton("sysMenu-1")
+        Msgboxa("已添加到常用文件", 1)
+    End Sub
+    Public Sub 刷新菜单()
+        Call New ExcelToolRibbon().Invalidate()
+        Msgboxa("菜单已刷新", 1)
+    End Sub
+    Public Sub 查看添加自己工具的方法()
+        MsgBox("1、把自己的 xla 工具放入工具目录的 myTool 文件夹（可建子文件夹分组）" & vbLf & _
+               "2、xla 中与文件同名的宏是工具的入口" & vbLf & _
+               "3、点击【刷新菜单】后，在【自己的工具】菜单中即可看到并运行", vbInformation, mTilte)
+    End Sub
+    Public Sub 清空最近使用()
+        mSaveSetting("RecentUseBook", "")
+        InvalidateButton("sysMenu-4")
+        Msgboxa("最近使用文件已清空", 1)
+    End Sub
+    Public Sub 最近使用工具列表()
+        Dim mList As String = mGetSetting("RecentUse_ToolName", "")
+        If mList = "" Then
+            Msgboxa("还没有最近使用的工具", 1)
+            Exit Sub
+        End If
+        Dim mTools() As String = Split(mList, vbLf)
+        Array.Reverse(mTools)
+        ShowToolMenu(Join(mTools, vbLf))
+    End Sub
+    Public Sub 备份打开的表格()
+        Dim mPath As String = GetBackupPath()
+        If mPath = "" Then Exit Sub
+        Dim n As Integer
+        For Each mBook As Object In xlApp.Workbooks
+            If mBook.Path <> "" Then
+                mBook.SaveCopyAs(mPath & "\" & Format(Now, "yyyyMMddHHmmss") & "_" & mBook.Name)
+                n = n + 1
+            End If
+        Next
+        Msgboxa("已备份" & n & "个表格到" & mPath, 1)
+    End Sub
+    Public Sub 智能加边框()
+        Dim mRng As Object = mNewShare.GetSelectToRng()
+        If mRng Is Nothing Then
+            Msgboxa("选定范围中没有内容", 1)
+            Exit Sub
+        End If
+        If mRng.Borders(7).LineStyle = 1 Then
+            mRng.Borders.LineStyle = -4142
+        Else
+            mRng.Borders.LineStyle = 1
+        End If
+    End Sub
+    Public Sub 护眼模式()
+        HighlightIsShow = Not HighlightIsShow
+        SetHighlightColor()
+        显示高亮()
+        Msgboxa(IIf(HighlightIsShow, "护眼模式已打开", "护眼模式已关闭"), 1)
+    End Sub
+    Public Sub 表格置顶()
+        MakeTop = Not MakeTop
+        Dim mWindow As Control = Control.FromHandle(New IntPtr(Globals.ThisAddIn.Application.Hwnd))
+        If TypeOf mWindow Is Form Then CType(mWindow, Form).TopMost = MakeTop
+        Msgboxa(IIf(MakeTop, "表格已置顶", "已取消置顶"), 1)
+    End Sub
+    Public Sub 复制单元格内容为纯文本()
+        Dim mRng As Object = mNewShare.GetSelectToRng()
+        If mRng Is Nothing Then
+            Msgboxa("选定范围中没有内容", 1)
+            Exit Sub
+        End If
+        Dim mLines As New List(Of String)
+        For Each mRow As Object In mRng.Rows
+            Dim mCells As New List(Of String)
+            For Each mCell As Object In mRow.Cells
+                mCells.Add(mCell.Text)
+            Next
+            mLines.Add(Join(mCells.ToArray(), vbTab))
+        Next
+        CopyToClipbox(Join(mLines.ToArray(), vbCrLf))
+        Msgboxa("已复制为纯文本", 1)
+    End Sub
+    Public Sub 复制筛选结果到新表()
+        If Not xlApp.ActiveSheet.AutoFilterMode Then
+            Msgboxa("当前表格没有筛选", 1)
+            Exit Sub
+        End If
+        Dim mRng As Object = mNewShare.GetUsedToRng().SpecialCells(12)
+        xlApp.Workbooks.Add()
+        mRng.Copy(xlApp.Range("A1"))
+        Msgboxa("筛选结果已复制到新表", 1)
+    End Sub
+    Public Sub Word()
+        Shell("winword.exe", AppWinStyle.NormalFocus)
+    End Sub
+    Public Sub PPT()
+        Shell("powerpnt.exe", AppWinStyle.NormalFocus)
+    End Sub
+    Public Sub 计算器()
+        Shell("calc.exe", AppWinStyle.NormalFocus)
+    End Sub
+    Public Sub 记事本()
+        Shell("notepad.exe", AppWinStyle.NormalFocus)
+    End Sub
+    Public Sub 画图()
+        Shell("mspaint.exe", AppWinStyle.NormalFocus)
+    End Sub
+    Public Sub Excel打开很慢的解决方法()
+        MsgBox("Excel 打开很慢时可以：" & vbLf & "1、在【文件-选项-加载项】中停用不用的加载项；" & vbLf & _
+               "2、在【文件-选项-高级】中勾选【禁用硬件图形加速】；" & vbLf & "3、清理 XLSTART 启动文件夹中不需要的文件。", vbInformation, mTilte)
+        打开Excel启动文件夹()
+    End Sub
+    Public Sub 保存时不提示删除个人信息()
+        xlApp.ActiveWorkbook.RemovePersonalInformation = False
+        Msgboxa("当前表格保存时将不再提示删除个人信息", 1)
+    End Sub
+    Public Sub 表格未保存数据丢失()
+        Dim mPath As String = Environ("LOCALAPPDATA") & "\Microsoft\Office\UnsavedFiles"
+        MsgBox("未保存的表格可能在下面的文件夹中找到：" & vbLf & mPath, vbInformation, mTilte)
+        OpenFolder(mPath)
+    End Sub
     Public Sub 撤消工具修改()
         xlApp.Run("Excel工具.xla!GetXmlRng")
     End Sub

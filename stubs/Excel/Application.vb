@@ -25,6 +25,11 @@ Namespace Microsoft.Office.Interop.Excel
             RaiseEvent WorkbookOpen(wb)
         End Sub
 
+        Public Event SheetSelectionChange(ByVal Sh As Object, ByVal Target As Range)
+        Friend Sub RaiseSelectionChange(ByVal sh As Worksheet, ByVal target As Range)
+            RaiseEvent SheetSelectionChange(sh, target)
+        End Sub
+
         Public Property ScreenUpdating As Boolean = True
         Public Property DisplayAlerts As Boolean = True
         Public Property CutCopyMode As Object = False

@@ -230,6 +230,15 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>Without SaveChanges, a changed workbook asks whether to save while DisplayAlerts is on.</summary>
+        Public Property RemovePersonalInformation As Boolean
+
+        ''' <summary>Writes a copy to Filename; the workbook keeps its own name and path.</summary>
+        Public Sub SaveCopyAs(ByVal Filename As Object)
+            Dim wasSaved As Boolean = Saved
+            WriteTo(IO.Path.GetFullPath(CStr(Filename).Replace("\"c, IO.Path.DirectorySeparatorChar)))
+            Saved = wasSaved
+        End Sub
+
         Public Sub Close(Optional ByVal SaveChanges As Object = Nothing, Optional ByVal Filename As Object = Nothing)
             If Range.None(SaveChanges) Then
                 If Not Saved AndAlso App.DisplayAlerts AndAlso Not IsAddin Then
@@ -344,6 +353,33 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Activate()
             Book.Activate()
         End Sub
+
+        ''' <summary>The host window's screen rectangle of a cell (row, column), set by the host.</summary>
+        Public Shared CellScreenRect As Func(Of Integer, Integer, System.Drawing.Rectangle)
+
+        ''' <summary>The screen pixel of a horizontal sheet position in points (0 is the left edge of column A).</summary>
+        Public Function PointsToScreenPixelsX(ByVal Points As Double) As Integer
+            Dim c As Integer = 1, x As Double = 0
+            Do While c < Worksheet.MaxCol AndAlso x + Range.ColumnPoints(Book.ActiveSht.WS, c) <= Points
+                x += Range.ColumnPoints(Book.ActiveSht.WS, c)
+                c += 1
+            Loop
+            Dim r As System.Drawing.Rectangle = CellScreenRect(1, c)
+            Dim w As Double = Range.ColumnPoints(Book.ActiveSht.WS, c)
+            Return r.X + CInt(If(w > 0, (Points - x) / w * r.Width, 0))
+        End Function
+
+        ''' <summary>The screen pixel of a vertical sheet position in points (0 is the top edge of row 1).</summary>
+        Public Function PointsToScreenPixelsY(ByVal Points As Double) As Integer
+            Dim rw As Integer = 1, y As Double = 0
+            Do While rw < Worksheet.MaxRow AndAlso y + Range.RowPoints(Book.ActiveSht.WS, rw) <= Points
+                y += Range.RowPoints(Book.ActiveSht.WS, rw)
+                rw += 1
+            Loop
+            Dim r As System.Drawing.Rectangle = CellScreenRect(rw, 1)
+            Dim h As Double = Range.RowPoints(Book.ActiveSht.WS, rw)
+            Return r.Y + CInt(If(h > 0, (Points - y) / h * r.Height, 0))
+        End Function
     End Class
 
     Public Class WindowList

@@ -76,6 +76,7 @@ Namespace Microsoft.Office.Interop.Excel
             mActive = active
             SelectedShapes = Nothing
             Application.Stamp += 1
+            Book.App.RaiseSelectionChange(Me, sel)
         End Sub
 
         Public ReadOnly Property Cells(Optional ByVal RowIndex As Object = Nothing, Optional ByVal ColumnIndex As Object = Nothing) As Object

@@ -39,6 +39,7 @@ Namespace ExcelHost
             MainMenuStrip = Menus
             BuildFileMenu()
             app.Hwnd = Handle.ToInt32()
+            Excel.Window.CellScreenRect = AddressOf CellScreenRect
             AddHandler Grid.CellValueNeeded, AddressOf Grid_CellValueNeeded
             AddHandler Grid.CellValuePushed, AddressOf Grid_CellValuePushed
             AddHandler Grid.SelectionChanged, AddressOf Grid_SelectionChanged
@@ -154,6 +155,24 @@ Namespace ExcelHost
                 Next
             Next
         End Sub
+
+        ''' <summary>Where a cell shows on the screen; rows and columns beyond the grid continue at the last one's size.</summary>
+        Private Function CellScreenRect(ByVal row As Integer, ByVal col As Integer) As System.Drawing.Rectangle
+            Dim r As Integer = Math.Min(row, Grid.RowCount) - 1, c As Integer = Math.Min(col, Grid.ColumnCount) - 1
+            Dim first As Integer = Math.Max(0, Grid.FirstDisplayedScrollingRowIndex)
+            Dim x As Integer = Grid.RowHeadersWidth - Grid.HorizontalScrollingOffset
+            For i As Integer = 0 To c - 1
+                If Grid.Columns(i).Visible Then x += Grid.Columns(i).Width
+            Next
+            Dim y As Integer = Grid.ColumnHeadersHeight
+            For i As Integer = Math.Min(first, r) To Math.Max(first, r) - 1
+                If Grid.Rows(i).Visible Then y += If(r >= first, 1, -1) * Grid.Rows(i).Height
+            Next
+            Dim w As Integer = Grid.Columns(c).Width, h As Integer = Grid.Rows(r).Height
+            x += (col - 1 - c) * w
+            y += (row - 1 - r) * h
+            Return New System.Drawing.Rectangle(Grid.PointToScreen(New Point(x, y)), New Size(w, h))
+        End Function
 
         Private Sub Grid_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs)
             If App.ActiveSheet Is Nothing Then Exit Sub

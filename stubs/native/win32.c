@@ -1,5 +1,6 @@
 /* Stand-in for the Win32 functions the add-in's Declare statements name (user32, kernel32, shell32,
  * shlwapi), for Mono on Linux. Keys and pointer come from the X server; the window functions are plain calls.
+ * LCMapString converts simplified and traditional Chinese through ICU.
  * Not Windows; see README. Built by stubs/Stubs.vbproj as libuser32.so, libkernel32.so, libshell32.so and
  * libshlwapi.so. */
 #include <X11/Xlib.h>
@@ -94,3 +95,37 @@ int SetWindowLongA(int hwnd, int index, int value) { int old = window_long; wind
 int GetWindowLong(int hwnd, int index) { return GetWindowLongA(hwnd, index); }
 int SetWindowLong(int hwnd, int index, int value) { return SetWindowLongA(hwnd, index, value); }
 int SetLayeredWindowAttributes(int hwnd, int key, int alpha, int flags) { return 1; }
+
+/* LCMAP_SIMPLIFIED_CHINESE (0x02000000) and LCMAP_TRADITIONAL_CHINESE (0x04000000) through ICU's Hant-Hans
+ * and Hans-Hant transliterators; UTF-8 in and out (Mono passes ANSI strings as UTF-8), counts in bytes. Other
+ * flags copy the text. Returns the bytes written, 0 on failure. */
+#include <unicode/utrans.h>
+#include <unicode/ustring.h>
+
+int LCMapStringA(int locale, int flags, const char *src, int src_len, char *dst, int dst_len) {
+    UErrorCode err = U_ZERO_ERROR;
+    const char *id = (flags & 0x02000000) ? "Hant-Hans" : (flags & 0x04000000) ? "Hans-Hant" : NULL;
+    int32_t n16 = 0, cap, limit, written = 0;
+    UChar *buf;
+    UTransliterator *t;
+    UChar uid[16];
+    if (!src || !dst || dst_len <= 0) return 0;
+    if (src_len < 0) src_len = (int)strlen(src);
+    if (!id) {
+        int n = src_len < dst_len ? src_len : dst_len;
+        memcpy(dst, src, n);
+        return n;
+    }
+    cap = src_len * 2 + 16;
+    buf = malloc(sizeof(UChar) * cap);
+    u_strFromUTF8(buf, cap, &n16, src, src_len, &err);
+    u_uastrcpy(uid, id);
+    t = utrans_openU(uid, -1, UTRANS_FORWARD, NULL, 0, NULL, &err);
+    limit = n16;
+    if (U_SUCCESS(err)) utrans_transUChars(t, buf, &n16, cap, 0, &limit, &err);
+    if (t) utrans_close(t);
+    if (U_SUCCESS(err)) u_strToUTF8(dst, dst_len, &written, buf, n16, &err);
+    free(buf);
+    if (err == U_BUFFER_OVERFLOW_ERROR || err == U_STRING_NOT_TERMINATED_WARNING) return dst_len;
+    return U_SUCCESS(err) ? written : 0;
+}
