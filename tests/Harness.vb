@@ -28,10 +28,71 @@ Public Class Harness
         Window.Close()
     End Sub
 
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
+    Private Declare Function SetCursorPos Lib "user32" (ByVal x As Integer, ByVal y As Integer) As Integer
+
+    Private Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal dwData As Integer, ByVal dwExtraInfo As Integer)
+
+    ''' <summary>Types a key combination into the host window, as the keyboard does, after a click on its status bar.</summary>
+    Public Shared Sub Press(ByVal ParamArray keys() As Byte)
+        For Each toast As Form In Application.OpenForms.OfType(Of Global.Excel工具.Message)().ToList()
+            toast.Dispose()
+        Next
+        Dim bar As Control = Window.Controls.OfType(Of StatusStrip)().First()
+        Dim p As Drawing.Point = bar.PointToScreen(New Drawing.Point(bar.Width - 30, bar.Height \ 2))
+        SetCursorPos(p.X, p.Y)
+        mouse_event(2, 0, 0, 0, 0)
+        mouse_event(4, 0, 0, 0, 0)
+        Window.Activate()
+        Window.Grid.Focus()
+        For i As Integer = 1 To 5
+            Threading.Thread.Sleep(30)
+            Application.DoEvents()
+        Next
+        WithKeys(Sub()
+                     Threading.Thread.Sleep(100)
+                     Application.DoEvents()
+                 End Sub, keys)
+        For i As Integer = 1 To 5
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>Holds the virtual keys down on the X keyboard while the action runs (16 Shift, 17 Ctrl, 18 Alt).</summary>
+    Public Shared Sub WithKeys(ByVal action As Action, ByVal ParamArray keys() As Byte)
+        For Each k As Byte In keys
+            keybd_event(k, 0, 0, 0)
+        Next
+        Try
+            action()
+        Finally
+            For Each k As Byte In keys
+                keybd_event(k, 0, 2, 0)
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>Chooses the menu item at the path of captions or ids, as a click does.</summary>
+    Public Shared Sub Click(ByVal ParamArray path() As String)
+        Dim item As ToolStripMenuItem = Window.MenuItem(path)
+        Assert.That(item, NUnit.Framework.Is.Not.Null, String.Join(" > ", path))
+        item.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The texts of the add-in's toast messages (Msgboxa) now open.</summary>
+    Public Shared Function Toasts() As List(Of String)
+        Return Application.OpenForms.OfType(Of Global.Excel工具.Message)().Select(Function(m) m.MessageText.Text.Trim()).ToList()
+    End Function
+
     ''' <summary>Closes every workbook and opens one new one, as a user starting afresh.</summary>
     Public Shared Function NewBook() As Excel.Workbook
         For Each b As Excel.Workbook In App.Workbooks.Cast(Of Excel.Workbook)().ToList()
             b.Close(False)
+        Next
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Window AndAlso Not TypeOf x Is Global.Excel工具.标签 AndAlso Not TypeOf x Is Global.Excel工具.高亮).ToList()
+            f.Dispose()
         Next
         Return App.Workbooks.Add()
     End Function

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Interop
 Imports NUnit.Framework
 
 ''' <summary>The shared helpers of M_Share that the tools rest on, on sheets filled here.</summary>
-<TestFixture, Apartment(Threading.ApartmentState.STA)>
+<TestFixture>
 Public Class ShareTests
     Private ReadOnly Share As New Global.Excel工具.M_Share
 

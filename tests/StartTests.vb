@@ -1,7 +1,7 @@
 Imports Microsoft.Office.Interop
 Imports NUnit.Framework
 
-<TestFixture, Apartment(Threading.ApartmentState.STA)>
+<TestFixture>
 Public Class StartTests
 
     <Test>

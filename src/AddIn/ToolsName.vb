@@ -310,6 +310,30 @@ Public Class ToolsName
         MsgBox("未保存的表格可能在下面的文件夹中找到：" & vbLf & mPath, vbInformation, mTilte)
         OpenFolder(mPath)
     End Sub
+    Public Sub 搜索工具()
+        Dim mForm As New a_搜索工具
+        mForm.Show()
+    End Sub
+    Public Sub 常用工具排序()
+        Dim mForm As New a_常用工具排序
+        mForm.Show()
+    End Sub
+    Public Sub 快捷键()
+        Dim mForm As New a_快捷键
+        mForm.Show()
+    End Sub
+    Public Sub 右键菜单管理()
+        Dim mForm As New a_右键菜单管理
+        mForm.Show()
+    End Sub
+    Public Sub 帮助()
+        Dim mForm As New help
+        mForm.Show()
+    End Sub
+    Public Sub 关于()
+        Dim mForm As New a_关于
+        mForm.Show()
+    End Sub
     Public Sub 撤消工具修改()
         xlApp.Run("Excel工具.xla!GetXmlRng")
     End Sub

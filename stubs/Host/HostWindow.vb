@@ -439,7 +439,10 @@ Namespace ExcelHost
                 Case "checkBox", "toggleButton"
                     Dim pressed As Object = Prop(e, "pressed", ctl)
                     item.Checked = pressed IsNot Nothing AndAlso CStr(pressed) <> "" AndAlso CBool(pressed)
-                    AddHandler item.Click, Sub() RunCallback(action, ctl, Not item.Checked)
+                    AddHandler item.Click, Sub()
+                                               item.Checked = Not item.Checked
+                                               RunCallback(action, ctl, item.Checked)
+                                           End Sub
                 Case "menu"
                     AddChildren(item.DropDownItems, e)
                 Case "dynamicMenu"

@@ -1,6 +1,7 @@
 /* Stand-in for the Win32 functions the add-in's Declare statements name (user32, kernel32, shell32,
  * shlwapi), for Mono on Linux. Keys and pointer come from the X server; the window functions are plain calls.
- * LCMapString converts simplified and traditional Chinese through ICU.
+ * LCMapString converts simplified and traditional Chinese through ICU; keybd_event, mouse_event and SetCursorPos act on the
+ * X server through XTest.
  * Not Windows; see README. Built by stubs/Stubs.vbproj as libuser32.so, libkernel32.so, libshell32.so and
  * libshlwapi.so. */
 #include <X11/Xlib.h>
@@ -128,4 +129,45 @@ int LCMapStringA(int locale, int flags, const char *src, int src_len, char *dst,
     free(buf);
     if (err == U_BUFFER_OVERFLOW_ERROR || err == U_STRING_NOT_TERMINATED_WARNING) return dst_len;
     return U_SUCCESS(err) ? written : 0;
+}
+
+/* keybd_event: presses (flags 0) or releases (KEYEVENTF_KEYUP, 2) a virtual key on the X server through XTest,
+ * so GetKeyState sees it as the user's keyboard. */
+#include <X11/extensions/XTest.h>
+
+void keybd_event(unsigned char vk, unsigned char scan, int flags, long extra) {
+    Display *d = display();
+    KeySym sym;
+    KeyCode code;
+    if (!d) return;
+    switch (vk) {
+    case 16: sym = XK_Shift_L; break;
+    case 17: sym = XK_Control_L; break;
+    case 18: sym = XK_Alt_L; break;
+    default:
+        if (vk >= 'A' && vk <= 'Z') sym = XK_a + (vk - 'A');
+        else if (vk >= 112 && vk <= 135) sym = XK_F1 + (vk - 112);
+        else return;
+    }
+    code = XKeysymToKeycode(d, sym);
+    if (!code) return;
+    XTestFakeKeyEvent(d, code, (flags & 2) ? False : True, CurrentTime);
+    XSync(d, False);
+}
+
+int SetCursorPos(int x, int y) {
+    Display *d = display();
+    if (!d) return 0;
+    XWarpPointer(d, None, DefaultRootWindow(d), 0, 0, 0, 0, x, y);
+    XSync(d, False);
+    return 1;
+}
+
+/* mouse_event: MOUSEEVENTF_LEFTDOWN (2) and LEFTUP (4) press and release the left button where the pointer is. */
+void mouse_event(int flags, int dx, int dy, int data, long extra) {
+    Display *d = display();
+    if (!d) return;
+    if (flags & 2) XTestFakeButtonEvent(d, 1, True, CurrentTime);
+    if (flags & 4) XTestFakeButtonEvent(d, 1, False, CurrentTime);
+    XSync(d, False);
 }
