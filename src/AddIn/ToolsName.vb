@@ -51,9 +51,6 @@ Public Class ToolsName
     Public Sub 查看其他工作表相同位置内容()
         Call New ToolMoudle().m查看其他工作表相同位置内容()
     End Sub
-    Public Sub 二维表转一维表()
-        Call New ToolMoudle().m二维表转一维表()
-    End Sub
     Public Sub 计算单元格中表达式()
         Call New ToolMoudle().m计算单元格中表达式()
     End Sub
@@ -119,6 +116,250 @@ Public Class ToolsName
     End Sub
     Public Sub 去重复筛选()
         Call New ToolMoudle().m去重复筛选()
+    End Sub
+    Public Sub 根据模板批量生成表格()
+        Dim mForm As New Global.Excel工具.根据模板批量生成表格
+        mForm.Show()
+    End Sub
+    Public Sub 多表格分别合并()
+        Dim mForm As New Global.Excel工具.多表格分别合并
+        mForm.Show()
+    End Sub
+    Public Sub 检查单元格字数()
+        Dim mForm As New Global.Excel工具.检查单元格字数
+        mForm.Show()
+    End Sub
+    Public Sub 一键生成工资条()
+        Dim mForm As New Global.Excel工具.一键生成工资条
+        mForm.Show()
+    End Sub
+    Public Sub 生成随机数()
+        Dim mForm As New Global.Excel工具.生成随机数
+        mForm.Show()
+    End Sub
+    Public Sub 插入间隔空行()
+        Dim mForm As New Global.Excel工具.插入间隔空行
+        mForm.Show()
+    End Sub
+    Public Sub 相同格式表格汇总()
+        Dim mForm As New Global.Excel工具.相同格式表格汇总
+        mForm.Show()
+    End Sub
+    Public Sub 隔行标色()
+        Dim mForm As New Global.Excel工具.隔行标色
+        mForm.Show()
+    End Sub
+    Public Sub 颜色筛选()
+        Dim mForm As New Global.Excel工具.颜色筛选
+        mForm.Show()
+    End Sub
+    Public Sub 双面打印()
+        Dim mForm As New Global.Excel工具.双面打印
+        mForm.Show()
+    End Sub
+    Public Sub 快速查找()
+        Dim mForm As New Global.Excel工具.快速查找
+        mForm.Show()
+    End Sub
+    Public Sub 快速跳转()
+        Dim mForm As New Global.Excel工具.快速跳转
+        mForm.Show()
+    End Sub
+    Public Sub 批量替换()
+        Dim mForm As New Global.Excel工具.批量替换
+        mForm.Show()
+    End Sub
+    Public Sub 美化表格()
+        Dim mForm As New Global.Excel工具.美化表格
+        mForm.Show()
+    End Sub
+    Public Sub 表格合并()
+        Dim mForm As New Global.Excel工具.表格合并
+        mForm.Show()
+    End Sub
+    Public Sub 间隔标色()
+        Dim mForm As New Global.Excel工具.间隔标色
+        mForm.Show()
+    End Sub
+    Public Sub 多功能筛选()
+        Dim mForm As New Global.Excel工具.多功能筛选
+        mForm.Show()
+    End Sub
+    Public Sub 工作表对比()
+        Dim mForm As New Global.Excel工具.工作表对比
+        mForm.Show()
+    End Sub
+    Public Sub 工作表排序()
+        Dim mForm As New Global.Excel工具.工作表排序
+        mForm.Show()
+    End Sub
+    Public Sub 拆分成多行()
+        Dim mForm As New Global.Excel工具.拆分成多行
+        mForm.Show()
+    End Sub
+    Public Sub 单元格分列()
+        Dim mForm As New Global.Excel工具.单元格分列
+        mForm.Show()
+    End Sub
+    Public Sub 批量复制图形()
+        Dim mForm As New Global.Excel工具.批量复制图形
+        mForm.Show()
+    End Sub
+    Public Sub 插入斜线表头()
+        Dim mForm As New Global.Excel工具.插入斜线表头
+        mForm.Show()
+    End Sub
+    Public Sub 智能文本处理()
+        Dim mForm As New Global.Excel工具.智能文本处理
+        mForm.Show()
+    End Sub
+    Public Sub 统一加减乘除()
+        Dim mForm As New Global.Excel工具.统一加减乘除
+        mForm.Show()
+    End Sub
+    Public Sub 获取文件名称列表()
+        Dim mForm As New Global.Excel工具.获取文件名称列表
+        mForm.Show()
+    End Sub
+    Public Sub 列出缺失的数()
+        Dim mForm As New Global.Excel工具.列出缺失的数
+        mForm.Show()
+    End Sub
+    Public Sub 显示隐藏工作薄()
+        Dim mForm As New Global.Excel工具.显示隐藏工作薄
+        mForm.Show()
+    End Sub
+    Public Sub 选取间隔行或列()
+        Dim mForm As New Global.Excel工具.选取间隔行或列
+        mForm.Show()
+    End Sub
+    Public Sub 高亮显示关键字()
+        Dim mForm As New Global.Excel工具.高亮显示关键字
+        mForm.Show()
+    End Sub
+    Public Sub 显示隐藏工作表()
+        Dim mForm As New Global.Excel工具.显示隐藏工作表
+        mForm.Show()
+    End Sub
+    Public Sub 多功能数据统计()
+        Dim mForm As New Global.Excel工具.多功能数据统计
+        mForm.Show()
+    End Sub
+    Public Sub 多功能文本处理()
+        Dim mForm As New Global.Excel工具.多功能文本处理
+        mForm.Show()
+    End Sub
+    Public Sub 快速插入云线图()
+        Dim mForm As New Global.Excel工具.快速插入云线图
+        mForm.Show()
+    End Sub
+    Public Sub 批量插入分页符()
+        Dim mForm As New Global.Excel工具.批量插入分页符
+        mForm.Show()
+    End Sub
+    Public Sub 批量插入勾和叉()
+        Dim mForm As New Global.Excel工具.批量插入勾和叉
+        mForm.Show()
+    End Sub
+    Public Sub 批量插入复选框()
+        Dim mForm As New Global.Excel工具.批量插入复选框
+        mForm.Show()
+    End Sub
+    Public Sub 批量新建工作表()
+        Dim mForm As New Global.Excel工具.批量新建工作表
+        mForm.Show()
+    End Sub
+    Public Sub 二维表转一维表()
+        Dim mForm As New Global.Excel工具.二维表转一维表
+        mForm.Show()
+    End Sub
+    Public Sub 数据查询之高级Vlookup()
+        Dim mForm As New Global.Excel工具.数据查询之高级Vlookup
+        mForm.Show()
+    End Sub
+    Public Sub 快速录入已有内容()
+        Dim mForm As New Global.Excel工具.快速录入已有内容
+        mForm.Show()
+    End Sub
+    Public Sub 批量转换表格格式()
+        Dim mForm As New Global.Excel工具.批量转换表格格式
+        mForm.Show()
+    End Sub
+    Public Sub 按条件选取单元格()
+        Dim mForm As New Global.Excel工具.按条件选取单元格
+        mForm.Show()
+    End Sub
+    Public Sub 数据快速分类汇总()
+        Dim mForm As New Global.Excel工具.数据快速分类汇总
+        mForm.Show()
+    End Sub
+    Public Sub 根据内容提取文件()
+        Dim mForm As New Global.Excel工具.根据内容提取文件
+        mForm.Show()
+    End Sub
+    Public Sub 精确调整行高列宽()
+        Dim mForm As New Global.Excel工具.精确调整行高列宽
+        mForm.Show()
+    End Sub
+    Public Sub 快速录入多级内容()
+        Dim mForm As New Global.Excel工具.快速录入多级内容
+        mForm.Show()
+    End Sub
+    Public Sub 合并单元格分类统计()
+        Dim mForm As New Global.Excel工具.合并单元格分类统计
+        mForm.Show()
+    End Sub
+    Public Sub 快速设置单元格格式()
+        Dim mForm As New Global.Excel工具.快速设置单元格格式
+        mForm.Show()
+    End Sub
+    Public Sub 正则表达式查找替换()
+        Dim mForm As New Global.Excel工具.正则表达式查找替换
+        mForm.Show()
+    End Sub
+    Public Sub 相同单元格分类合并()
+        Dim mForm As New Global.Excel工具.相同单元格分类合并
+        mForm.Show()
+    End Sub
+    Public Sub 列与列之间数据对比()
+        Dim mForm As New Global.Excel工具.列与列之间数据对比
+        mForm.Show()
+    End Sub
+    Public Sub 快速给单元格内容分类()
+        Dim mForm As New Global.Excel工具.快速给单元格内容分类
+        mForm.Show()
+    End Sub
+    Public Sub 根据单元格内容批量插入图片()
+        Dim mForm As New Global.Excel工具.根据单元格内容批量插入图片
+        mForm.Show()
+    End Sub
+    Public Sub 计算多表格相同单元格()
+        Dim mForm As New Global.Excel工具.计算多表格相同单元格
+        mForm.Show()
+    End Sub
+    Public Sub 限制或标记重复单元格()
+        Dim mForm As New Global.Excel工具.限制或标记重复单元格
+        mForm.Show()
+    End Sub
+    Public Sub 应用页面设置到其他表()
+        Dim mForm As New Global.Excel工具.应用页面设置到其他表
+        mForm.Show()
+    End Sub
+    Public Sub 表格按列重新组合成新表()
+        Dim mForm As New Global.Excel工具.表格按列重新组合成新表
+        mForm.Show()
+    End Sub
+    Public Sub 对比单元格内容和文件名称()
+        Dim mForm As New Global.Excel工具.对比单元格内容和文件名称
+        mForm.Show()
+    End Sub
+    Public Sub 导入其他表格内容到当前表()
+        Dim mForm As New Global.Excel工具.导入其他表格内容到当前表
+        mForm.Show()
+    End Sub
+    Public Sub 公式批量转换相对绝对引用()
+        Dim mForm As New Global.Excel工具.公式批量转换相对绝对引用
+        mForm.Show()
     End Sub
     Public Sub 重新打开当前表格()
         Dim mBook As Object = xlApp.ActiveWorkbook
