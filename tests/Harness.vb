@@ -86,8 +86,17 @@ Public Class Harness
         Return Application.OpenForms.OfType(Of Global.Excel工具.Message)().Select(Function(m) m.MessageText.Text.Trim()).ToList()
     End Function
 
+    Private Shared Answering As Timer
+
+    ''' <summary>Drops the answers not yet given.</summary>
+    Public Shared Sub StopAnswering()
+        If Answering IsNot Nothing Then Answering.Stop()
+        Answering = Nothing
+    End Sub
+
     ''' <summary>Closes every workbook and opens one new one, as a user starting afresh.</summary>
     Public Shared Function NewBook() As Excel.Workbook
+        StopAnswering()
         For Each b As Excel.Workbook In App.Workbooks.Cast(Of Excel.Workbook)().ToList()
             b.Close(False)
         Next
@@ -104,7 +113,9 @@ Public Class Harness
         Dim seen As New List(Of String)
         Dim queue As New Queue(Of String)(buttons)
         Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        StopAnswering()
         Dim t As New Timer With {.Interval = 150}
+        Answering = t
         Dim ticks As Integer
         AddHandler t.Tick, Sub()
                                ticks += 1

@@ -197,12 +197,24 @@ Namespace Shell32
 
     <ComVisible(True), ProgId("Shell.Application")>
     Public Class ShellApplication
-        ''' <summary>A folder dialog; Nothing on cancel, else an object whose Self.Path is the folder.</summary>
+        ''' <summary>A folder dialog (the folder typed, or chosen with 浏览); Nothing on cancel, else an object whose
+        ''' Self.Path is the folder.</summary>
         Public Function BrowseForFolder(ByVal Hwnd As Object, ByVal Title As String, ByVal Options As Object, Optional ByVal RootFolder As Object = Nothing) As Object
-            Using d As New FolderBrowserDialog()
-                d.Description = Title
-                If d.ShowDialog() <> DialogResult.OK Then Return Nothing
-                Return New ShellFolder(d.SelectedPath)
+            Using f As New Form With {.Text = "浏览文件夹", .ClientSize = New Size(420, 110), .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterScreen, .MinimizeBox = False, .MaximizeBox = False}
+                Dim path As New TextBox With {.Left = 12, .Top = 40, .Width = 310}
+                Dim browse As New Button With {.Text = "浏览...", .Left = 330, .Top = 38}
+                Dim ok As New Button With {.Text = "确定", .Left = 250, .Top = 75, .DialogResult = DialogResult.OK}
+                Dim cancel As New Button With {.Text = "取消", .Left = 330, .Top = 75, .DialogResult = DialogResult.Cancel}
+                AddHandler browse.Click, Sub()
+                                             Using d As New FolderBrowserDialog With {.Description = Title, .SelectedPath = path.Text}
+                                                 If d.ShowDialog() = DialogResult.OK Then path.Text = d.SelectedPath
+                                             End Using
+                                         End Sub
+                f.Controls.AddRange({New Label With {.Text = Title, .Left = 12, .Top = 12, .Width = 400}, path, browse, ok, cancel})
+                f.AcceptButton = ok
+                f.CancelButton = cancel
+                If f.ShowDialog() <> DialogResult.OK OrElse Not IO.Directory.Exists(path.Text.Replace("\"c, IO.Path.DirectorySeparatorChar)) Then Return Nothing
+                Return New ShellFolder(path.Text.TrimEnd("\"c, "/"c))
             End Using
         End Function
     End Class

@@ -326,8 +326,17 @@ Namespace Microsoft.Office.Interop.Excel
             System.Windows.Forms.SendKeys.Send(CStr(Keys))
         End Sub
 
+        ''' <summary>Evaluates a formula on the active sheet. The JScript spellings of functions that an Evaluate call
+        ''' may hold (Math.sqrt, pow, Math.PI, parseInt ...) are read as the worksheet functions of the same meaning.</summary>
         Public Function Evaluate(ByVal Name As Object) As Object
-            Return CType(ActiveSheet, Worksheet).WS.Evaluate(CStr(Name).TrimStart("="c))
+            Dim f As String = CStr(Name).TrimStart("="c)
+            f = System.Text.RegularExpressions.Regex.Replace(f, "\bMath\.", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            For Each p In {({"\bpow(er)?\(", "POWER("}), ({"\bparseInt\(", "INT("}), ({"\blog\(", "LN("}), ({"\brandom\(\)", "RAND()"}),
+                           ({"\bLOG10E\b", "(1/LN(10))"}), ({"\bLN10\b", "LN(10)"}), ({"\bLN2\b", "LN(2)"}), ({"\bPI\b(?!\()", "PI()"}), ({"\bE\b(?!\()", "EXP(1)"}),
+                           ({"\b(round)\(([^(),]*)\)", "ROUND($2,0)"}), ({"\bfloor\(([^(),]*)\)", "ROUNDDOWN($1,0)"}), ({"\bceil\(([^(),]*)\)", "ROUNDUP($1,0)"})}
+                f = System.Text.RegularExpressions.Regex.Replace(f, p(0), p(1), System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Next
+            Return CType(ActiveSheet, Worksheet).WS.Evaluate(f)
         End Function
 
         Public Function ConvertFormula(ByVal Formula As Object, ByVal FromReferenceStyle As Object, Optional ByVal ToReferenceStyle As Object = Nothing, Optional ByVal ToAbsolute As Object = Nothing, Optional ByVal RelativeTo As Object = Nothing) As Object
@@ -340,7 +349,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>An A1 reference outside a name or function call: $A$1, A$1, $A1, A1.</summary>
-        Private Shared ReadOnly CellRef As New Text.RegularExpressions.Regex("(?<![A-Za-z0-9_.])(\$?)([A-Za-z]{1,3})(\$?)(\d+)(?![A-Za-z0-9_(])")
+        Private Shared ReadOnly CellRef As New System.Text.RegularExpressions.Regex("(?<![A-Za-z0-9_.])(\$?)([A-Za-z]{1,3})(\$?)(\d+)(?![A-Za-z0-9_(])")
 
         Friend CustomLists As New List(Of String())
         Public Sub AddCustomList(ByVal ListArray As Object, Optional ByVal ByRow As Object = Nothing)

@@ -539,7 +539,10 @@ Namespace Microsoft.Office.Interop.Excel
                         lines.Append(String.Join(vbTab, cells)).Append(vbCrLf)
                     Next
                 Next
-                Clipboard.SetText(lines.ToString())
+                Dim data As New DataObject()
+                data.SetText(lines.ToString())
+                data.SetImage(Picture())
+                Clipboard.SetDataObject(data, True)
                 CopySource = Me
                 Application.CutCopyMode = 1
                 Exit Sub
@@ -554,6 +557,37 @@ Namespace Microsoft.Office.Interop.Excel
             Application.Stamp += 1
         End Sub
 #End Region
+
+        ''' <summary>The first area drawn as the sheet shows it: fills, grid lines and text, at 96 dpi.</summary>
+        Friend Function Picture() As Bitmap
+            Dim a As Rect = Me.A
+            Dim r2 As Integer = Math.Min(a.R2, a.R1 + 500), c2 As Integer = Math.Min(a.C2, a.C1 + 100)
+            Dim xs As New List(Of Integer) From {0}, ys As New List(Of Integer) From {0}
+            For c As Integer = a.C1 To c2
+                xs.Add(xs.Last() + CInt(ColumnPoints(Sheet.WS, c) / 0.75))
+            Next
+            For r As Integer = a.R1 To r2
+                ys.Add(ys.Last() + CInt(RowPoints(Sheet.WS, r) / 0.75))
+            Next
+            Dim bmp As New Bitmap(Math.Max(1, xs.Last() + 1), Math.Max(1, ys.Last() + 1))
+            Using g As Graphics = Graphics.FromImage(bmp), f As New System.Drawing.Font("WenQuanYi Micro Hei", 9)
+                g.Clear(System.Drawing.Color.White)
+                For r As Integer = a.R1 To r2
+                    For c As Integer = a.C1 To c2
+                        Dim box As New System.Drawing.Rectangle(xs(c - a.C1), ys(r - a.R1), xs(c - a.C1 + 1) - xs(c - a.C1), ys(r - a.R1 + 1) - ys(r - a.R1))
+                        Dim cell As New Range(Sheet, r, c, r, c)
+                        If CInt(cell.Interior.ColorIndex) <> -4142 Then
+                            Using b As New SolidBrush(ColorTranslator.FromOle(CInt(cell.Interior.Color)))
+                                g.FillRectangle(b, box)
+                            End Using
+                        End If
+                        g.DrawRectangle(Pens.LightGray, box)
+                        g.DrawString(CStr(cell.Text), f, Brushes.Black, box.X + 2, box.Y + 2)
+                    Next
+                Next
+            End Using
+            Return bmp
+        End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Walk().GetEnumerator()

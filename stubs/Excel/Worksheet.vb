@@ -126,12 +126,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub [Select](Optional ByVal Replace As Object = Nothing)
-            Activate()
             If Replace IsNot Nothing AndAlso Not CBool(Replace) Then
                 Dim sel = Book.Win.SelectedSheets.List.ToList()
                 If Not sel.Contains(Me) Then sel.Add(Me)
+                Activate()
                 Book.Win.Selected = sel
             Else
+                Activate()
                 Book.Win.Selected = New List(Of Worksheet) From {Me}
             End If
         End Sub
