@@ -173,7 +173,8 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim a As Rect = Me.A
                 If None(ColumnIndex) Then
-                    If Mode = 2 AndAlso TypeOf RowIndex Is String Then Return Parse(Sheet, CStr(RowIndex) & ":" & CStr(RowIndex))
+                    If Mode = 2 AndAlso TypeOf RowIndex Is String AndAlso Not CStr(RowIndex).Contains(":") Then Return Parse(Sheet, CStr(RowIndex) & ":" & CStr(RowIndex))
+                    If TypeOf RowIndex Is String AndAlso Not IsNumeric(RowIndex) Then Return Parse(Sheet, CStr(RowIndex))
                     Dim i As Integer = Index(RowIndex) - 1
                     Select Case Mode
                         Case 1 : Return New Range(Sheet, a.R1 + i, a.C1, a.R1 + i, a.C2)
@@ -291,9 +292,17 @@ Namespace Microsoft.Office.Interop.Excel
                         Dim pos As Integer = If(dr <> 0, r, c) + If(dr <> 0, dr, dc)
                         If pos < 1 Then Exit Do
                         If pos > lim Then
+                            ' Past the last used row or column: down or right runs to the sheet's edge, up or
+                            ' left jumps back to the last used one.
                             If dr > 0 Then r = Worksheet.MaxRow
                             If dc > 0 Then c = Worksheet.MaxCol
-                            Exit Do
+                            If dr > 0 OrElse dc > 0 Then Exit Do
+                            If lim < 1 Then
+                                If dr < 0 Then r = 1 Else c = 1
+                                Exit Do
+                            End If
+                            If dr < 0 Then r = lim + 1 Else c = lim + 1
+                            Continue Do
                         End If
                         r += dr : c += dc
                         If full(r, c) Then Exit Do

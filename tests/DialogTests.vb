@@ -1,0 +1,91 @@
+Imports Microsoft.Office.Interop
+Imports NUnit.Framework
+Imports M = Excel工具.M_Main
+
+''' <summary>The dialog tools, each opened through the program (RunMacro with its name) on a sheet filled here, its
+''' controls set and its apply button pressed.</summary>
+<TestFixture>
+Public Class DialogTests
+    Private Shared Function App() As Excel.Application
+        Return Harness.App
+    End Function
+
+    Private Shared Function Sheet() As Excel.Worksheet
+        Return App.ActiveSheet
+    End Function
+
+    ''' <summary>Runs the tool and returns its open dialog.</summary>
+    Friend Shared Function Open(Of T As Form)(ByVal tool As String) As T
+        M.RunMacro(tool)
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    Private Shared Sub Press(ByVal b As Button, ByVal ParamArray answers() As String)
+        If answers.Length > 0 Then Harness.Answer(answers)
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Column(ByVal address As String) As Object()
+        Return CType(App.Range(address).Value, Object(,)).Cast(Of Object)().ToArray()
+    End Function
+
+    <Test>
+    Public Sub LongCellsAreListedAndExported()
+        Harness.NewBook()
+        App.Range("A1:A3").Value = New Object(,) {{"备注"}, {New String("x"c, 300)}, {"短"}}
+        Dim f = Open(Of Global.Excel工具.检查单元格字数)("检查单元格字数")
+        Assert.That(f.List1.Items.Count, [Is].EqualTo(1))
+        Assert.That(f.List1.Items(0).SubItems(1).Text, [Is].EqualTo("300"))
+        Press(f.Button3)
+        Assert.That(Column("A2:B2"), [Is].EqualTo({2.0, 300.0}), "the export lists row and length")
+    End Sub
+
+    <Test>
+    Public Sub PaySlipsRepeatTheHeaderAboveEveryRow()
+        Harness.NewBook()
+        App.Range("A1:B3").Value = New Object(,) {{"姓名", "工资"}, {"张", 100}, {"李", 200}}
+        Dim f = Open(Of Global.Excel工具.一键生成工资条)("一键生成工资条")
+        f.StartR_Nud.Value = 1
+        f.EndR_Nud.Value = 1
+        Press(f.Button1)
+        Assert.That(Column("A1:A5"), [Is].EqualTo(New Object() {"姓名", "张", Nothing, "姓名", "李"}))
+    End Sub
+
+    <Test>
+    Public Sub RandomNumbersStayInRangeAndUnique()
+        Harness.NewBook()
+        App.Range("A1:A10").Select()
+        Dim f = Open(Of Global.Excel工具.生成随机数)("生成随机数")
+        f.Min_Nud.Value = 1
+        f.Max_Nud.Value = 10
+        f.Decimal_Nud.Value = 0
+        f.Repeat_Chk.Checked = True
+        Press(f.Button1)
+        Dim values = Column("A1:A10").Select(Function(v) CDbl(v)).ToList()
+        Assert.That(values, [Is].EquivalentTo(Enumerable.Range(1, 10).Select(Function(i) CDbl(i))), "ten unique whole numbers from 1 to 10")
+    End Sub
+
+    <Test>
+    Public Sub BlankRowsAreInsertedEveryNRowsOrWhereAValueChanges()
+        Harness.NewBook()
+        App.Range("A1:A4").Value = New Object(,) {{1}, {2}, {3}, {4}}
+        App.Range("A1:A4").Select()
+        Dim f = Open(Of Global.Excel工具.插入间隔空行)("插入间隔空行")
+        f.StartRow_Com.Text = "1"
+        f.EndRow_Com.Text = "4"
+        f.StepRow_Nud.Value = 2
+        f.insertRow_Nud.Value = 1
+        Press(f.Button1)
+        Assert.That(Column("A1:A6"), [Is].EqualTo(New Object() {1.0, 2.0, Nothing, 3.0, 4.0, Nothing}))
+        Harness.NewBook()
+        App.Range("A1:A4").Value = New Object(,) {{"类"}, {"甲"}, {"甲"}, {"乙"}}
+        f = Open(Of Global.Excel工具.插入间隔空行)("插入间隔空行")
+        f.TabControl1.SelectedIndex = 1
+        f.Column_Com.SelectedIndex = 0
+        f.InsertRow1_Nud.Value = 1
+        Press(f.Button1)
+        Assert.That(Column("A1:A6"), [Is].EqualTo(New Object() {"类", Nothing, "甲", "甲", Nothing, "乙"}))
+    End Sub
+End Class
