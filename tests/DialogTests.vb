@@ -88,4 +88,88 @@ Public Class DialogTests
         Press(f.Button1)
         Assert.That(Column("A1:A6"), [Is].EqualTo(New Object() {"类", Nothing, "甲", "甲", Nothing, "乙"}))
     End Sub
+
+    <Test>
+    Public Sub SameCellsOfEveryFileAreCollected()
+        Dim dir As String = IO.Path.Combine(Harness.Temp, "汇总")
+        IO.Directory.CreateDirectory(dir)
+        For Each n In {"一", "二"}
+            Dim b As Excel.Workbook = App.Workbooks.Add()
+            b.Sheets(1).Range("B2").Value = n & "的值"
+            b.SaveAs(IO.Path.Combine(dir, n & ".xlsx"))
+            b.Close()
+        Next
+        Harness.NewBook()
+        Dim f = Open(Of Global.Excel工具.相同格式表格汇总)("相同格式表格汇总")
+        f.mPath_Text.Text = dir
+        f.Dress_Text.Text = "B2"
+        Press(f.Button3, "No")
+        Assert.That(Column("A2:B3"), [Is].EquivalentTo(New Object() {"一.xlsx|Sheet1", "一的值", "二.xlsx|Sheet1", "二的值"}))
+        Assert.That(App.Range("B1").Value, [Is].EqualTo("$B$2"))
+    End Sub
+
+    <Test>
+    Public Sub EveryOtherRowIsShaded()
+        Harness.NewBook()
+        App.Range("A1:B4").Value = 1
+        App.Range("A1:B4").Select()
+        Dim f = Open(Of Global.Excel工具.隔行标色)("隔行标色")
+        f.StepRow_Com.Text = "1"
+        f.NormalColor_Rab.Checked = True
+        f.Color_Btn.BackColor = Drawing.Color.FromArgb(255, 0, 0)
+        Press(f.Button2)
+        Assert.That(Enumerable.Range(1, 4).Select(Function(r) CInt(App.Range("A" & r).Interior.Color)), [Is].EqualTo({255, &HFFFFFF, 255, &HFFFFFF}))
+        App.Undo()
+        Assert.That(CInt(App.Range("A1").Interior.ColorIndex), [Is].EqualTo(-4142), "Undo brings the plain cells back")
+    End Sub
+
+    <Test>
+    Public Sub OddPagesArePrintedOnePageAJob()
+        Harness.NewBook()
+        For r As Integer = 1 To 200
+            App.Range("A" & r).Value = r
+        Next
+        Dim log As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "print.log")
+        If IO.File.Exists(log) Then IO.File.Delete(log)
+        Dim f = Open(Of Global.Excel工具.双面打印)("双面打印")
+        Assert.That(f.EndP_Nud.Value, [Is].EqualTo(Sheet().PageSetup.Pages.Count))
+        f.StartP_Nud.Value = 1
+        f.EndP_Nud.Value = 4
+        f.Count_Nud.Value = 1
+        f.Odd_Rad.Checked = True
+        Press(f.Button1, "Yes")
+        Assert.That(IO.File.ReadAllLines(log), [Is].EqualTo({"Sheet1" & vbTab & "1" & vbTab & "1" & vbTab & "1", "Sheet1" & vbTab & "3" & vbTab & "3" & vbTab & "1"}))
+    End Sub
+
+    <Test>
+    Public Sub FindListsHitsWithTheirRowsAndExports()
+        Harness.NewBook()
+        App.Range("A1:B3").Value = New Object(,) {{"名", "注"}, {"苹果", "红"}, {"青苹果", "绿"}}
+        Dim f = Open(Of Global.Excel工具.快速查找)("快速查找")
+        f.Range_Com.Text = "当前工作表"
+        f.Match_Com.Text = "以关键字结尾"
+        f.Find_Text.Text = "苹果"
+        Application.DoEvents()
+        Assert.That(f.L1.Items.Count, [Is].EqualTo(2))
+        f.Match_Com.Text = "完全匹配"
+        f.Find_Text.Text = ""
+        f.Find_Text.Text = "苹果"
+        Application.DoEvents()
+        Assert.That(f.L1.Items.Count, [Is].EqualTo(1))
+        Press(f.Button1)
+        Assert.That(App.Workbooks.Count, [Is].EqualTo(2), "the export makes a new workbook")
+    End Sub
+
+    <Test>
+    Public Sub PairsOfAReplaceListAreAppliedInOrder()
+        Harness.NewBook()
+        App.Range("A1:A3").Value = New Object(,) {{"a"}, {"b"}, {"ab"}}
+        App.Range("A1:A3").Select()
+        Dim f = Open(Of Global.Excel工具.批量替换)("批量替换")
+        f.ReplaceList_Text.Text = "a|b" & vbCrLf & "b|c"
+        f.ExactMatch_Chk.Checked = True
+        f.Select_Rad.Checked = True
+        Press(f.Button1)
+        Assert.That(Column("A1:A3"), [Is].EqualTo(New Object() {"c", "c", "ab"}), "whole-cell pairs, each seeing the earlier result")
+    End Sub
 End Class

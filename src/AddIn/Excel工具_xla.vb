@@ -3,14 +3,16 @@
 Public NotInheritable Class Excel工具_xla
     Private Shared mUndoSheet As Object
 
-    ''' <summary>Keeps the formulas of each area of the active sheet's Address, for GetXmlRng.</summary>
+    ''' <summary>Keeps a copy (values, formulas and formats) of each area of the active sheet's Address on the add-in
+    ''' workbook's undo sheet, for GetXmlRng.</summary>
     Public Shared Sub SaveToXmlRng(ByVal Address As String)
-        Dim mAreas As New List(Of Object)
+        Dim mKeep As Object = xlApp.Workbooks("Excel工具.xla").Sheets("undo")
+        mKeep.UsedRange.Clear()
         mUndoSheet = xlApp.ActiveSheet
         For Each mArea As Object In mUndoSheet.Range(Address).Areas
-            mAreas.Add(mArea.Formula)
+            mArea.Copy(mKeep.Range(mArea.Address))
         Next
-        xmlRng = mAreas
+        xmlRng = mKeep
         xmlAddress = Address
     End Sub
 
@@ -75,10 +77,9 @@ Public NotInheritable Class Excel工具_xla
     ''' <summary>Puts back what SaveToXmlRng kept.</summary>
     Public Shared Sub GetXmlRng()
         If xmlAddress = "" Then Exit Sub
-        Dim i As Integer
         For Each mArea As Object In mUndoSheet.Range(xmlAddress).Areas
-            mArea.Formula = xmlRng(i)
-            i += 1
+            mArea.Clear()
+            xmlRng.Range(mArea.Address).Copy(mArea)
         Next
         xmlAddress = ""
         If ExcelToolRibbon.ExvelRibbonUI IsNot Nothing Then ExcelToolRibbon.ExvelRibbonUI.Invalidate()

@@ -510,12 +510,20 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ''' <summary>Only the used cells hold anything to clear, so whole rows, columns or sheets stay quick.</summary>
         Public Sub ClearContents()
-            Fill(Nothing, AddressOf WriteCell)
+            Dim used As Range = IntersectWith(Sheet.UsedRange)
+            If used IsNot Nothing Then used.Fill(Nothing, AddressOf WriteCell)
         End Sub
 
         Public Sub Clear()
-            Fill(Nothing, Sub(c, v) c.Clear())
+            Dim used As Range = IntersectWith(Sheet.UsedRange)
+            If used IsNot Nothing Then used.Fill(Nothing, Sub(c, v) c.Clear())
+            For Each a As Rect In Rects
+                For Each m As IXLRange In Sheet.WS.MergedRanges.ToList()
+                    If New Range(Sheet, a.R1, a.C1, a.R2, a.C2).IntersectWith(New Range(Sheet, m.RangeAddress.FirstAddress.RowNumber, m.RangeAddress.FirstAddress.ColumnNumber, m.RangeAddress.LastAddress.RowNumber, m.RangeAddress.LastAddress.ColumnNumber)) IsNot Nothing Then m.Unmerge()
+                Next
+            Next
         End Sub
 #End Region
 
