@@ -27,6 +27,19 @@ Public Class DialogTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>What a user's click does to a control: the events it raises (MouseDown, DoubleClick, ...).</summary>
+    Friend Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal args As EventArgs)
+        c.GetType().GetMethod("On" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(c, {args})
+        Application.DoEvents()
+    End Sub
+
+    Friend Shared Sub DoubleClickItem(ByVal list As ListView, ByVal text As String)
+        Dim item = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = text)
+        list.SelectedItems.Clear()
+        item.Selected = True
+        Raise(list, "DoubleClick", EventArgs.Empty)
+    End Sub
+
     Private Shared Function Column(ByVal address As String) As Object()
         Return CType(App.Range(address).Value, Object(,)).Cast(Of Object)().ToArray()
     End Function
@@ -171,5 +184,63 @@ Public Class DialogTests
         f.Select_Rad.Checked = True
         Press(f.Button1)
         Assert.That(Column("A1:A3"), [Is].EqualTo(New Object() {"c", "c", "ab"}), "whole-cell pairs, each seeing the earlier result")
+    End Sub
+
+    <Test>
+    Public Sub JumpButtonsGoToTheEdgesOrSelectToThem()
+        Harness.NewBook()
+        App.Range("A1:C5").Value = 1
+        App.Range("B2").Select()
+        Dim f = Open(Of Global.Excel工具.快速跳转)("快速跳转")
+        Raise(f.Down_Btn, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Raise(f.Down_Btn, "Click", EventArgs.Empty)
+        Assert.That(App.Selection.Address, [Is].EqualTo("$B$5"))
+        App.Range("B2").Select()
+        Raise(f.UP_Btn, "MouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Raise(f.UP_Btn, "Click", EventArgs.Empty)
+        Assert.That(App.Selection.Address, [Is].EqualTo("$B$1:$B$2"), "a right click selects to the edge")
+    End Sub
+
+    <Test>
+    Public Sub StyleFromTheListDressesTheTable()
+        Harness.NewBook()
+        App.Range("A1:C4").Value = New Object(,) {{"名", "数", "额"}, {"甲", 1, 2}, {"乙", 3, 4}, {"丙", 5, 6}}
+        App.Range("A1:C4").Select()
+        Dim f = Open(Of Global.Excel工具.美化表格)("美化表格")
+        Dim style As String = f.L1.Items(0).Text
+        DoubleClickItem(f.L1, style)
+        Assert.That(CInt(App.Range("B3").Interior.ColorIndex), [Is].Not.EqualTo(-4142), "the body is filled")
+        Assert.That(App.Range("A1").Font.Bold Or CInt(App.Range("A1").Interior.Color) <> CInt(App.Range("A3").Interior.Color), "the title row stands out")
+        Assert.That(M.mGetSetting("美化表格_最近一次样式"), [Is].EqualTo(style))
+        App.Range("A1:C4").Interior.ColorIndex = -4142
+        f = Open(Of Global.Excel工具.美化表格)("美化表格")
+        Press(f.LastUse_Btn)
+        Assert.That(CInt(App.Range("B3").Interior.ColorIndex), [Is].Not.EqualTo(-4142), "the last style again")
+    End Sub
+
+    <Test>
+    Public Sub RowsAreBandedWhereTheColumnChanges()
+        Harness.NewBook()
+        App.Range("A1:A5").Value = New Object(,) {{"类"}, {"甲"}, {"甲"}, {"乙"}, {"丙"}}
+        Dim f = Open(Of Global.Excel工具.间隔标色)("间隔标色")
+        f.Column_Com.SelectedIndex = 0
+        f.ColorBtn1_Btn.BackColor = Drawing.Color.FromArgb(255, 0, 0)
+        f.ColorBtn2_Btn.BackColor = Drawing.Color.FromArgb(0, 0, 255)
+        Press(f.Button1)
+        Assert.That(Enumerable.Range(2, 4).Select(Function(r) CInt(App.Range("A" & r).Interior.Color)), [Is].EqualTo({&HFF0000, &HFF0000, 255, &HFF0000}))
+    End Sub
+
+    <Test>
+    Public Sub SheetsAreSortedByName()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        book.Sheets(1).Name = "丙"
+        book.Sheets.Add(After:=book.Sheets(1)).Name = "甲"
+        book.Sheets.Add(After:=book.Sheets(2)).Name = "乙"
+        Dim f = Open(Of Global.Excel工具.工作表排序)("工作表排序")
+        Press(f.Button2)
+        Dim expected = f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+        Assert.That(expected, [Is].Not.EqualTo({"丙", "甲", "乙"}), "the list is reordered")
+        Press(f.Button5)
+        Assert.That(book.Sheets.Cast(Of Excel.Worksheet)().Select(Function(w) w.Name), [Is].EqualTo(expected))
     End Sub
 End Class
