@@ -178,8 +178,9 @@ Namespace Microsoft.Office.Interop.Excel
                 Delete()
                 Exit Sub
             End If
-            Book.SheetList.Remove(Me)
             Dim anchor As Worksheet = If(After, Before)
+            If anchor Is Me Then Exit Sub
+            Book.SheetList.Remove(Me)
             Book.SheetList.Insert(Book.SheetList.IndexOf(anchor) + If(After IsNot Nothing, 1, 0), Me)
             Book.Reorder()
         End Sub
