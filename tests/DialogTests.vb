@@ -243,4 +243,46 @@ Public Class DialogTests
         Press(f.Button5)
         Assert.That(book.Sheets.Cast(Of Excel.Worksheet)().Select(Function(w) w.Name), [Is].EqualTo(expected))
     End Sub
+
+    <Test>
+    Public Sub FilterConditionsHideTheOtherRows()
+        Harness.NewBook()
+        App.Range("A1:A5").Value = New Object(,) {{"名"}, {"苹果"}, {""}, {"香蕉"}, {"青苹果"}}
+        App.Range("A2").Select()
+        Dim f = Open(Of Global.Excel工具.多功能筛选)("多功能筛选")
+        f.Column_Com.SelectedIndex = 0
+        f.Condition_Com.Text = "包含→"
+        f.Text_Text.Text = "苹果"
+        Press(f.Button1)
+        Assert.That(Enumerable.Range(2, 4).Select(Function(r) CBool(Sheet().Rows(r).Hidden)), [Is].EqualTo({False, True, True, False}))
+        Press(f.Button3)
+        Assert.That(Sheet().AutoFilterMode, [Is].False)
+        f.Condition_Com.Text = "空单元格"
+        Press(f.Button1)
+        Assert.That(Enumerable.Range(2, 4).Select(Function(r) CBool(Sheet().Rows(r).Hidden)), [Is].EqualTo({True, False, True, True}))
+    End Sub
+
+    <Test>
+    Public Sub ACellSplitsIntoRowsThatRepeatTheOtherColumns()
+        Harness.NewBook()
+        App.Range("A1:B3").Value = New Object(,) {{"组", "成员"}, {"一", "张,李"}, {"二", "王"}}
+        Dim f = Open(Of Global.Excel工具.拆分成多行)("拆分成多行")
+        f.Column_Com.SelectedIndex = 1
+        f.SplitText_Com.Text = ","
+        Press(f.Button1)
+        Assert.That(App.ActiveSheet.Range("A1:B4").Value, [Is].EqualTo(New Object(,) {{"组", "成员"}, {"一", "张"}, {"一", "李"}, {"二", "王"}}))
+    End Sub
+
+    <Test>
+    Public Sub ACellSplitsIntoColumnsAtTheTickedSeparators()
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"a-b"}, {"c-d-e"}}
+        App.Range("A1").Select()
+        Dim f = Open(Of Global.Excel工具.单元格分列)("单元格分列")
+        f.CheckedListBox1.SetItemChecked(f.CheckedListBox1.Items.IndexOf("-"), True)
+        f.SplitText.Text = "-"
+        f.Result_Check.Checked = False
+        Press(f.Button1)
+        Assert.That(App.Range("A1:C2").Value, [Is].EqualTo(New Object(,) {{"a", "b", Nothing}, {"c", "d", "e"}}))
+    End Sub
 End Class
