@@ -285,4 +285,62 @@ Public Class DialogTests
         Press(f.Button1)
         Assert.That(App.Range("A1:C2").Value, [Is].EqualTo(New Object(,) {{"a", "b", Nothing}, {"c", "d", "e"}}))
     End Sub
+
+    <Test>
+    Public Sub SelectionIsAddedToThroughTheAddInsTmpCell()
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{10}, {"字"}}
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.统一加减乘除)("统一加减乘除")
+        f.Multiply_Rad.Checked = True
+        f.Num_Nud.Value = 3
+        Press(f.Button1)
+        Assert.That(Column("A1:A2"), [Is].EqualTo(New Object() {30.0, "字"}))
+        Assert.That(App.Workbooks("Excel工具.xla").Sheets("tmp").Range("A1").Value, [Is].EqualTo(3.0))
+        App.Undo()
+        Assert.That(App.Range("A1").Value, [Is].EqualTo(10.0))
+    End Sub
+
+    <Test>
+    Public Sub MissingNumbersOfARunAreListed()
+        Harness.NewBook()
+        App.Range("A1:A4").Value = New Object(,) {{1}, {2}, {4}, {7}}
+        App.Range("A1:A4").Select()
+        Dim f = Open(Of Global.Excel工具.列出缺失的数)("列出缺失的数")
+        Assert.That(f.StartN_Nud.Value, [Is].EqualTo(1))
+        Assert.That(f.EndN_Nud.Value, [Is].EqualTo(7))
+        Press(f.Button1)
+        Assert.That(App.ActiveSheet.Name, [Is].EqualTo("检查结果"))
+        Assert.That(Column("A2:A4"), [Is].EqualTo(New Object() {3.0, 5.0, 6.0}))
+    End Sub
+
+    <Test>
+    Public Sub EveryNthRowIsSelected()
+        Harness.NewBook()
+        App.Range("A1:B6").Value = 1
+        Dim f = Open(Of Global.Excel工具.选取间隔行或列)("选取间隔行或列")
+        f.StartRow_Nud.Value = 1
+        f.EndRow_Nud.Value = 6
+        f.SpeedRow_Nud.Value = 1
+        f.Rng_Chk.Checked = True
+        f.RngDress_Text.Text = "A1:B6"
+        Press(f.RowSelect_Btn)
+        Assert.That(App.Selection.Address, [Is].EqualTo("$A$1:$B$1,$A$3:$B$3,$A$5:$B$5"))
+    End Sub
+
+    <Test>
+    Public Sub KeywordsInsideCellsAreHighlighted()
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"价格上涨"}, {"平稳"}}
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.高亮显示关键字)("高亮显示关键字")
+        f.Words_Com.Text = "上涨"
+        f.Bold_Chk.Checked = True
+        f.Red_Rad.Checked = True
+        Press(f.Button1)
+        Assert.That(Harness.Toasts(), Has.Some.Contains("共找到1条记录"))
+        Assert.That(App.Range("A1").Characters(3, 2).Font.Bold, [Is].True)
+        Assert.That(App.Range("A1").Characters(1, 2).Font.Bold, [Is].False)
+        Assert.That(App.Range("A1").Characters(3, 2).Font.Color, [Is].EqualTo(255))
+    End Sub
 End Class

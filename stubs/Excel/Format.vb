@@ -315,8 +315,12 @@ Namespace Microsoft.Office.Interop.Excel
             End If
         End Sub
 
-        Private ReadOnly Property Current As IXLFont
+        Private ReadOnly Property Current As IXLFontBase
             Get
+                If mChars IsNot Nothing Then
+                    Dim f As IXLFontBase = mChars.FirstFont()
+                    If f IsNot Nothing Then Return f
+                End If
                 Return mRange.FirstStyle.Font
             End Get
         End Property
@@ -443,7 +447,9 @@ Namespace Microsoft.Office.Interop.Excel
             If start >= text.Length Then Exit Sub
             Dim len As Integer = If(mLength < 0, text.Length - start, Math.Min(mLength, text.Length - start))
             If len <= 0 Then Exit Sub
-            f(c.RichText.Substring(start, len))
+            For Each part As IXLRichString In c.RichText.Substring(start, len)
+                f(part)
+            Next
             Application.Stamp += 1
         End Sub
 
@@ -452,6 +458,18 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Font(mRange, Me)
             End Get
         End Property
+
+        ''' <summary>The font of the first of these characters, where the cell holds rich text.</summary>
+        Friend Function FirstFont() As IXLFontBase
+            Dim c As IXLCell = Cell
+            If Not c.HasRichText Then Return Nothing
+            Dim pos As Integer = 0
+            For Each part As IXLRichString In c.RichText
+                If pos + part.Text.Length >= mStart Then Return part
+                pos += part.Text.Length
+            Next
+            Return Nothing
+        End Function
 
         Public Property Text As Object
             Get
