@@ -343,4 +343,60 @@ Public Class DialogTests
         Assert.That(App.Range("A1").Characters(1, 2).Font.Bold, [Is].False)
         Assert.That(App.Range("A1").Characters(3, 2).Font.Color, [Is].EqualTo(255))
     End Sub
+
+    <Test>
+    Public Sub TwoSheetsAreComparedCellByCell()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        book.Sheets(1).Range("A1:B2").Value = New Object(,) {{1, 2}, {3, 4}}
+        Dim other As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        other.Range("A1:B2").Value = New Object(,) {{1, 2}, {3, 5}}
+        book.Sheets(1).Activate()
+        App.Range("A1:B2").Select()
+        Dim f = Open(Of Global.Excel工具.工作表对比)("工作表对比")
+        f.Book1_Com.Text = book.Name
+        f.Book2_Com.Text = book.Name
+        f.Sheet1_Com.Text = "Sheet1"
+        f.Sheet2_Com.Text = other.Name
+        f.Dif_Chk.Checked = True
+        f.Result_Chk.Checked = True
+        Press(f.Button1)
+        Assert.That(CInt(book.Sheets(1).Range("B2").Interior.Color), [Is].EqualTo(255), "the different cell is marked red")
+        Assert.That(App.ActiveSheet.Range("A6").Value, [Is].EqualTo("相同项：3"))
+        Assert.That(App.ActiveSheet.Range("F8:I8").Value, [Is].EqualTo(New Object(,) {{"4", "$B$2", "5", "$B$2"}}))
+    End Sub
+
+    <Test>
+    Public Sub ASelectedShapeIsCopiedInSteps()
+        Harness.NewBook()
+        Dim shp As Object = Sheet().Shapes.AddShape(1, 10, 10, 40, 20)
+        shp.Select()
+        Dim f = Open(Of Global.Excel工具.批量复制图形)("批量复制图形")
+        f.Down_Nud.Value = 30
+        f.Right_Nud.Value = 0
+        f.CopyCount_Nud.Value = 2
+        Press(f.Button1)
+        Assert.That(Sheet().Shapes.Count, [Is].EqualTo(3))
+        Assert.That(Sheet().Shapes(3).Top, [Is].EqualTo(70.0))
+        App.Range("A1").Select()
+        Press(f.Button1)
+        Assert.That(Harness.Toasts(), Has.Some.Contains("请先选定一个图形"))
+    End Sub
+
+    <Test>
+    Public Sub FileNamesOfAFolderAreListed()
+        Dim dir As String = IO.Path.Combine(Harness.Temp, "文件列表")
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "甲.txt"), "123")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "乙.csv"), "1")
+        Harness.NewBook()
+        Dim f = Open(Of Global.Excel工具.获取文件名称列表)("获取文件名称列表")
+        f.Path_Text.Text = dir
+        f.Suffix_Com.Text = "*.txt"
+        f.IsSub_Chk.Checked = False
+        f.Link_Chk.Checked = False
+        Press(f.Button1)
+        Assert.That(App.Range("C4").Value, [Is].EqualTo("甲.txt"))
+        Assert.That(App.Range("E4").Value, [Is].EqualTo(3.0))
+        Assert.That(App.Range("C5").Value, [Is].Null, "only the chosen type")
+    End Sub
 End Class
