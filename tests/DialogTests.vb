@@ -399,4 +399,48 @@ Public Class DialogTests
         Assert.That(App.Range("E4").Value, [Is].EqualTo(3.0))
         Assert.That(App.Range("C5").Value, [Is].Null, "only the chosen type")
     End Sub
+
+    <Test>
+    Public Sub DiagonalHeaderWritesBothTitlesAndDrawsTheLine()
+        Harness.NewBook()
+        App.Range("A1").Select()
+        Dim f = Open(Of Global.Excel工具.插入斜线表头)("插入斜线表头")
+        f.TitleStyle_Com.Text = "双线表头"
+        f.RowTitle_Text.Text = "科目"
+        f.ColumnTitle_Text.Text = "姓名"
+        f.Title3_Text.Text = "序"
+        Press(f.Button1)
+        Assert.That(CStr(App.Range("A1").Value), Does.Contain("科目").And.Contain("姓名"))
+        Assert.That(Sheet().Shapes.Count, [Is].EqualTo(2), "two lines from the top-left corner")
+        Assert.That(Sheet().Shapes(1).Left, [Is].EqualTo(0.0))
+    End Sub
+
+    <Test>
+    Public Sub TextIsAddedAndRemovedByType()
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"ab12"}, {"cd3"}}
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.智能文本处理)("智能文本处理")
+        f.RunType_Com.Text = "添加文本"
+        f.TextType_Com.Text = "#"
+        f.StringPos_Com.SelectedIndex = 1
+        f.Blank_Chk.Checked = True
+        Press(f.Button1)
+        Assert.That(Column("A1:A2"), [Is].EqualTo(New Object() {"ab12#", "cd3#"}))
+        f.RunType_Com.Text = "删除指定类型文本"
+        f.TextType_Com.Text = "数字"
+        Press(f.Button1)
+        Assert.That(Column("A1:A2"), [Is].EqualTo(New Object() {"ab#", "cd#"}))
+    End Sub
+
+    <Test>
+    Public Sub TickedWorkbooksAreHidden()
+        Dim first As Excel.Workbook = Harness.NewBook()
+        Dim second As Excel.Workbook = App.Workbooks.Add()
+        Dim f = Open(Of Global.Excel工具.显示隐藏工作薄)("显示隐藏工作薄")
+        f.L1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = first.Name).Checked = True
+        Press(f.Button1)
+        Assert.That(first.Windows(1).Visible, [Is].False)
+        Assert.That(second.Windows(1).Visible, [Is].True)
+    End Sub
 End Class
