@@ -443,4 +443,18 @@ Public Class DialogTests
         Assert.That(first.Windows(1).Visible, [Is].False)
         Assert.That(second.Windows(1).Visible, [Is].True)
     End Sub
+
+    <Test>
+    Public Sub RowsOfTickedFillColoursStayVisible()
+        Harness.NewBook()
+        App.Range("A1:A4").Value = New Object(,) {{"名"}, {"红"}, {"白"}, {"红"}}
+        App.Range("A2,A4").Interior.Color = 255
+        App.Range("A2").Select()
+        Dim f = Open(Of Global.Excel工具.颜色筛选)("颜色筛选")
+        Dim red = f.L1.Items.Cast(Of ListViewItem)().Where(Function(i) i.SubItems.Count > 2 AndAlso i.SubItems(2).Text = "255").ToList()
+        Assert.That(red.Count, [Is].GreaterThan(0), "the column's colours are listed")
+        red.ForEach(Sub(i) i.Checked = True)
+        Press(f.Button1)
+        Assert.That(Enumerable.Range(2, 3).Select(Function(r) CBool(Sheet().Rows(r).Hidden)), [Is].EqualTo({False, True, False}))
+    End Sub
 End Class
