@@ -457,4 +457,24 @@ Public Class DialogTests
         Press(f.Button1)
         Assert.That(Enumerable.Range(2, 3).Select(Function(r) CBool(Sheet().Rows(r).Hidden)), [Is].EqualTo({False, True, False}))
     End Sub
+
+    <Test>
+    Public Sub SameNamedSheetsOfChosenFilesAreMergedSheetBySheet()
+        Dim path As String = IO.Path.Combine(Harness.Temp, "分公司.xlsx")
+        Dim src As Excel.Workbook = App.Workbooks.Add()
+        src.Sheets(1).Name = "一月"
+        src.Sheets(1).Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"甲", 5}}
+        src.Sheets.Add(After:=src.Sheets(1)).Name = "二月"
+        src.Sheets("二月").Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"乙", 7}}
+        src.Sheets("一月").Activate()
+        src.SaveAs(path)
+        src.Close()
+        Harness.NewBook()
+        Dim f = Open(Of Global.Excel工具.多表格分别合并)("多表格分别合并")
+        f.TextBox1.Text = "一月|二月"
+        Press(f.Button1, "file:" & path)
+        Dim merged As Excel.Workbook = App.ActiveWorkbook
+        Assert.That(merged.Sheets("一月").Range("A1:C2").Value, [Is].EqualTo(New Object(,) {{"分公司.xlsx", "名", "额"}, {"分公司.xlsx", "甲", 5.0}}))
+        Assert.That(merged.Sheets("二月").Range("C2").Value, [Is].EqualTo(7.0))
+    End Sub
 End Class
