@@ -477,4 +477,26 @@ Public Class DialogTests
         Assert.That(merged.Sheets("一月").Range("A1:C2").Value, [Is].EqualTo(New Object(,) {{"分公司.xlsx", "名", "额"}, {"分公司.xlsx", "甲", 5.0}}))
         Assert.That(merged.Sheets("二月").Range("C2").Value, [Is].EqualTo(7.0))
     End Sub
+
+    <Test>
+    Public Sub ATemplateSheetIsFilledOncePerDataRow()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        Dim template As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        template.Name = "模板"
+        template.Range("A2").Value = "姓名："
+        book.Sheets(1).Activate()
+        App.Range("A1:B3").Value = New Object(,) {{"姓名", "部门"}, {"张", "一部"}, {"李", "二部"}}
+        Dim f = Open(Of Global.Excel工具.根据模板批量生成表格)("根据模板批量生成表格")
+        f.BookList_Com.Text = book.Name
+        f.SheetList_Com.Text = "模板"
+        f.L1.Items(0).SubItems(2).Text = "B2"
+        f.L1.Items(1).SubItems(2).Text = "B3"
+        f.Column_Com.SelectedIndex = 0
+        f.StartR_Nud.Value = 2
+        f.EndR_Nud.Value = 3
+        Press(f.Button2)
+        Dim made As Excel.Workbook = App.ActiveWorkbook
+        Assert.That(made.Sheets.Cast(Of Excel.Worksheet)().Select(Function(w) w.Name), [Is].EqualTo({"张", "李"}))
+        Assert.That(made.Sheets("李").Range("A2:B3").Value, [Is].EqualTo(New Object(,) {{"姓名：", "李"}, {Nothing, "二部"}}))
+    End Sub
 End Class
