@@ -499,4 +499,24 @@ Public Class DialogTests
         Assert.That(made.Sheets.Cast(Of Excel.Worksheet)().Select(Function(w) w.Name), [Is].EqualTo({"张", "李"}))
         Assert.That(made.Sheets("李").Range("A2:B3").Value, [Is].EqualTo(New Object(,) {{"姓名：", "李"}, {Nothing, "二部"}}))
     End Sub
+
+    <Test>
+    Public Sub TickedSheetsAreStackedIntoANewWorkbook()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        book.Sheets(1).Name = "一"
+        book.Sheets(1).Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"甲", 1}}
+        Dim second As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        second.Name = "二"
+        second.Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"乙", 2}}
+        Dim f = Open(Of Global.Excel工具.表格合并)("表格合并")
+        f.ShtRaButton.Checked = True
+        For Each item As ListViewItem In f.L1.Items
+            item.Checked = item.Text.Trim() = "一" OrElse item.Text.Trim() = "二"
+        Next
+        f.StartCom.Text = "2"
+        f.EndCom.Text = "2"
+        Press(f.Button1)
+        Dim made As Excel.Worksheet = App.ActiveWorkbook.Sheets(1)
+        Assert.That(made.Range("A1:C3").Value, [Is].EqualTo(New Object(,) {{"原表名称", "名", "额"}, {book.Name & "|一", "甲", 1.0}, {book.Name & "|二", "乙", 2.0}}))
+    End Sub
 End Class

@@ -79,12 +79,15 @@ Namespace Microsoft.Office.Interop.Excel
             Book.App.RaiseSelectionChange(Me, sel)
         End Sub
 
-        Public ReadOnly Property Cells(Optional ByVal RowIndex As Object = Nothing, Optional ByVal ColumnIndex As Object = Nothing) As Object
+        Public Property Cells(Optional ByVal RowIndex As Object = Nothing, Optional ByVal ColumnIndex As Object = Nothing) As Object
             Get
                 Dim all As New Range(Me, 1, 1, MaxRow, MaxCol)
                 If RowIndex Is Nothing Then Return all
                 Return all.Item(RowIndex, ColumnIndex)
             End Get
+            Set(ByVal value As Object)
+                CType(Cells(RowIndex, ColumnIndex), Range).Value = value
+            End Set
         End Property
         Public ReadOnly Property Rows(Optional ByVal RowIndex As Object = Nothing) As Object
             Get
