@@ -90,4 +90,100 @@ Public Class DialogTests2
         Press(f.Button1)
         Assert.That(book.Sheets.Cast(Of Excel.Worksheet)().Select(Function(s) s.Name), [Is].EqualTo({"Sheet1", "一月", "二月"}), "a name already there is skipped")
     End Sub
+
+    <Test>
+    Public Sub TextToolsExtractPhoneNumbersAndConvertChinese()
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"电话:13812345678。"}, {"简体中文"}}
+        App.Range("A1").Select()
+        Dim f = Open(Of Global.Excel工具.多功能文本处理)("多功能文本处理")
+        DialogTests.DoubleClickItem(f.L1, "提取手机号码")
+        Assert.That(App.Range("A1").Value, [Is].EqualTo(13812345678.0), "a number, as Excel makes of numeric text")
+        App.Range("A2").Select()
+        f = Open(Of Global.Excel工具.多功能文本处理)("多功能文本处理")
+        DialogTests.DoubleClickItem(f.L1, "简体转繁体")
+        Assert.That(App.Range("A2").Value, [Is].EqualTo("簡體中文"))
+        f = Open(Of Global.Excel工具.多功能文本处理)("多功能文本处理")
+        DialogTests.DoubleClickItem(f.L1, "繁体转简体")
+        Assert.That(App.Range("A2").Value, [Is].EqualTo("简体中文"))
+    End Sub
+
+    <Test>
+    Public Sub PageBreaksEveryNRows()
+        Harness.NewBook()
+        For r As Integer = 1 To 25
+            App.Range("A" & r).Value = r
+        Next
+        Dim f = Open(Of Global.Excel工具.批量插入分页符)("批量插入分页符")
+        f.Row_Nud.Value = 10
+        f.StartR_Nud.Value = 1
+        Press(f.insert1_Btn)
+        Dim breaks As Object = App.ActiveSheet.HPageBreaks
+        Assert.That(breaks.Count, [Is].EqualTo(2))
+        Assert.That(breaks(1).Location.Row, [Is].EqualTo(11))
+        Assert.That(breaks(2).Location.Row, [Is].EqualTo(21))
+    End Sub
+
+    <Test>
+    Public Sub RegexReplacesInTheSelection()
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"a1b22"}, {"c333"}}
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.正则表达式查找替换)("正则表达式查找替换")
+        f.FindStr_Com.Text = "\d+"
+        f.ReplaceStr_Com.Text = "#"
+        Press(f.Button4)
+        Assert.That(CType(App.Range("A1:A2").Value, Object(,)).Cast(Of Object)(), [Is].EqualTo({"a#b#", "c#"}))
+    End Sub
+
+    <Test>
+    Public Sub CellsMeetingATextConditionAreSelected()
+        Harness.NewBook()
+        App.Range("A1:A4").Value = New Object(,) {{"苹果"}, {"香蕉"}, {"青苹果"}, {"梨"}}
+        App.Range("A1:A4").Select()
+        Dim f = Open(Of Global.Excel工具.按条件选取单元格)("按条件选取单元格")
+        f.Select_Rb.Checked = True
+        f.TextCondition_Com.Text = "包含"
+        f.Text_Text.Text = "苹果"
+        Press(f.TextSelect_Btn)
+        Assert.That(App.Selection.Address, [Is].EqualTo("$A$1,$A$3"))
+    End Sub
+
+    <Test>
+    Public Sub AFormatFromTheListIsApplied()
+        Harness.NewBook()
+        App.Range("A1").Value = 1234.5
+        App.Range("A1").Select()
+        Dim f = Open(Of Global.Excel工具.快速设置单元格格式)("快速设置单元格格式")
+        f.Category_Com.Text = "数字"
+        Dim item = f.List1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(3).Text = "#,##0.00")
+        f.List1.SelectedItems.Clear()
+        item.Selected = True
+        DialogTests.Raise(f.List1, "DoubleClick", EventArgs.Empty)
+        Assert.That(App.Range("A1").Text, [Is].EqualTo("1,234.50"))
+    End Sub
+
+    <Test>
+    Public Sub DuplicatesAreMarked()
+        Harness.NewBook()
+        App.Range("A1:A3").Value = New Object(,) {{"甲"}, {"乙"}, {"甲"}}
+        App.Range("A1:A3").Select()
+        Dim f = Open(Of Global.Excel工具.限制或标记重复单元格)("限制或标记重复单元格")
+        f.MarkColor_Rad.Checked = True
+        Press(f.Button1)
+        Assert.That(App.Range("A1:A3").FormatConditions.Count, [Is].EqualTo(1))
+        Assert.That(App.Range("A1").FormatConditions(1).DupeUnique, [Is].EqualTo(1))
+        Press(f.Button2)
+        Assert.That(App.Range("A1:A3").FormatConditions.Count, [Is].EqualTo(0), "clearing removes the watch")
+    End Sub
+
+    <Test>
+    Public Sub SelectionStatisticsAreListed()
+        Harness.NewBook()
+        App.Range("A1:A3").Value = New Object(,) {{1}, {2}, {"ab中"}}
+        App.Range("A1:A3").Select()
+        Dim f = Open(Of Global.Excel工具.多功能数据统计)("多功能数据统计")
+        Dim texts = f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text))).ToList()
+        Assert.That(texts, Has.Some.Contains("3"), "the sum")
+    End Sub
 End Class

@@ -221,3 +221,24 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
 End Namespace
+
+Namespace Microsoft.Office.Interop.Excel
+    Public Class GroupPageBreaks
+        Private ReadOnly mSheets As List(Of Worksheet)
+        Friend Sub New(ByVal sheets As List(Of Worksheet))
+            mSheets = sheets
+        End Sub
+        Public ReadOnly Property Count As Integer
+            Get
+                Return mSheets(0).Breaks(True).Count
+            End Get
+        End Property
+        Public Function Add(ByVal Before As Object) As PageBreak
+            Dim result As PageBreak = Nothing
+            For Each s As Worksheet In mSheets
+                result = New PageBreaks(s, True).Add(New Range(s, CType(Before, Range).Row, 1, CType(Before, Range).Row, 1))
+            Next
+            Return result
+        End Function
+    End Class
+End Namespace

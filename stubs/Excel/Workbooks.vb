@@ -311,6 +311,13 @@ Namespace Microsoft.Office.Interop.Excel
             Worksheet.CopySheets(List.ToList(), Before, After)
         End Sub
 
+        ''' <summary>The page breaks of the grouped sheets: Add puts the break on each of them.</summary>
+        Public ReadOnly Property HPageBreaks As GroupPageBreaks
+            Get
+                Return New GroupPageBreaks(List.ToList())
+            End Get
+        End Property
+
         Public Sub [Select](Optional ByVal Replace As Object = Nothing)
             Book.Win.Selected = List.ToList()
             List(0).Activate()
