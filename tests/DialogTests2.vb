@@ -186,4 +186,54 @@ Public Class DialogTests2
         Dim texts = f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text))).ToList()
         Assert.That(texts, Has.Some.Contains("3"), "the sum")
     End Sub
+
+    <Test>
+    Public Sub ACheckBoxGoesIntoEverySelectedCell()
+        Harness.NewBook()
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.批量插入复选框)("批量插入复选框")
+        f.Check_Rab.Checked = True
+        f.Text_Text.Text = "同意|反对"
+        f.Select_Chk.Checked = True
+        Press(f.Button1)
+        Dim boxes = CType(App.ActiveSheet.Shapes, IEnumerable).Cast(Of Object)().ToList()
+        Assert.That(boxes.Count, [Is].EqualTo(2))
+        Assert.That(boxes(1).Characters.Text, [Is].EqualTo("反对"))
+        Assert.That(boxes(1).TopLeftCell.Address, [Is].EqualTo("$A$2"))
+        Assert.That(CBool(boxes(0).Value), [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub WorkbooksOfAFolderAreConvertedIntoItsSubfolder()
+        Dim dir As String = IO.Path.Combine(Harness.Temp, "转换")
+        IO.Directory.CreateDirectory(dir)
+        Dim b As Excel.Workbook = App.Workbooks.Add()
+        b.Sheets(1).Range("A1").Value = "旧"
+        b.SaveAs(IO.Path.Combine(dir, "旧表.xls"), 56)
+        b.Close()
+        Harness.NewBook()
+        Dim f = Open(Of Global.Excel工具.批量转换表格格式)("批量转换表格格式")
+        f.FolderPath_Text.Text = dir
+        f.xlsToxlsx_Rab.Checked = True
+        f.Sub_Chk.Checked = False
+        Press(f.Button1, "No")
+        Dim converted As String = IO.Path.Combine(dir, "转换后", "旧表.xlsx")
+        Assert.That(IO.File.Exists(converted), converted)
+        Assert.That(App.Workbooks.Open(converted).Sheets(1).Range("A1").Value, [Is].EqualTo("旧"))
+    End Sub
+
+    <Test>
+    Public Sub PivotSummaryIsComputedOnANewSheet()
+        Harness.NewBook()
+        App.Range("A1:B4").Value = New Object(,) {{"类", "额"}, {"甲", 1}, {"乙", 2}, {"甲", 3}}
+        Dim f = Open(Of Global.Excel工具.数据快速分类汇总)("数据快速分类汇总")
+        f.condition_Com.SelectedIndex = 0
+        Press(f.AddtoL1_Btn)
+        f.Summary_Com.SelectedIndex = 1
+        Press(f.AddtoL2_Btn)
+        Press(f.Start_Btn)
+        Dim sheet As Excel.Worksheet = App.ActiveSheet
+        Assert.That(sheet.Range("A3").Value, [Is].EqualTo("类"))
+        Assert.That(sheet.Range("A4:B6").Value, [Is].EqualTo(New Object(,) {{"乙", 2.0}, {"甲", 4.0}, {"总计", 6.0}}).Or.EqualTo(New Object(,) {{"甲", 4.0}, {"乙", 2.0}, {"总计", 6.0}}))
+    End Sub
 End Class

@@ -71,9 +71,8 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                 Next
             Else
-                Using fs As New IO.FileStream(full, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                    xl = New XLWorkbook(fs)
-                End Using
+                ' ClosedXML reads from its stream again when saving, so the stream stays open with the workbook.
+                xl = New XLWorkbook(New IO.MemoryStream(IO.File.ReadAllBytes(full)))
             End If
             Dim b As New Workbook(App, xl, name, full)
             b.IsAddin = ext = ".xla" OrElse ext = ".xlam"
