@@ -236,4 +236,43 @@ Public Class DialogTests2
         Assert.That(sheet.Range("A3").Value, [Is].EqualTo("类"))
         Assert.That(sheet.Range("A4:B6").Value, [Is].EqualTo(New Object(,) {{"乙", 2.0}, {"甲", 4.0}, {"总计", 6.0}}).Or.EqualTo(New Object(,) {{"甲", 4.0}, {"乙", 2.0}, {"总计", 6.0}}))
     End Sub
+
+    <Test>
+    Public Sub SameCellsOfTickedSheetsAreSummed()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        book.Sheets(1).Name = "一"
+        book.Sheets(1).Range("B2").Value = 5
+        Dim second As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        second.Name = "二"
+        second.Range("B2").Value = 7
+        book.Sheets(1).Activate()
+        App.Range("B2").Select()
+        Dim f = Open(Of Global.Excel工具.计算多表格相同单元格)("计算多表格相同单元格")
+        For i As Integer = 0 To f.L1.Items.Count - 1
+            f.L1.SetItemChecked(i, True)
+        Next
+        f.Sum_Rad.Checked = False
+        f.Sum_Rad.Checked = True
+        f.Range_Text.Text = "B2"
+        Press(f.Button1)
+        Dim result As Excel.Worksheet = App.ActiveSheet
+        Assert.That(result.Name, Does.StartWith("求和"))
+        Assert.That(result.Range("B3").Value, [Is].EqualTo(12.0), "under the inserted title row")
+    End Sub
+
+    <Test>
+    Public Sub RowsOfAGroupAreJoinedIntoOne()
+        Harness.NewBook()
+        App.Range("A1:B4").Value = New Object(,) {{"组", "人"}, {"一", "张"}, {"二", "王"}, {"一", "李"}}
+        App.Range("B1").Select()
+        Dim f = Open(Of Global.Excel工具.相同单元格分类合并)("相同单元格分类合并")
+        f.Group_Chklist.SetItemChecked(0, True)
+        f.MergColumn_Com.SelectedIndex = 1
+        f.JoinText_Com.Text = "、"
+        Press(f.Button1)
+        Dim values As Object(,) = App.ActiveSheet.UsedRange.Value
+        Dim rows = Enumerable.Range(1, values.GetLength(0)).Select(Function(r) String.Join("|", Enumerable.Range(1, values.GetLength(1)).Select(Function(c) CStr(values(r, c))))).ToList()
+        Assert.That(rows, Has.Some.Contains("一").And.Some.Contains("张、李"))
+        Assert.That(rows, Has.Some.Contains("王"))
+    End Sub
 End Class
