@@ -21,7 +21,7 @@ Public Class DialogTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    Private Shared Sub Press(ByVal b As Button, ByVal ParamArray answers() As String)
+    Friend Shared Sub Press(ByVal b As Button, ByVal ParamArray answers() As String)
         If answers.Length > 0 Then Harness.Answer(answers)
         b.PerformClick()
         Application.DoEvents()

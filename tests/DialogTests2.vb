@@ -14,9 +14,7 @@ Public Class DialogTests2
     End Function
 
     Private Shared Sub Press(ByVal b As Button, ByVal ParamArray answers() As String)
-        If answers.Length > 0 Then Harness.Answer(answers)
-        b.PerformClick()
-        Application.DoEvents()
+        DialogTests.Press(b, answers)
     End Sub
 
     <Test>
