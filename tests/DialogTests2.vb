@@ -273,4 +273,19 @@ Public Class DialogTests2
         Assert.That(rows, Has.Some.Contains("一").And.Some.Contains("张、李"))
         Assert.That(rows, Has.Some.Contains("王"))
     End Sub
+
+    <Test>
+    Public Sub EachMergedGroupGetsItsSum()
+        Harness.NewBook()
+        App.Range("A1:C4").Value = New Object(,) {{"组", "额", "合计"}, {"一", 1, Nothing}, {Nothing, 2, Nothing}, {"二", 5, Nothing}}
+        App.Range("A2:A3").Merge()
+        Dim f = Open(Of Global.Excel工具.合并单元格分类统计)("合并单元格分类统计")
+        f.TabControl1.SelectedIndex = 0
+        f.MergColumn_Com.SelectedIndex = 0
+        f.CountColumn_Com.SelectedIndex = 1
+        f.ResultColumn_Com.SelectedIndex = 2
+        Press(f.Button1)
+        Assert.That(App.Range("C2").Value, [Is].EqualTo(3.0))
+        Assert.That(App.Range("C4").Value, [Is].EqualTo(5.0))
+    End Sub
 End Class
