@@ -288,4 +288,22 @@ Public Class DialogTests2
         Assert.That(App.Range("C2").Value, [Is].EqualTo(3.0))
         Assert.That(App.Range("C4").Value, [Is].EqualTo(5.0))
     End Sub
+
+    <Test>
+    Public Sub TwoColumnsAreComparedIntoSameAndMissingLists()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        App.Range("A1:B4").Value = New Object(,) {{"甲", "乙"}, {"a", "b"}, {"b", "c"}, {"x", Nothing}}
+        Dim f = Open(Of Global.Excel工具.列与列之间数据对比)("列与列之间数据对比")
+        f.Book1_Com.Text = book.Name
+        f.Book2_Com.Text = book.Name
+        f.Sheet1_Com.Text = "Sheet1"
+        f.Sheet2_Com.Text = "Sheet1"
+        f.Column1_com.SelectedIndex = 0
+        f.Column2_Com.SelectedIndex = 1
+        Press(f.Button1)
+        Dim column As Func(Of String, List(Of String)) = Function(c) CType(App.ActiveSheet.Range(c & "4:" & c & "10").Value, Object(,)).Cast(Of Object)().Where(Function(v) v IsNot Nothing).Select(Function(v) CStr(v)).ToList()
+        Assert.That(column("A"), [Is].EquivalentTo({"b"}), "in both")
+        Assert.That(column("B"), [Is].EquivalentTo({"乙", "c"}), "only in the second")
+        Assert.That(column("C"), [Is].EquivalentTo({"甲", "a", "x"}), "only in the first")
+    End Sub
 End Class

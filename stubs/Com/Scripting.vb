@@ -10,6 +10,12 @@ Namespace Scripting
     Public Class Dictionary
         Implements IEnumerable
         Private ReadOnly mKeys As New List(Of Object)
+        ' An empty key is a key like any other; the map holds it as this object.
+        Private Shared ReadOnly NullKey As New Object
+
+        Private Shared Function K(ByVal key As Object) As Object
+            Return If(key, NullKey)
+        End Function
         Private mMap As New Dictionary(Of Object, Object)(New KeyComparer(0))
         Private mMode As Integer
 
@@ -20,7 +26,7 @@ Namespace Scripting
                 mText = mode = 1
             End Sub
             Private Function Norm(ByVal k As Object) As Object
-                If k Is Nothing Then Return ""
+                If k Is Nothing Then Return NullKey
                 If mText AndAlso TypeOf k Is String Then Return CStr(k).ToUpperInvariant()
                 If IsNumeric(k) AndAlso Not TypeOf k Is String Then Return CDbl(k)
                 Return k
@@ -47,23 +53,23 @@ Namespace Scripting
 
         Default Public Property Item(ByVal Key As Object) As Object
             Get
-                If Not mMap.ContainsKey(Key) Then Add(Key, Nothing)
-                Return mMap(Key)
+                If Not mMap.ContainsKey(K(Key)) Then Add(Key, Nothing)
+                Return mMap(K(Key))
             End Get
             Set(ByVal value As Object)
-                If Not mMap.ContainsKey(Key) Then mKeys.Add(Key)
-                mMap(Key) = value
+                If Not mMap.ContainsKey(K(Key)) Then mKeys.Add(Key)
+                mMap(K(Key)) = value
             End Set
         End Property
 
         Public Sub Add(ByVal Key As Object, ByVal Item As Object)
-            If mMap.ContainsKey(Key) Then Throw New ArgumentException("该关键字已经与该集合的一个元素相关联。")
+            If mMap.ContainsKey(K(Key)) Then Throw New ArgumentException("该关键字已经与该集合的一个元素相关联。")
             mKeys.Add(Key)
-            mMap(Key) = Item
+            mMap(K(Key)) = Item
         End Sub
 
         Public Function Exists(ByVal Key As Object) As Boolean
-            Return mMap.ContainsKey(Key)
+            Return mMap.ContainsKey(K(Key))
         End Function
 
         Public ReadOnly Property Count As Integer
@@ -77,14 +83,14 @@ Namespace Scripting
         End Function
 
         Public Function Items() As Object()
-            Return mKeys.Select(Function(k) mMap(k)).ToArray()
+            Return mKeys.Select(Function(x) mMap(K(x))).ToArray()
         End Function
 
         Public Sub Remove(ByVal Key As Object)
-            If Not mMap.ContainsKey(Key) Then Throw New ArgumentException("无效的过程调用或参数")
+            If Not mMap.ContainsKey(K(Key)) Then Throw New ArgumentException("无效的过程调用或参数")
             Dim cmp As IEqualityComparer(Of Object) = mMap.Comparer
-            mKeys.RemoveAt(mKeys.FindIndex(Function(k) cmp.Equals(k, Key)))
-            mMap.Remove(Key)
+            mKeys.RemoveAt(mKeys.FindIndex(Function(x) cmp.Equals(K(x), K(Key))))
+            mMap.Remove(K(Key))
         End Sub
 
         Public Sub RemoveAll()
