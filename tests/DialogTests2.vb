@@ -306,4 +306,15 @@ Public Class DialogTests2
         Assert.That(column("B"), [Is].EquivalentTo({"乙", "c"}), "only in the second")
         Assert.That(column("C"), [Is].EquivalentTo({"甲", "a", "x"}), "only in the first")
     End Sub
+
+    <Test>
+    Public Sub ColumnsAreRecombinedInTheListedOrder()
+        Harness.NewBook()
+        App.Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"甲", 1}}
+        Dim f = Open(Of Global.Excel工具.表格按列重新组合成新表)("表格按列重新组合成新表")
+        DialogTests.DoubleClickItem(f.L1, f.L1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.StartsWith("【B】")).Text)
+        DialogTests.DoubleClickItem(f.L1, f.L1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.StartsWith("【A】")).Text)
+        Press(f.Button7)
+        Assert.That(App.ActiveSheet.Range("A1:B2").Value, [Is].EqualTo(New Object(,) {{"额", "名"}, {1.0, "甲"}}))
+    End Sub
 End Class
