@@ -317,4 +317,21 @@ Public Class DialogTests2
         Press(f.Button7)
         Assert.That(App.ActiveSheet.Range("A1:B2").Value, [Is].EqualTo(New Object(,) {{"额", "名"}, {1.0, "甲"}}))
     End Sub
+
+    <Test>
+    Public Sub RowsOfAnotherSheetAreAppendedUnderMatchingHeaders()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        App.Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"甲", 1}}
+        Dim other As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        other.Name = "来源"
+        other.Range("A1:B2").Value = New Object(,) {{"额", "名"}, {9, "乙"}}
+        book.Sheets(1).Activate()
+        Dim f = Open(Of Global.Excel工具.导入其他表格内容到当前表)("导入其他表格内容到当前表")
+        f.Book_Com.Text = book.Name
+        f.Sheet_Com.Text = "来源"
+        f.InputTitleRow_Nud.Value = 1
+        f.ActiveSheetTitle_Nud.Value = 1
+        Press(f.Button1)
+        Assert.That(App.Range("A3:B3").Value, [Is].EqualTo(New Object(,) {{"乙", 9.0}}))
+    End Sub
 End Class
