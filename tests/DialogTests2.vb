@@ -334,4 +334,19 @@ Public Class DialogTests2
         Press(f.Button1)
         Assert.That(App.Range("A3:B3").Value, [Is].EqualTo(New Object(,) {{"乙", 9.0}}))
     End Sub
+
+    <Test>
+    Public Sub AValueOfTheColumnIsPickedIntoTheActiveCell()
+        Harness.NewBook()
+        App.Range("A1:A3").Value = New Object(,) {{"苹果"}, {"香蕉"}, {"苹果"}}
+        App.Range("A4").Select()
+        Dim f = Open(Of Global.Excel工具.快速录入已有内容)("快速录入已有内容")
+        f.Next_Chk.Checked = True
+        f.Search_Text.Text = "香"
+        Assert.That(f.L1.Items.Cast(Of Object)().Select(Function(i) CStr(i)), [Is].EqualTo({"香蕉"}), "the list is filtered by the search")
+        f.L1.SelectedIndex = 0
+        DialogTests.Raise(f.L1, "DoubleClick", EventArgs.Empty)
+        Assert.That(App.Range("A4").Value, [Is].EqualTo("香蕉"))
+        Assert.That(App.ActiveCell.Address, [Is].EqualTo("$A$5"), "and moves down")
+    End Sub
 End Class
