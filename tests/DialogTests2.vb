@@ -349,4 +349,20 @@ Public Class DialogTests2
         Assert.That(App.Range("A4").Value, [Is].EqualTo("香蕉"))
         Assert.That(App.ActiveCell.Address, [Is].EqualTo("$A$5"), "and moves down")
     End Sub
+
+    <Test>
+    Public Sub CellsAreComparedWithTheFileNamesOfAFolder()
+        Dim dir As String = IO.Path.Combine(Harness.Temp, "名单")
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "张.jpg"), "")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "赵.jpg"), "")
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"张"}, {"李"}}
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.对比单元格内容和文件名称)("对比单元格内容和文件名称")
+        f.FolderPath_Text.Text = dir.Replace("/", "\")
+        f.Suffix_Com.Text = ".jpg"
+        Press(f.Button1)
+        Assert.That(App.ActiveSheet.Range("A2:C2").Value, [Is].EqualTo(New Object(,) {{"张", "赵.jpg", "李"}}))
+    End Sub
 End Class
