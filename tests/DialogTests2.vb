@@ -365,4 +365,32 @@ Public Class DialogTests2
         Press(f.Button1)
         Assert.That(App.ActiveSheet.Range("A2:C2").Value, [Is].EqualTo(New Object(,) {{"张", "赵.jpg", "李"}}))
     End Sub
+
+    <Test>
+    Public Sub PictureTagsOfTheNamesGoOnTheClipboard()
+        Dim dir As String = IO.Path.Combine(Harness.Temp, "照片")
+        IO.Directory.CreateDirectory(dir)
+        Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"张"}, {"李"}}
+        App.Range("A1:A2").Select()
+        Dim f = Open(Of Global.Excel工具.根据单元格内容批量插入图片)("根据单元格内容批量插入图片")
+        f.picPath_Text.Text = dir
+        f.PicType_Com.Text = "jpg"
+        Press(f.Button1)
+        Assert.That(Clipboard.GetText(), [Is].EqualTo("<table><img src=""" & dir & "\张.jpg"">" & vbLf & "<table><img src=""" & dir & "\李.jpg"">"))
+    End Sub
+
+    <Test>
+    Public Sub ARevisionCloudIsDrawnAroundTheSelection()
+        Harness.NewBook()
+        App.Range("B2:C3").Select()
+        Dim f = Open(Of Global.Excel工具.快速插入云线图)("快速插入云线图")
+        f.isEdition_Chk.Checked = True
+        f.Edition_Text.Text = "2"
+        Press(f.Button1)
+        Dim shapes = CType(App.ActiveSheet.Shapes, IEnumerable).Cast(Of Object)().ToList()
+        Assert.That(shapes.Count, [Is].EqualTo(1), "the cloud and its mark, grouped")
+        Assert.That(shapes(0).Type, [Is].EqualTo(6))
+        Assert.That(shapes(0).Left, [Is].LessThanOrEqualTo(App.Range("B2").Left))
+    End Sub
 End Class

@@ -330,6 +330,12 @@ Namespace Microsoft.Office.Interop.Excel
                 Return mShapes(0).Name
             End Get
         End Property
+        ''' <summary>A selection of several shapes gives its ShapeRange as Excel's DrawingObjects do.</summary>
+        Public ReadOnly Property ShapeRange As ShapeRange
+            Get
+                Return Me
+            End Get
+        End Property
         Public ReadOnly Property Fill As FillFormat
             Get
                 Return mShapes(0).Fill
