@@ -393,4 +393,22 @@ Public Class DialogTests2
         Assert.That(shapes(0).Type, [Is].EqualTo(6))
         Assert.That(shapes(0).Left, [Is].LessThanOrEqualTo(App.Range("B2").Left))
     End Sub
+
+    <Test>
+    Public Sub PageSetupIsCopiedToTickedSheets()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        Dim other As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        other.Name = "目标"
+        book.Sheets(1).Activate()
+        App.ActiveSheet.PageSetup.PrintTitleRows = "$1:$2"
+        App.ActiveSheet.PageSetup.Orientation = 2
+        Dim f = Open(Of Global.Excel工具.应用页面设置到其他表)("应用页面设置到其他表")
+        f.BookList_Com.Text = book.Name
+        f.Sht_ListView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "目标").Checked = True
+        f.PrintTitleRows_Chk.Checked = True
+        f.Orientation_Chk.Checked = True
+        Press(f.Button1)
+        Assert.That(other.PageSetup.PrintTitleRows, [Is].EqualTo("$1:$2"))
+        Assert.That(other.PageSetup.Orientation, [Is].EqualTo(2))
+    End Sub
 End Class
