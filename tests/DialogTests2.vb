@@ -411,4 +411,17 @@ Public Class DialogTests2
         Assert.That(other.PageSetup.PrintTitleRows, [Is].EqualTo("$1:$2"))
         Assert.That(other.PageSetup.Orientation, [Is].EqualTo(2))
     End Sub
+
+    <Test>
+    Public Sub LevelsFromTheTemplateAreEnteredRightwards()
+        Harness.NewBook()
+        App.Range("B2").Select()
+        Dim f = Open(Of Global.Excel工具.快速录入多级内容)("快速录入多级内容")
+        Assert.That(f.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text), [Is].EqualTo({"地区", "产品"}), "one tab per template sheet")
+        f.Text1_Com.Text = "浙江"
+        Application.DoEvents()
+        Assert.That(f.Text2_Com.Text, [Is].EqualTo("杭州"), "the next level follows")
+        Press(f.Button2)
+        Assert.That(App.Range("B2:D2").Value, [Is].EqualTo(New Object(,) {{"浙江", "杭州", "西湖"}}))
+    End Sub
 End Class

@@ -330,7 +330,23 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Window
         Friend ReadOnly Book As Workbook
         Friend Selected As List(Of Worksheet)
-        Public Property Visible As Boolean = True
+        Private mVisible As Boolean = True
+
+        ''' <summary>Hiding the active workbook's window activates the last other workbook whose window shows.</summary>
+        Public Property Visible As Boolean
+            Get
+                Return mVisible
+            End Get
+            Set(ByVal value As Boolean)
+                mVisible = value
+                Dim books As Workbooks = Book.App.Workbooks
+                If Not value AndAlso books.Active Is Book Then
+                    Dim other As Workbook = books.List.LastOrDefault(Function(b) b IsNot Book AndAlso Not b.IsAddin AndAlso b.Win.Visible)
+                    If other IsNot Nothing Then books.Active = other
+                End If
+                Application.Stamp += 1
+            End Set
+        End Property
         Public Property View As Object = XlWindowView.xlNormalView
         Public Property ScrollRow As Integer = 1
         Public Property ScrollColumn As Integer = 1
