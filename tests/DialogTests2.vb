@@ -424,4 +424,27 @@ Public Class DialogTests2
         Press(f.Button2)
         Assert.That(App.Range("B2:D2").Value, [Is].EqualTo(New Object(,) {{"浙江", "杭州", "西湖"}}))
     End Sub
+
+    <Test>
+    Public Sub FilesNamedInAColumnAreCopiedBesideTheWorkbook()
+        Dim source As String = IO.Path.Combine(Harness.Temp, "资料")
+        Dim home As String = IO.Path.Combine(Harness.Temp, "提取")
+        IO.Directory.CreateDirectory(source)
+        IO.Directory.CreateDirectory(home)
+        IO.File.WriteAllText(IO.Path.Combine(source, "合同.txt"), "x")
+        IO.File.WriteAllText(IO.Path.Combine(source, "发票.txt"), "y")
+        Dim book As Excel.Workbook = Harness.NewBook()
+        App.Range("A1:A2").Value = New Object(,) {{"文件"}, {"合同"}}
+        book.SaveAs(IO.Path.Combine(home, "清单.xlsx"))
+        Dim f = Open(Of Global.Excel工具.根据内容提取文件)("根据内容提取文件")
+        f.Path_Text.Text = source
+        f.Type_Com.Text = "*.txt"
+        f.Column_Com.SelectedIndex = 0
+        f.Copy_Rad.Checked = True
+        f.KeepFolder_Chk.Checked = False
+        Press(f.Button1, "No")
+        Assert.That(IO.File.Exists(IO.Path.Combine(home, "提取的文件", "合同.txt")))
+        Assert.That(IO.File.Exists(IO.Path.Combine(home, "提取的文件", "发票.txt")), [Is].False)
+        Assert.That(IO.File.Exists(IO.Path.Combine(source, "合同.txt")), "copied, not moved")
+    End Sub
 End Class
