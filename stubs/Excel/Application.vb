@@ -138,12 +138,8 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public Function Range(ByVal Cell1 As Object, Optional ByVal Cell2 As Object = Nothing) As Object
-            If TypeOf Cell1 Is Range Then Return CType(ActiveSheetOf(Cell1), Worksheet).Range(Cell1, Cell2)
+            If TypeOf Cell1 Is Range Then Return CType(Cell1, Range).Sheet.Range(Cell1, Cell2)
             Return ActiveSheet.Range(Cell1, Cell2)
-        End Function
-
-        Private Shared Function ActiveSheetOf(ByVal r As Range) As Worksheet
-            Return r.Sheet
         End Function
 
         Public Function Intersect(ByVal Arg1 As Object, ByVal Arg2 As Object, ByVal ParamArray Args() As Object) As Object

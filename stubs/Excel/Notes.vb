@@ -241,7 +241,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Default Public ReadOnly Property Item(ByVal Index As Object) As FormatCondition
             Get
-                Return New FormatCondition(Me, Formats()(CInt(Index) - 1))
+                Return New FormatCondition(Formats()(CInt(Index) - 1))
             End Get
         End Property
 
@@ -254,14 +254,14 @@ Namespace Microsoft.Office.Interop.Excel
             Dim cf As IXLConditionalFormat = NewFormat()
             cf.WhenIsTrue(CStr(Formula1).TrimStart("="c))
             Application.Stamp += 1
-            Return New FormatCondition(Me, cf)
+            Return New FormatCondition(cf)
         End Function
 
         Public Function AddUniqueValues() As FormatCondition
             Dim cf As IXLConditionalFormat = NewFormat()
             cf.WhenIsUnique()
             Application.Stamp += 1
-            Return New FormatCondition(Me, cf)
+            Return New FormatCondition(cf)
         End Function
 
         Public Sub Delete()
@@ -273,11 +273,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class FormatCondition
-        Private ReadOnly mOwner As FormatConditions
         Friend ReadOnly XL As IXLConditionalFormat
 
-        Friend Sub New(ByVal owner As FormatConditions, ByVal cf As IXLConditionalFormat)
-            mOwner = owner
+        Friend Sub New(ByVal cf As IXLConditionalFormat)
             XL = cf
         End Sub
 
@@ -293,7 +291,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(XL.ConditionalFormatType = XLConditionalFormatType.IsDuplicate, 1, 0)
             End Get
             Set(ByVal value As Object)
-                Dim style As IXLStyle = XL.Style
                 If CInt(value) = 1 Then XL.WhenIsDuplicate() Else XL.WhenIsUnique()
             End Set
         End Property
@@ -309,10 +306,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Sub SetFirstPriority()
             Application.Stamp += 1
-        End Sub
-
-        Public Sub Delete()
-            mOwner.Formats()
         End Sub
     End Class
 
