@@ -167,7 +167,7 @@ myError:
         Return_Com.Text = Temp_Arr_1(0)
     End Sub
 
-    Private Sub Book_Com_TextChanged(sender As Object, e As System.EventArgs) Handles Book_Com.TextChanged
+    Private Sub Book_Com_TextChanged(sender As Object, e As System.EventArgs) Handles Book_Com.TextChanged, Book_Com.SelectedValueChanged
         加载表名(1)
     End Sub
 

@@ -447,4 +447,21 @@ Public Class DialogTests2
         Assert.That(IO.File.Exists(IO.Path.Combine(home, "提取的文件", "发票.txt")), [Is].False)
         Assert.That(IO.File.Exists(IO.Path.Combine(source, "合同.txt")), "copied, not moved")
     End Sub
+
+    <Test>
+    Public Sub VlookupFillsFromTheChosenSheet()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        App.Range("A1:B3").Value = New Object(,) {{"编号", "价格"}, {"a", Nothing}, {"c", Nothing}}
+        Dim other As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        other.Range("A1:B3").Value = New Object(,) {{"编号", "价格"}, {"a", 10}, {"b", 20}}
+        book.Sheets(1).Activate()
+        App.Range("A1").Select()
+        Dim f = Open(Of Global.Excel工具.数据查询之高级Vlookup)("数据查询之高级Vlookup")
+        f.Sheet_Com.Text = other.Name
+        Application.DoEvents()
+        f.Return_Com.SelectedIndex = 1
+        f.Mark_Chk.Checked = True
+        Press(f.Button1)
+        Assert.That(App.Range("B1:B3").Value, [Is].EqualTo(New Object(,) {{"价格"}, {10.0}, {"【未匹配到数据】"}}))
+    End Sub
 End Class
