@@ -464,4 +464,17 @@ Public Class DialogTests2
         Press(f.Button1)
         Assert.That(App.Range("B1:B3").Value, [Is].EqualTo(New Object(,) {{"价格"}, {10.0}, {"【未匹配到数据】"}}))
     End Sub
+
+    <Test>
+    Public Sub CellsMatchingAKeywordGetItsLabel()
+        Harness.NewBook()
+        App.Range("A1:A3").Value = New Object(,) {{"苹果汁"}, {"香蕉"}, {"青苹果"}}
+        App.Range("A1").Select()
+        Dim f = Open(Of Global.Excel工具.快速给单元格内容分类)("快速给单元格内容分类")
+        f.Word_Text.Text = "苹果"
+        f.Mark_Text.Text = "苹果类"
+        Press(f.Button7)
+        Press(f.Button2)
+        Assert.That(App.Range("B1:B3").Value, [Is].EqualTo(New Object(,) {{"苹果类"}, {Nothing}, {"苹果类"}}))
+    End Sub
 End Class
