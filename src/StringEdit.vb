@@ -122,8 +122,8 @@ Public Class Regex
     Public mGlobal As Boolean = True
     Public MultiLine As Boolean = True
     ''' <summary>
-    ''' The options are copied into Reg only here. Changing IgnoreCase, mGlobal or MultiLine after
-    ''' construction does not affect later calls.
+    ''' The options are copied into Reg here. IgnoreCase is copied again by RegexMatch and RegexReplace,
+    ''' so a change to it applies to their later calls; mGlobal and MultiLine stay as constructed.
     ''' </summary>
     Public Sub New()
         Reg = CreateObject("VBSCRIPT.REGEXP")
@@ -145,6 +145,7 @@ Public Class Regex
         With Reg
             ' Reg is shared by all methods, so every call must set its own pattern.
             .Pattern = mPattern
+            .IgnoreCase = IgnoreCase
             Mtb = .Execute(mText)
         End With
         RegexMatch = ""
@@ -230,6 +231,7 @@ ERRL:
         ''如果要删除匹配的文本，指定 RepaceText 为 ""
         With Reg
             .Pattern = mPattern
+            .IgnoreCase = IgnoreCase
             ' With Global set, every match is replaced, not just the first.
             RegexReplace = .Replace(mText, RepaceText)
         End With

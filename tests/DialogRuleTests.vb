@@ -1,8 +1,9 @@
 Imports Microsoft.Office.Interop
 Imports NUnit.Framework
 
-''' <summary>The rules the first dialogs rest on: the conditions of 多功能筛选, the decimals of 生成随机数 and the
-''' separators of 拆分成多行.</summary>
+''' <summary>The rules the dialogs rest on: the conditions of 多功能筛选 and 按条件选取单元格, the decimals of 生成随机数,
+''' the separators of 拆分成多行, the regex modes, the text extractions, the grouping of 相同单元格分类合并 and the keys
+''' of 数据查询之高级Vlookup.</summary>
 <TestFixture>
 Public Class DialogRuleTests
     Private Shared ReadOnly Cells As Object(,) = {{"名"}, {"苹果"}, {""}, {"apple"}, {"123"}, {"青苹果2"}}
@@ -62,5 +63,128 @@ Public Class DialogRuleTests
         Dim made As Excel.Worksheet = Harness.App.ActiveSheet
         Assert.That(made.UsedRange.Rows.Count, [Is].EqualTo(rows + 1))
         Assert.That(made.Range("A2").Value, [Is].EqualTo("张"))
+    End Sub
+
+    Private Shared Function Joined(ByVal address As String) As String
+        Return String.Join(" ", CType(Harness.App.Range(address).Value, Object(,)).Cast(Of Object)().Select(Function(v) CStr(v)))
+    End Function
+
+    <TestCase("等于", "苹果", "$A$1")>
+    <TestCase("不包含", "苹果", "$A$2,$A$4")>
+    <TestCase("开头是", "青", "$A$3")>
+    <TestCase("结尾不是", "果", "$A$2,$A$4")>
+    Public Sub TextConditionsSelectCells(ByVal condition As String, ByVal text As String, ByVal selected As String)
+        Harness.NewBook()
+        Harness.App.Range("A1:A5").Value = New Object(,) {{"苹果"}, {"香蕉"}, {"青苹果"}, {"梨"}, {Nothing}}
+        Dim f = DialogTests.Open(Of Global.Excel工具.按条件选取单元格)("按条件选取单元格")
+        f.TextCondition_Com.Text = condition
+        f.Text_Text.Text = text
+        f.TextSelect_Btn.PerformClick()
+        Assert.That(Harness.App.Selection.Address, [Is].EqualTo(selected))
+    End Sub
+
+    <TestCase("大于等于", "3", "3 3")>
+    <TestCase("在...之间", "2-3", "2 3 3")>
+    <TestCase("不在...之间", "2-3", "1")>
+    <TestCase("最多值", "", "3 3")>
+    Public Sub NumberConditionsSelectCells(ByVal condition As String, ByVal number As String, ByVal selected As String)
+        Harness.NewBook()
+        Harness.App.Range("A1:A4").Value = New Object(,) {{1}, {2}, {3}, {3}}
+        Dim f = DialogTests.Open(Of Global.Excel工具.按条件选取单元格)("按条件选取单元格")
+        f.NumCondition_Com.Text = condition
+        f.Num_Text.Text = number
+        f.InteriorColor_Com.Text = "红色"
+        f.NumSelect_Btn.PerformClick()
+        Dim cells As IEnumerable(Of Object) = CType(Harness.App.Selection, IEnumerable).Cast(Of Object)()
+        Assert.That(String.Join(" ", cells.Select(Function(c) CStr(c.Value))), [Is].EqualTo(selected))
+        Assert.That(cells.All(Function(c) CInt(c.Interior.Color) = 255))
+    End Sub
+
+    <TestCase("TextSelect_Btn", "包含", "", "文本内容不能为空")>
+    <TestCase("NumSelect_Btn", "在...之间", "3", "数值内容应为 数字-数字 格式")>
+    <TestCase("NumSelect_Btn", "在...之间", "3-1", "不能小于")>
+    Public Sub ConditionMistakesAreAnswered(ByVal button As String, ByVal condition As String, ByVal text As String, ByVal message As String)
+        Harness.NewBook()
+        Harness.App.Range("A1:A2").Value = New Object(,) {{1}, {2}}
+        Dim f = DialogTests.Open(Of Global.Excel工具.按条件选取单元格)("按条件选取单元格")
+        f.TextCondition_Com.Text = condition
+        f.NumCondition_Com.Text = condition
+        f.Text_Text.Text = text
+        f.Num_Text.Text = text
+        CType(f.Controls.Find(button, True)(0), Button).PerformClick()
+        Assert.That(Harness.Toasts(), Has.Some.Contains(message))
+        Assert.That(Harness.App.Selection.Address, [Is].EqualTo("$A$1"))
+    End Sub
+
+    <TestCase("Button2", "\d+", False, "Yes", "1234  9", "$A$1:$A$3")>
+    <TestCase("Button3", "x", False, "Yes", "a12b34 cd X9", "$A$3")>
+    <TestCase("Button3", "x", True, "Yes", "a12b34 cd X9", "$A$1:$A$3")>
+    <TestCase("Button4", "[a-z]", True, "No", "1234  X9", "$A$1:$A$3")>
+    Public Sub RegexModes(ByVal button As String, ByVal pattern As String, ByVal caseSensitive As Boolean, ByVal answer As String, ByVal cells As String, ByVal selected As String)
+        Harness.NewBook()
+        Harness.App.Range("A1:A3").Value = New Object(,) {{"a12b34"}, {"cd"}, {"X9"}}
+        Harness.App.Range("A1:A3").Select()
+        Dim f = DialogTests.Open(Of Global.Excel工具.正则表达式查找替换)("正则表达式查找替换")
+        f.FindStr_Com.Text = pattern
+        f.ReplaceStr_Com.Text = ""
+        f.IgnoreCase_Chk.Checked = caseSensitive
+        DialogTests.Press(CType(f.Controls.Find(button, True)(0), Button), answer)
+        Harness.StopAnswering()
+        Assert.That(Joined("A1:A3"), [Is].EqualTo(cells))
+        Assert.That(Harness.App.Selection.Address, [Is].EqualTo(selected))
+    End Sub
+
+    <TestCase("提取手机号码", "甲13800138000乙139 0013 9000,13800138000", "13800138000\139 0013 9000")>
+    <TestCase("提取邮箱号码", "邮箱：12345@qq.com。", "12345@qq.com")>
+    <TestCase("提取邮编", "杭州市 310000", "310000")>
+    <TestCase("提取银行卡号", "卡号：6222 0212 3456 7890", "6222 0212 3456 7890")>
+    <TestCase("提取固定电话号码", "电话：010-12345678", "010-12345678")>
+    <TestCase("提取手机号码", "编号12345", "")>
+    Public Sub TextExtractions(ByVal operation As String, ByVal text As String, ByVal extracted As String)
+        Harness.NewBook()
+        Harness.App.Range("A1").Value = text
+        Harness.App.Range("A1").Select()
+        Dim f = DialogTests.Open(Of Global.Excel工具.多功能文本处理)("多功能文本处理")
+        DialogTests.DoubleClickItem(f.L1, operation)
+        Assert.That("" & Harness.App.Range("A1").Value, [Is].EqualTo(extracted))
+    End Sub
+
+    <TestCase("0", "空格", "组 人;一 张 王 李;二 赵")>
+    <TestCase("0,1", "换行符", "组 班 人;一 甲 张" & vbLf & "李;一 乙 王;二 甲 赵")>
+    Public Sub RowsAreGroupedByTheTickedColumns(ByVal ticked As String, ByVal joiner As String, ByVal rows As String)
+        Harness.NewBook()
+        Harness.App.Range("A1:C5").Value = New Object(,) {{"组", "班", "人"}, {"一", "甲", "张"}, {"一", "乙", "王"}, {"一", "甲", "李"}, {"二", "甲", "赵"}}
+        Harness.App.Range("A1").Select()
+        Dim f = DialogTests.Open(Of Global.Excel工具.相同单元格分类合并)("相同单元格分类合并")
+        For Each i As String In ticked.Split(","c)
+            f.Group_Chklist.SetItemChecked(CInt(i), True)
+        Next
+        f.MergColumn_Com.SelectedIndex = 2
+        f.JoinText_Com.Text = joiner
+        DialogTests.Press(f.Button1)
+        Dim values As Object(,) = Harness.App.ActiveSheet.UsedRange.Value
+        Dim made = Enumerable.Range(1, values.GetLength(0)).Select(Function(r) String.Join(" ", Enumerable.Range(1, values.GetLength(1)).Select(Function(c) CStr(values(r, c)))))
+        Assert.That(String.Join(";", made), [Is].EqualTo(rows))
+    End Sub
+
+    <TestCase(False, True, "90|80 【未匹配到数据】 旧 【未匹配到数据】")>
+    <TestCase(True, False, "90|80 70 旧 ")>
+    Public Sub VlookupKeysJoinTheTickedColumns(ByVal ignoreCase As Boolean, ByVal mark As Boolean, ByVal filled As String)
+        Dim book As Excel.Workbook = Harness.NewBook()
+        Harness.App.Range("A1:C5").Value = New Object(,) {{"名", "班", "分"}, {"张", "一", Nothing}, {"li", "二", Nothing}, {"王", "三", "旧"}, {"赵", "一", Nothing}}
+        Dim other As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        other.Range("A1:C7").Value = New Object(,) {{"名", "班", "分"}, {"张", "一", 90}, {"张", "一", 80}, {"张", "一", 80}, {"LI", "二", 70}, {"王", "三", 60}, {"赵", "二", 50}}
+        book.Sheets(1).Activate()
+        Harness.App.Range("A1").Select()
+        Dim f = DialogTests.Open(Of Global.Excel工具.数据查询之高级Vlookup)("数据查询之高级Vlookup")
+        f.Condition_List.SetItemChecked(1, True)
+        f.Result_Com.SelectedIndex = 2
+        f.Sheet_Com.Text = other.Name
+        f.Search_List.SetItemChecked(1, True)
+        f.Return_Com.SelectedIndex = 2
+        f.IgnoreCase_Chk.Checked = ignoreCase
+        f.Mark_Chk.Checked = mark
+        DialogTests.Press(f.Button1)
+        Assert.That(Joined("C2:C5"), [Is].EqualTo(filled))
     End Sub
 End Class
