@@ -84,6 +84,7 @@ Public Class 数据查询之高级Vlookup
                 End If
             Else
                 MyDictionary_2(X_V) = R_V(i, ReturnCol)
+                MyDictionary_3(X_V & Str_1) = 0
             End If
         Next
 

@@ -173,7 +173,7 @@ Public Class DialogRuleTests
         Dim book As Excel.Workbook = Harness.NewBook()
         Harness.App.Range("A1:C5").Value = New Object(,) {{"名", "班", "分"}, {"张", "一", Nothing}, {"li", "二", Nothing}, {"王", "三", "旧"}, {"赵", "一", Nothing}}
         Dim other As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
-        other.Range("A1:C7").Value = New Object(,) {{"名", "班", "分"}, {"张", "一", 90}, {"张", "一", 80}, {"张", "一", 80}, {"LI", "二", 70}, {"王", "三", 60}, {"赵", "二", 50}}
+        other.Range("A1:C7").Value = New Object(,) {{"名", "班", "分"}, {"张", "一", 90}, {"张", "一", 80}, {"张", "一", 90}, {"LI", "二", 70}, {"王", "三", 60}, {"赵", "二", 50}}
         book.Sheets(1).Activate()
         Harness.App.Range("A1").Select()
         Dim f = DialogTests.Open(Of Global.Excel工具.数据查询之高级Vlookup)("数据查询之高级Vlookup")
