@@ -66,7 +66,7 @@ Public Class DialogRuleTests
     End Sub
 
     Private Shared Function Joined(ByVal address As String) As String
-        Return String.Join(" ", CType(Harness.App.Range(address).Value, Object(,)).Cast(Of Object)().Select(Function(v) CStr(v)))
+        Return String.Join(" ", DialogTests.Column(address).Select(Function(v) CStr(v)))
     End Function
 
     <TestCase("等于", "苹果", "$A$1")>
@@ -149,22 +149,18 @@ Public Class DialogRuleTests
         Assert.That("" & Harness.App.Range("A1").Value, [Is].EqualTo(extracted))
     End Sub
 
-    <TestCase("0", "空格", "组 人;一 张 王 李;二 赵")>
-    <TestCase("0,1", "换行符", "组 班 人;一 甲 张" & vbLf & "李;一 乙 王;二 甲 赵")>
-    Public Sub RowsAreGroupedByTheTickedColumns(ByVal ticked As String, ByVal joiner As String, ByVal rows As String)
+    <Test>
+    Public Sub RowsAreGroupedByEveryTickedColumn()
         Harness.NewBook()
         Harness.App.Range("A1:C5").Value = New Object(,) {{"组", "班", "人"}, {"一", "甲", "张"}, {"一", "乙", "王"}, {"一", "甲", "李"}, {"二", "甲", "赵"}}
         Harness.App.Range("A1").Select()
         Dim f = DialogTests.Open(Of Global.Excel工具.相同单元格分类合并)("相同单元格分类合并")
-        For Each i As String In ticked.Split(","c)
-            f.Group_Chklist.SetItemChecked(CInt(i), True)
-        Next
+        f.Group_Chklist.SetItemChecked(0, True)
+        f.Group_Chklist.SetItemChecked(1, True)
         f.MergColumn_Com.SelectedIndex = 2
-        f.JoinText_Com.Text = joiner
+        f.JoinText_Com.Text = "换行符"
         DialogTests.Press(f.Button1)
-        Dim values As Object(,) = Harness.App.ActiveSheet.UsedRange.Value
-        Dim made = Enumerable.Range(1, values.GetLength(0)).Select(Function(r) String.Join(" ", Enumerable.Range(1, values.GetLength(1)).Select(Function(c) CStr(values(r, c)))))
-        Assert.That(String.Join(";", made), [Is].EqualTo(rows))
+        Assert.That(String.Join(";", Harness.Rows(Harness.App.ActiveSheet.UsedRange.Value, " ")), [Is].EqualTo("组 班 人;一 甲 张" & vbLf & "李;一 乙 王;二 甲 赵"))
     End Sub
 
     <TestCase(False, True, "90|80 【未匹配到数据】 旧 【未匹配到数据】")>

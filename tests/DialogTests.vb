@@ -40,7 +40,7 @@ Public Class DialogTests
         Raise(list, "DoubleClick", EventArgs.Empty)
     End Sub
 
-    Private Shared Function Column(ByVal address As String) As Object()
+    Friend Shared Function Column(ByVal address As String) As Object()
         Return CType(App.Range(address).Value, Object(,)).Cast(Of Object)().ToArray()
     End Function
 

@@ -131,7 +131,7 @@ Public Class DialogTests2
         f.FindStr_Com.Text = "\d+"
         f.ReplaceStr_Com.Text = "#"
         Press(f.Button4)
-        Assert.That(CType(App.Range("A1:A2").Value, Object(,)).Cast(Of Object)(), [Is].EqualTo({"a#b#", "c#"}))
+        Assert.That(DialogTests.Column("A1:A2"), [Is].EqualTo({"a#b#", "c#"}))
     End Sub
 
     <Test>
@@ -268,8 +268,7 @@ Public Class DialogTests2
         f.MergColumn_Com.SelectedIndex = 1
         f.JoinText_Com.Text = "、"
         Press(f.Button1)
-        Dim values As Object(,) = App.ActiveSheet.UsedRange.Value
-        Dim rows = Enumerable.Range(1, values.GetLength(0)).Select(Function(r) String.Join("|", Enumerable.Range(1, values.GetLength(1)).Select(Function(c) CStr(values(r, c))))).ToList()
+        Dim rows = Harness.Rows(App.ActiveSheet.UsedRange.Value, "|")
         Assert.That(rows, Has.Some.Contains("一").And.Some.Contains("张、李"))
         Assert.That(rows, Has.Some.Contains("王"))
     End Sub

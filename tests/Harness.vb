@@ -86,6 +86,11 @@ Public Class Harness
         Return Application.OpenForms.OfType(Of Global.Excel工具.Message)().Select(Function(m) m.MessageText.Text.Trim()).ToList()
     End Function
 
+    ''' <summary>Each row of a block of cell values as one text, its cells joined by the separator.</summary>
+    Public Shared Function Rows(ByVal values As Object(,), ByVal separator As String) As List(Of String)
+        Return Enumerable.Range(1, values.GetLength(0)).Select(Function(r) String.Join(separator, Enumerable.Range(1, values.GetLength(1)).Select(Function(c) CStr(values(r, c))))).ToList()
+    End Function
+
     Private Shared Answering As Timer
 
     ''' <summary>Drops the answers not yet given.</summary>
