@@ -357,12 +357,16 @@ Public Class ToolMoudleTests
             Sheet().Cells(1, c).Value = "标题" & c
             Sheet().Cells(2, c).Value = c
         Next
+        Sheet().Range("A3:P300").Value = "行"
+        Dim started As Date = Now
         Run("快速设置打印格式")
+        Assert.That((Now - started).TotalSeconds, [Is].LessThan(20), "the whole sheet is formatted in one step")
+        Assert.That({Sheet().Range("P300").WrapText, Sheet().Range("Z900").WrapText}, [Is].EqualTo({True, True}))
         Dim ps = Sheet().PageSetup
         Assert.That(ps.PrintTitleRows, [Is].EqualTo("$1:$1"))
         Assert.That(ps.RightFooter, Does.Contain("&P"))
         Assert.That(ps.Orientation, [Is].EqualTo(2), "a wide table prints landscape")
-        Assert.That(Sheet().PageSetup.Pages.Count, [Is].EqualTo(1))
+        Assert.That(Sheet().PageSetup.Pages.Count, [Is].EqualTo(Sheet().HPageBreaks.Count + 1), "one page wide")
     End Sub
 
     <Test>

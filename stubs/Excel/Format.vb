@@ -41,10 +41,12 @@ Namespace Microsoft.Office.Interop.Excel
 
     Partial Public Class Range
         ''' <summary>The ClosedXML ranges whose style stands for this range: whole rows and columns style the rows and
-        ''' columns themselves.</summary>
+        ''' columns themselves, and the whole sheet the worksheet's own style, in one step as Excel does.</summary>
         Friend Iterator Function Styled() As IEnumerable(Of IXLStyle)
             For Each a As Rect In Rects
-                If a.C1 = 1 AndAlso a.C2 = Worksheet.MaxCol Then
+                If a.CellCount = CLng(Worksheet.MaxRow) * Worksheet.MaxCol Then
+                    Yield Sheet.WS.Style
+                ElseIf a.C1 = 1 AndAlso a.C2 = Worksheet.MaxCol Then
                     Yield Sheet.WS.Rows(a.R1, a.R2).Style
                 ElseIf a.R1 = 1 AndAlso a.R2 = Worksheet.MaxRow Then
                     Yield Sheet.WS.Columns(a.C1, a.C2).Style
