@@ -18,6 +18,13 @@ Public Class Harness
         Temp = IO.Path.Combine(IO.Path.GetTempPath(), "excel-tool-tests-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(Temp)
         Global.Excel工具.M_Main.mSaveSetting("参数设置_自动备份路径", IO.Path.Combine(Temp, "Backup"))
+        Dim trialEnd As String = Environment.GetEnvironmentVariable("EXCEL_TOOL_TRIAL_END")
+        If trialEnd IsNot Nothing Then
+            ' The trial's end date in the add-in's backup file, as a former install left it (StartTests starts so).
+            IO.Directory.CreateDirectory(IO.Path.Combine(Temp, "Backup"))
+            Global.Excel工具.M_Main.xlApp = New Excel.Application
+            Global.Excel工具.M_Main.WriteTxt(Global.Excel工具.M_Main.StrToNum(trialEnd), IO.Path.Combine(Temp, "Backup", "BackID.log"))
+        End If
         Window = Launcher.Launcher.Start(New String() {})
         Window.Show()
         Application.DoEvents()

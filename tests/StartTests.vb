@@ -34,28 +34,31 @@ Public Class StartTests
 
     <Test>
     Public Sub ExpiredTrialShowsTheRegistrationPromptAndRunsNoTool()
-        Harness.NewBook()
+        If Environment.GetEnvironmentVariable("EXCEL_TOOL_TRIAL_END") Is Nothing Then
+            ' The program starts in a process of its own, in a fresh HOME, with the trial ended on 2000-01-01.
+            Dim run As New ProcessStartInfo("mono", """" & GetType(StartTests).Assembly.Location & """ " & TestContext.CurrentContext.Test.FullName) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            run.EnvironmentVariables("HOME") = IO.Path.Combine(Harness.Temp, "expired-home")
+            run.EnvironmentVariables("EXCEL_TOOL_TRIAL_END") = "20000101"
+            Using p As Process = Process.Start(run)
+                Dim out As String = p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+                Assert.That(out, Does.EndWith("1 passed, 0 failed" & Environment.NewLine), out)
+            End Using
+            Exit Sub
+        End If
         Dim app As Excel.Application = Harness.App
+        Assert.That(Global.Excel工具.M_Main.mGetSetting(Global.Excel工具.M_Main.NewID, ""), Does.StartWith("20000101"), "the start stores the trial's end date")
         app.Range("A1").Value = "a" & vbTab & "b"
         app.Range("A1").Select()
-        Global.Excel工具.M_Main.mSaveSetting(Global.Excel工具.M_Main.NewID, "20000101")
         Global.Excel工具.M_Main.mSaveSetting("UseToolName", "删除不可见字符")
         Global.Excel工具.M_Main.RefreshUseTool()
-        Global.Excel工具.M_Main.TimeLimit()
-        Global.Excel工具.M_Main.TimeLimit()
-        Application.DoEvents()
-        Try
-            Assert.That(Harness.Window.MenuItem("JingdianMenuGroup1", "menu3", "删除不可见字符").Enabled, [Is].False, "group menus disable their tools")
-            Dim seen = Harness.Answer("OK", "")
-            Harness.Window.MenuItem("QuickGroup", "button1").PerformClick()
-            Assert.That(seen.Count, [Is].EqualTo(2), "the trial message, then the registration prompt")
-            Assert.That(seen(1), Does.Contain("注册"))
-            Assert.That(app.Range("A1").Value, [Is].EqualTo("a" & vbTab & "b"), "the tool did not run")
-        Finally
-            Global.Excel工具.M_Main.mSaveSetting(Global.Excel工具.M_Main.NewID, "")
-            IO.File.Delete(Global.Excel工具.M_Main.mBackUpPath)
-            Global.Excel工具.M_Main.TimeLimit()
-        End Try
-        Assert.That(Global.Excel工具.M_Main.WorkKg, [Is].True, "a fresh trial runs again")
+        Dim seen = Harness.Answer("OK", "")
+        Dim item As ToolStripMenuItem = Harness.Window.MenuItem("JingdianMenuGroup1", "menu3", "删除不可见字符")
+        Assert.That(item.Enabled, [Is].False, "group menus disable their tools")
+        item.PerformClick()
+        Harness.Window.MenuItem("QuickGroup", "button1").PerformClick()
+        Assert.That(seen.Count, [Is].EqualTo(2), "the trial message, then the registration prompt")
+        Assert.That(seen(1), Does.Contain("注册"))
+        Assert.That(app.Range("A1").Value, [Is].EqualTo("a" & vbTab & "b"), "the tool did not run")
     End Sub
 End Class

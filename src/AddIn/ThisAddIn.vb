@@ -7,6 +7,7 @@ Public Class ThisAddIn
         mExcel = Application
         xlApp = Application
         SetHotKey()
+        GetToolsPath()
         TimeLimit()
         RefreshMenus()
         SetHighlightColor()
