@@ -393,9 +393,10 @@ Public Class DialogTests
         f.Path_Text.Text = dir
         f.Suffix_Com.Text = "*.txt"
         f.IsSub_Chk.Checked = False
-        f.Link_Chk.Checked = False
+        f.Link_Chk.Checked = True
         Press(f.Button1)
         Assert.That(App.Range("C4").Value, [Is].EqualTo("甲.txt"))
+        Assert.That({App.Range("A4").Text, App.Range("A4").Value}, [Is].All.EndWith("甲.txt"), "a linked path keeps its text")
         Assert.That(App.Range("E4").Value, [Is].EqualTo(3.0))
         Assert.That(App.Range("C5").Value, [Is].Null, "only the chosen type")
     End Sub

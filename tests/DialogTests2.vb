@@ -166,6 +166,13 @@ Public Class DialogTests2
         Harness.NewBook()
         App.Range("A1:A3").Value = New Object(,) {{"甲"}, {"乙"}, {"甲"}}
         App.Range("A1:A3").Select()
+        For Each again As Boolean In {False, True}
+            Dim v = Open(Of Global.Excel工具.限制或标记重复单元格)("限制或标记重复单元格")
+            v.NotDif_Rad.Checked = True
+            Press(v.Button1, "OK")
+            Assert.That(v.IsDisposed, [Is].True, "applied, again: " & again)
+        Next
+        Assert.That(App.Range("A3").Validation.Formula1, [Is].EqualTo("=COUNTIF($A$1:$A$3,A1)=1"))
         Dim f = Open(Of Global.Excel工具.限制或标记重复单元格)("限制或标记重复单元格")
         f.MarkColor_Rad.Checked = True
         Press(f.Button1)
@@ -173,6 +180,7 @@ Public Class DialogTests2
         Assert.That(App.Range("A1").FormatConditions(1).DupeUnique, [Is].EqualTo(1))
         Press(f.Button2)
         Assert.That(App.Range("A1:A3").FormatConditions.Count, [Is].EqualTo(0), "clearing removes the watch")
+        Assert.That(App.Range("A3").Validation.Formula1, [Is].EqualTo("="), "and the validation")
     End Sub
 
     <Test>

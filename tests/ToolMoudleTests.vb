@@ -197,10 +197,10 @@ Public Class ToolMoudleTests
     <Test>
     Public Sub ExpressionsInCellsAreCalculated()
         Harness.NewBook()
-        App.Range("A1:A4").Value = New Object(,) {{"3×4+5"}, {"（1+2）÷3"}, {"长2^3"}, {"sqrt(16)+1"}}
-        App.Range("A1:A4").Select()
+        App.Range("A1:A5").Value = New Object(,) {{"3×4+5"}, {"（1+2）÷3"}, {"abc"}, {"长2^3"}, {"sqrt(16)+1"}}
+        App.Range("A1:A5").Select()
         Run("计算单元格中表达式")
-        Assert.That(App.Range("A1:A4").Value, [Is].EqualTo(New Object(,) {{17.0}, {1.0}, {8.0}, {5.0}}))
+        Assert.That(DialogTests.Column("A1:A5"), [Is].EqualTo({17.0, 1.0, -2146826259.0, 8.0, 5.0}), "a text that is no expression gets Excel's error value")
         App.Undo()
         Assert.That(App.Range("A1").Value, [Is].EqualTo("3×4+5"))
     End Sub
@@ -304,16 +304,16 @@ Public Class ToolMoudleTests
         Harness.NewBook()
         Dim dir As String = Folder("链接")
         IO.File.WriteAllText(IO.Path.Combine(dir, "合同.txt"), "x")
-        App.Range("A1:A2").Value = New Object(,) {{"http://example.invalid/a"}, {"合同"}}
-        App.Range("A1").Select()
+        App.Range("A1:A3").Value = New Object(,) {{"http://example.invalid/a"}, {"合同"}, {"abc"}}
+        App.Range("A1,A3").Select()
         Run("批量转换成超链接")
         Assert.That(App.Range("A1").Hyperlinks.Count, [Is].EqualTo(1))
         App.Range("A2").Select()
         Run("根据单元格内容添加超链接", "text:" & dir)
         Assert.That(App.Range("A2").Hyperlinks(1).Address, Does.EndWith("合同.txt"))
-        App.Range("A1:A2").Select()
+        App.Range("A1:A3").Select()
         Run("提取单元格中超链接", "Yes")
-        Assert.That(App.Range("A1").Value, [Is].EqualTo("http://example.invalid/a"))
+        Assert.That({App.Range("A1").Value, App.Range("A3").Value}, [Is].EqualTo({"http://example.invalid/a", "abc"}))
         Assert.That(CStr(App.Range("A2").Value), Does.EndWith("合同.txt"))
     End Sub
 

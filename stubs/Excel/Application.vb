@@ -323,7 +323,8 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>Evaluates a formula on the active sheet. The JScript spellings of functions that an Evaluate call
-        ''' may hold (Math.sqrt, pow, Math.PI, parseInt ...) are read as the worksheet functions of the same meaning.</summary>
+        ''' may hold (Math.sqrt, pow, Math.PI, parseInt ...) are read as the worksheet functions of the same meaning.
+        ''' What is no formula raises nothing: it gives the error value #NAME? as interop hands it back, an Int32.</summary>
         Public Function Evaluate(ByVal Name As Object) As Object
             Dim f As String = CStr(Name).TrimStart("="c)
             f = System.Text.RegularExpressions.Regex.Replace(f, "\bMath\.", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
@@ -332,7 +333,11 @@ Namespace Microsoft.Office.Interop.Excel
                            ({"\b(round)\(([^(),]*)\)", "ROUND($2,0)"}), ({"\bfloor\(([^(),]*)\)", "ROUNDDOWN($1,0)"}), ({"\bceil\(([^(),]*)\)", "ROUNDUP($1,0)"})}
                 f = System.Text.RegularExpressions.Regex.Replace(f, p(0), p(1), System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             Next
-            Return CType(ActiveSheet, Worksheet).WS.Evaluate(f)
+            Try
+                Return CType(ActiveSheet, Worksheet).WS.Evaluate(f)
+            Catch
+                Return -2146826259
+            End Try
         End Function
 
         Public Function ConvertFormula(ByVal Formula As Object, ByVal FromReferenceStyle As Object, Optional ByVal ToReferenceStyle As Object = Nothing, Optional ByVal ToAbsolute As Object = Nothing, Optional ByVal RelativeTo As Object = Nothing) As Object

@@ -94,7 +94,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Add(ByVal Anchor As Object, ByVal Address As String, Optional ByVal SubAddress As Object = Nothing, Optional ByVal ScreenTip As Object = Nothing, Optional ByVal TextToDisplay As Object = Nothing) As Hyperlink
             Dim target As Range = Anchor
             Dim c As IXLCell = target.Cell(target.Row, target.Column)
-            Dim link As New XLHyperlink(Address)
+            Dim link As New XLHyperlink(New Uri(Address, UriKind.RelativeOrAbsolute))
             If Not Range.None(ScreenTip) Then link.Tooltip = CStr(ScreenTip)
             c.Hyperlink = link
             If Not Range.None(TextToDisplay) Then
@@ -132,6 +132,12 @@ Namespace Microsoft.Office.Interop.Excel
                 Return ""
             End Get
         End Property
+
+        ''' <summary>What a =HYPERLINK(link, name) cell shows: the name, else the link.</summary>
+        Friend Shared Function Shown(ByVal h As XLHyperlink) As String
+            If h.Tooltip <> "" Then Return h.Tooltip
+            Return If(h.IsExternal, h.ExternalAddress.OriginalString, h.InternalAddress)
+        End Function
 
         Public ReadOnly Property SubAddress As String
             Get
@@ -182,7 +188,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim target As New Range(mRange.Sheet, a.R1, a.C1, a.R2, a.C2)
                 For Each dv As IXLDataValidation In mRange.Sheet.WS.DataValidations.ToList()
                     If dv.Ranges.Any(Function(x) target.IntersectWith(New Range(mRange.Sheet, x.RangeAddress.FirstAddress.RowNumber, x.RangeAddress.FirstAddress.ColumnNumber, x.RangeAddress.LastAddress.RowNumber, x.RangeAddress.LastAddress.ColumnNumber)) IsNot Nothing) Then
-                        mRange.Sheet.WS.DataValidations.Delete(dv)
+                        mRange.Sheet.WS.DataValidations.Delete(Function(x) x Is dv)
                     End If
                 Next
             Next

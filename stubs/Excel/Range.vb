@@ -350,6 +350,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Try
             If TypeOf v Is String AndAlso CStr(v) = "" Then Return Nothing
             If TypeOf v Is TimeSpan Then Return CType(v, TimeSpan).TotalDays
+            If TypeOf v Is XLHyperlink Then Return Hyperlink.Shown(v)
             If TypeOf v Is Integer OrElse TypeOf v Is Long OrElse TypeOf v Is Decimal OrElse TypeOf v Is Single Then Return CDbl(v)
             Return v
         End Function
