@@ -149,13 +149,13 @@ Public Class ToolMoudleTests
     <Test>
     Public Sub SelectionIsExportedAsAWorkbookWithItsFormats()
         Harness.NewBook()
-        App.Range("A1:B2").Value = New Object(,) {{"名", "数"}, {"甲", 1}}
+        App.Range("A1:B3").Value = New Object(,) {{"名", "数"}, {"甲", 1}, {"乙", "=B2*2"}}
         App.Range("A1").Font.Bold = True
-        App.Range("A1:B2").Select()
+        App.Range("A1:B3").Select()
         Dim path As String = IO.Path.Combine(Harness.Temp, "选区.xls")
         Run("导出选区为单独工作薄", "file:" & path)
         Dim b As Excel.Workbook = App.Workbooks.Open(path)
-        Assert.That(b.Sheets(1).Range("A2").Value, [Is].EqualTo("甲"))
+        Assert.That(b.Sheets(1).Range("A2:B3").Value, [Is].EqualTo(New Object(,) {{"甲", 1.0}, {"乙", 2.0}}), "a formula's value stays a number")
         Assert.That(b.Sheets(1).Range("A1").Font.Bold, [Is].True)
     End Sub
 
@@ -255,6 +255,9 @@ Public Class ToolMoudleTests
         Assert.That(App.Range("A1:A2").Value, [Is].EqualTo(New Object(,) {{"12.5"}, {"2"}}))
         Run("文本格式转为数字格式")
         Assert.That(App.Range("A1:A2").Value, [Is].EqualTo(New Object(,) {{12.5}, {2.0}}))
+        App.Undo()
+        Assert.That(App.Range("A1:A2").Value, [Is].EqualTo(New Object(,) {{"12.5"}, {"2"}}), "Undo brings the texts back")
+        Run("文本格式转为数字格式")
         Run("数字格式转为文本格式")
         Assert.That(App.Range("A1").Value, [Is].EqualTo("12.5"))
     End Sub

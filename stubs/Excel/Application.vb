@@ -229,13 +229,13 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>
         ''' Runs "Book.xla!Macro" or "Book.xla!'Macro arg1, arg2'" on the add-in's VBA stand-in: the public shared
-        ''' method of that name on the class named after the book's file name (Book_xla). Any other macro raises 1004.
+        ''' method of that name on the class named after the book's file name (Book_xla). A name without its book is
+        ''' looked for in the open workbooks, the add-in's included. Any other macro raises 1004.
         ''' </summary>
         Public Function Run(ByVal Macro As Object, ByVal ParamArray Args() As Object) As Object
             Dim m As String = CStr(Macro)
             Dim i As Integer = m.IndexOf("!"c)
-            If i < 0 Then Throw MacroError(m)
-            Dim book As String = m.Substring(0, i).Trim("'"c)
+            Dim book As String = If(i < 0, "", m.Substring(0, i).Trim("'"c))
             Dim body As String = m.Substring(i + 1).Trim().Trim("'"c).Trim()
             Dim name As String = body, argText As String = ""
             Dim k As Integer = body.IndexOfAny({" "c, "("c})
@@ -249,6 +249,18 @@ Namespace Microsoft.Office.Interop.Excel
                 values.Add(a)
             Next
             If Args IsNot Nothing Then values.AddRange(Args)
+            If i < 0 Then book = If(Workbooks.List.Select(Function(b) b.Name).FirstOrDefault(Function(n) MacroMethod(n, name) IsNot Nothing), "")
+            Dim mi As MethodInfo = MacroMethod(book, name)
+            If mi Is Nothing OrElse mi.GetParameters().Length <> values.Count Then Throw MacroError(m)
+            Try
+                Return mi.Invoke(Nothing, values.ToArray())
+            Catch ex As TargetInvocationException
+                Throw ex.InnerException
+            End Try
+        End Function
+
+        ''' <summary>The macro of that name in the book's VBA stand-in, or Nothing.</summary>
+        Private Shared Function MacroMethod(ByVal book As String, ByVal name As String) As MethodInfo
             Dim typeName As String = IO.Path.GetFileName(book).Replace("."c, "_"c)
             For Each asm As Assembly In AppDomain.CurrentDomain.GetAssemblies()
                 If asm.IsDynamic Then Continue For
@@ -257,16 +269,9 @@ Namespace Microsoft.Office.Interop.Excel
                     t = asm.GetTypes().FirstOrDefault(Function(x) String.Equals(x.Name, typeName, StringComparison.OrdinalIgnoreCase))
                 Catch
                 End Try
-                If t Is Nothing Then Continue For
-                Dim mi As MethodInfo = t.GetMethod(name, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
-                If mi Is Nothing OrElse mi.GetParameters().Length <> values.Count Then Throw MacroError(m)
-                Try
-                    Return mi.Invoke(Nothing, values.ToArray())
-                Catch ex As TargetInvocationException
-                    Throw ex.InnerException
-                End Try
+                If t IsNot Nothing Then Return t.GetMethod(name, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
             Next
-            Throw MacroError(m)
+            Return Nothing
         End Function
 
         Private Shared Function MacroError(ByVal m As String) As Exception

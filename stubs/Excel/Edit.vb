@@ -89,7 +89,7 @@ Namespace Microsoft.Office.Interop.Excel
                         ElseIf kind <> -4163 AndAlso from.HasFormula Then
                             dest.FormulaR1C1 = from.FormulaR1C1
                         Else
-                            WriteCell(dest, If(from.DataType = XLDataType.Text AndAlso v IsNot Nothing, "'" & CStr(v), v))
+                            WriteCell(dest, If(from.DataType = XLDataType.Text AndAlso TypeOf v Is String, "'" & CStr(v), v))
                         End If
                     Next
                 Next
