@@ -417,6 +417,12 @@ Public Class DialogTests2
         Press(f.Button1)
         Assert.That(other.PageSetup.PrintTitleRows, [Is].EqualTo("$1:$2"))
         Assert.That(other.PageSetup.Orientation, [Is].EqualTo(2))
+        Dim path As String = IO.Path.Combine(Harness.Temp, "页面设置.xlsx")
+        App.Workbooks.Add().SaveAs(path)
+        App.ActiveWorkbook.Close()
+        Press(f.Button2, "file:" & path)
+        Dim saved As Excel.Worksheet = App.Workbooks.Open(path).Sheets(1)
+        Assert.That({saved.PageSetup.PrintTitleRows, saved.PageSetup.Orientation}, [Is].EqualTo({"$1:$2", 2}), "the chosen file is saved with the page setup")
     End Sub
 
     <Test>

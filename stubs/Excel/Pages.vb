@@ -1,12 +1,17 @@
 ' Stand-in for Excel's page setup, page breaks and printing. The pages follow from the row heights, column widths,
 ' paper size, orientation, margins and zoom; there is no printer, so PrintOut appends a line to print.log beside the
 ' program. Not Excel; see README.
+Imports ClosedXML.Excel
+
 Namespace Microsoft.Office.Interop.Excel
 
     Partial Public Class Worksheet
         Friend ReadOnly Setup As New PageSetup(Me)
-        Friend ReadOnly ManualRowBreaks As New SortedSet(Of Integer)
-        Friend ReadOnly ManualColumnBreaks As New SortedSet(Of Integer)
+
+        ''' <summary>The manual breaks kept in the sheet's own page setup, each as the row (or column) it follows.</summary>
+        Friend Function ManualBreaks(ByVal rows As Boolean) As List(Of Integer)
+            Return If(rows, WS.PageSetup.RowBreaks, WS.PageSetup.ColumnBreaks)
+        End Function
 
         Public ReadOnly Property PageSetup As PageSetup
             Get
@@ -31,8 +36,8 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public Sub ResetAllPageBreaks()
-            ManualRowBreaks.Clear()
-            ManualColumnBreaks.Clear()
+            ManualBreaks(True).Clear()
+            ManualBreaks(False).Clear()
             Application.Stamp += 1
         End Sub
 
@@ -52,7 +57,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim filled As Double = 0
             For i As Integer = first To last
                 Dim size As Double = If(rows, Excel.Range.RowPoints(WS, i), Excel.Range.ColumnPoints(WS, i)) * Setup.Scale
-                Dim manual As Boolean = If(rows, ManualRowBreaks, ManualColumnBreaks).Contains(i) AndAlso i > first
+                Dim manual As Boolean = ManualBreaks(rows).Contains(i - 1) AndAlso i > first
                 If manual OrElse (filled + size > room AndAlso filled > 0) Then
                     result.Add(i)
                     filled = 0
@@ -99,7 +104,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Add(ByVal Before As Object) As PageBreak
             Dim r As Range = Before
             Dim at As Integer = If(mRows, r.Row, r.Column)
-            If mRows Then mSheet.ManualRowBreaks.Add(at) Else mSheet.ManualColumnBreaks.Add(at)
+            If Not mSheet.ManualBreaks(mRows).Contains(at - 1) Then mSheet.ManualBreaks(mRows).Add(at - 1)
             Application.Stamp += 1
             Return New PageBreak(mSheet, mRows, at)
         End Function
@@ -129,51 +134,28 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>-4135 manual, -4105 automatic.</summary>
         Public ReadOnly Property Type As Integer
             Get
-                Return If(If(mRows, mSheet.ManualRowBreaks, mSheet.ManualColumnBreaks).Contains(mAt), -4135, -4105)
+                Return If(mSheet.ManualBreaks(mRows).Contains(mAt - 1), -4135, -4105)
             End Get
         End Property
 
         Public Sub Delete()
-            If mRows Then mSheet.ManualRowBreaks.Remove(mAt) Else mSheet.ManualColumnBreaks.Remove(mAt)
+            mSheet.ManualBreaks(mRows).Remove(mAt - 1)
         End Sub
     End Class
 
-    ''' <summary>The page settings of a sheet, kept as Excel keeps them (margins in points), with Excel's defaults.</summary>
+    ''' <summary>The page settings of a sheet as Excel gives them (margins in points), with Excel's defaults. Margins,
+    ''' orientation, paper size, headers and footers, print titles and area, centring, zoom and fitting are kept in the
+    ''' sheet's own page setup, so they are saved with the workbook and read back when it opens.</summary>
     Public Class PageSetup
         Private ReadOnly mSheet As Worksheet
-        Public Property PrintTitleRows As Object = ""
-        Public Property PrintTitleColumns As Object = ""
-        Public Property PrintArea As Object = ""
-        Public Property LeftHeader As Object = ""
-        Public Property CenterHeader As Object = ""
-        Public Property RightHeader As Object = ""
-        Public Property LeftFooter As Object = ""
-        Public Property CenterFooter As Object = ""
-        Public Property RightFooter As Object = ""
-        Public Property LeftMargin As Object = 50.4
-        Public Property RightMargin As Object = 50.4
-        Public Property TopMargin As Object = 54.0
-        Public Property BottomMargin As Object = 54.0
-        Public Property HeaderMargin As Object = 21.6
-        Public Property FooterMargin As Object = 21.6
         Public Property PrintHeadings As Object = False
         Public Property PrintGridlines As Object = False
         Public Property PrintComments As Object = -4142
         Public Property PrintQuality As Object = New Object() {600, 600}
-        Public Property CenterHorizontally As Object = False
-        Public Property CenterVertically As Object = False
-        ''' <summary>1 portrait, 2 landscape.</summary>
-        Public Property Orientation As Object = 1
         Public Property Draft As Object = False
-        ''' <summary>9 A4, 1 Letter, 8 A3, 11 A5.</summary>
-        Public Property PaperSize As Object = 9
         Public Property FirstPageNumber As Object = -4105
         Public Property Order As Object = 1
         Public Property BlackAndWhite As Object = False
-        ''' <summary>A percentage, or False when the page is fitted by FitToPagesWide/Tall.</summary>
-        Public Property Zoom As Object = 100
-        Public Property FitToPagesWide As Object = 1
-        Public Property FitToPagesTall As Object = 1
         Public Property PrintErrors As Object = 0
         Public Property OddAndEvenPagesHeaderFooter As Object = False
         Public Property DifferentFirstPageHeaderFooter As Object = False
@@ -183,6 +165,244 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(ByVal sheet As Worksheet)
             mSheet = sheet
         End Sub
+
+        Private ReadOnly Property P As IXLPageSetup
+            Get
+                Return mSheet.WS.PageSetup
+            End Get
+        End Property
+
+        ''' <summary>"$1:$2" (or "$A:$B") of the rows (columns) first to last; "" for none.</summary>
+        Private Shared Function Titles(ByVal first As Integer, ByVal last As Integer, ByVal rows As Boolean) As String
+            If first < 1 Then Return ""
+            If rows Then Return "$" & first & ":$" & last
+            Return "$" & Range.ColName(first) & ":$" & Range.ColName(last)
+        End Function
+
+        Public Property PrintTitleRows As Object
+            Get
+                Return Titles(P.FirstRowToRepeatAtTop, P.LastRowToRepeatAtTop, True)
+            End Get
+            Set(ByVal value As Object)
+                If CStr(value) = "" Then Exit Property
+                Dim r As Range = Range.Parse(mSheet, CStr(value))
+                P.SetRowsToRepeatAtTop(r.Row, r.Row + r.Rows.Count - 1)
+            End Set
+        End Property
+
+        Public Property PrintTitleColumns As Object
+            Get
+                Return Titles(P.FirstColumnToRepeatAtLeft, P.LastColumnToRepeatAtLeft, False)
+            End Get
+            Set(ByVal value As Object)
+                If CStr(value) = "" Then Exit Property
+                Dim r As Range = Range.Parse(mSheet, CStr(value))
+                P.SetColumnsToRepeatAtLeft(r.Column, r.Column + r.Columns.Count - 1)
+            End Set
+        End Property
+
+        Public Property PrintArea As Object
+            Get
+                Return String.Join(",", P.PrintAreas.Select(Function(a) a.RangeAddress.ToStringFixed()))
+            End Get
+            Set(ByVal value As Object)
+                P.PrintAreas.Clear()
+                For Each a As String In CStr(value).Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+                    P.PrintAreas.Add(a.Trim())
+                Next
+            End Set
+        End Property
+
+        Private Shared Sub SetText(ByVal item As IXLHFItem, ByVal value As Object)
+            item.Clear()
+            If CStr(value) <> "" Then item.AddText(CStr(value))
+        End Sub
+
+        Public Property LeftHeader As Object
+            Get
+                Return P.Header.Left.GetText(XLHFOccurrence.OddPages)
+            End Get
+            Set(ByVal value As Object)
+                SetText(P.Header.Left, value)
+            End Set
+        End Property
+
+        Public Property CenterHeader As Object
+            Get
+                Return P.Header.Center.GetText(XLHFOccurrence.OddPages)
+            End Get
+            Set(ByVal value As Object)
+                SetText(P.Header.Center, value)
+            End Set
+        End Property
+
+        Public Property RightHeader As Object
+            Get
+                Return P.Header.Right.GetText(XLHFOccurrence.OddPages)
+            End Get
+            Set(ByVal value As Object)
+                SetText(P.Header.Right, value)
+            End Set
+        End Property
+
+        Public Property LeftFooter As Object
+            Get
+                Return P.Footer.Left.GetText(XLHFOccurrence.OddPages)
+            End Get
+            Set(ByVal value As Object)
+                SetText(P.Footer.Left, value)
+            End Set
+        End Property
+
+        Public Property CenterFooter As Object
+            Get
+                Return P.Footer.Center.GetText(XLHFOccurrence.OddPages)
+            End Get
+            Set(ByVal value As Object)
+                SetText(P.Footer.Center, value)
+            End Set
+        End Property
+
+        Public Property RightFooter As Object
+            Get
+                Return P.Footer.Right.GetText(XLHFOccurrence.OddPages)
+            End Get
+            Set(ByVal value As Object)
+                SetText(P.Footer.Right, value)
+            End Set
+        End Property
+
+        ''' <summary>In points; the sheet keeps inches.</summary>
+        Public Property LeftMargin As Object
+            Get
+                Return P.Margins.Left * 72
+            End Get
+            Set(ByVal value As Object)
+                P.Margins.Left = CDbl(value) / 72
+            End Set
+        End Property
+
+        Public Property RightMargin As Object
+            Get
+                Return P.Margins.Right * 72
+            End Get
+            Set(ByVal value As Object)
+                P.Margins.Right = CDbl(value) / 72
+            End Set
+        End Property
+
+        Public Property TopMargin As Object
+            Get
+                Return P.Margins.Top * 72
+            End Get
+            Set(ByVal value As Object)
+                P.Margins.Top = CDbl(value) / 72
+            End Set
+        End Property
+
+        Public Property BottomMargin As Object
+            Get
+                Return P.Margins.Bottom * 72
+            End Get
+            Set(ByVal value As Object)
+                P.Margins.Bottom = CDbl(value) / 72
+            End Set
+        End Property
+
+        Public Property HeaderMargin As Object
+            Get
+                Return P.Margins.Header * 72
+            End Get
+            Set(ByVal value As Object)
+                P.Margins.Header = CDbl(value) / 72
+            End Set
+        End Property
+
+        Public Property FooterMargin As Object
+            Get
+                Return P.Margins.Footer * 72
+            End Get
+            Set(ByVal value As Object)
+                P.Margins.Footer = CDbl(value) / 72
+            End Set
+        End Property
+
+        Public Property CenterHorizontally As Object
+            Get
+                Return P.CenterHorizontally
+            End Get
+            Set(ByVal value As Object)
+                P.CenterHorizontally = CBool(value)
+            End Set
+        End Property
+
+        Public Property CenterVertically As Object
+            Get
+                Return P.CenterVertically
+            End Get
+            Set(ByVal value As Object)
+                P.CenterVertically = CBool(value)
+            End Set
+        End Property
+
+        ''' <summary>1 portrait, 2 landscape.</summary>
+        Public Property Orientation As Object
+            Get
+                Return If(P.PageOrientation = XLPageOrientation.Landscape, 2, 1)
+            End Get
+            Set(ByVal value As Object)
+                P.PageOrientation = If(CInt(value) = 2, XLPageOrientation.Landscape, XLPageOrientation.Portrait)
+            End Set
+        End Property
+
+        ''' <summary>9 A4, 1 Letter, 8 A3, 11 A5.</summary>
+        Public Property PaperSize As Object
+            Get
+                Return CInt(P.PaperSize)
+            End Get
+            Set(ByVal value As Object)
+                P.PaperSize = CType(CInt(value), XLPaperSize)
+            End Set
+        End Property
+
+        Private ReadOnly Property Fitted As Boolean
+            Get
+                Return P.PagesWide > 0 OrElse P.PagesTall > 0
+            End Get
+        End Property
+
+        ''' <summary>A percentage, or False when the page is fitted by FitToPagesWide/Tall.</summary>
+        Public Property Zoom As Object
+            Get
+                If Fitted Then Return False
+                Return P.Scale
+            End Get
+            Set(ByVal value As Object)
+                If TypeOf value Is Boolean Then P.FitToPages(CInt(FitToPagesWide), CInt(FitToPagesTall)) Else P.Scale = CInt(value)
+            End Set
+        End Property
+
+        Private mWide As Object = 1, mTall As Object = 1
+
+        Public Property FitToPagesWide As Object
+            Get
+                Return If(Fitted, P.PagesWide, mWide)
+            End Get
+            Set(ByVal value As Object)
+                mWide = value
+                If Fitted Then P.PagesWide = CInt(value)
+            End Set
+        End Property
+
+        Public Property FitToPagesTall As Object
+            Get
+                Return If(Fitted, P.PagesTall, mTall)
+            End Get
+            Set(ByVal value As Object)
+                mTall = value
+                If Fitted Then P.PagesTall = CInt(value)
+            End Set
+        End Property
 
         Friend ReadOnly Property Scale As Double
             Get

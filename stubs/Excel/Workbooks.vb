@@ -42,6 +42,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
             mNew += 1
             Dim xl As New XLWorkbook()
+            xl.PageOptions.PaperSize = XLPaperSize.A4Paper
             xl.AddWorksheet("Sheet1")
             Dim b As New Workbook(App, xl, "工作簿" & mNew, "")
             Register(b)
