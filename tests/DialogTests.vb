@@ -145,13 +145,14 @@ Public Class DialogTests
         Dim log As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "print.log")
         If IO.File.Exists(log) Then IO.File.Delete(log)
         Dim f = Open(Of Global.Excel工具.双面打印)("双面打印")
-        Assert.That(f.EndP_Nud.Value, [Is].EqualTo(Sheet().PageSetup.Pages.Count))
+        Assert.That(f.EndP_Nud.Value, [Is].EqualTo(Sheet().PageSetup.Pages.Count).And.EqualTo(5))
         f.StartP_Nud.Value = 1
-        f.EndP_Nud.Value = 4
+        f.EndP_Nud.Value = 8
         f.Count_Nud.Value = 1
         f.Odd_Rad.Checked = True
         Press(f.Button1, "Yes")
-        Assert.That(IO.File.ReadAllLines(log), [Is].EqualTo({"Sheet1" & vbTab & "1" & vbTab & "1" & vbTab & "1", "Sheet1" & vbTab & "3" & vbTab & "3" & vbTab & "1"}))
+        Assert.That(IO.File.ReadAllLines(log), [Is].EqualTo({1, 3, 5}.Select(Function(p) String.Join(vbTab, "Sheet1", p, p, 1))), "pages past the last print nothing")
+        Assert.That(Harness.Toasts(), [Is].Empty)
     End Sub
 
     <Test>

@@ -65,6 +65,16 @@ Public Class SystemTests
         Harness.WithKeys(Sub() Harness.Click("JingdianMenuGroup1", "menu3", "删除不可见字符"), Ctrl, Alt)
         Assert.That(seen.Count, [Is].EqualTo(1), "Ctrl+Alt asks whether to run on a folder")
         Assert.That(book.Sheets(1).Range("A1").Value, [Is].EqualTo("x" & vbTab & "y"), "No runs nothing")
+        Dim dir As String = IO.Path.Combine(Harness.Temp, "批量运行")
+        IO.Directory.CreateDirectory(dir)
+        book.Sheets(1).Range("A2:A3").Value = "x" & vbTab & "y"
+        book.Sheets(1).Range("A1:A2").Select()
+        book.SaveAs(IO.Path.Combine(dir, "一.xlsx"))
+        book.Close()
+        Harness.Answer("Yes", "text:" & dir, "No")
+        Harness.WithKeys(Sub() Harness.Click("JingdianMenuGroup1", "menu3", "删除不可见字符"), Ctrl, Alt)
+        Dim saved As Excel.Worksheet = App.Workbooks.Open(IO.Path.Combine(dir, "一.xlsx")).Sheets(1)
+        Assert.That(saved.Range("A1:A3").Value, [Is].EqualTo(New Object(,) {{"xy"}, {"xy"}, {"x" & vbTab & "y"}}), "the file's saved selection is what the tool works on")
     End Sub
 
     <Test>

@@ -67,12 +67,14 @@ Namespace Microsoft.Office.Interop.Excel
             Return result
         End Function
 
-        ''' <summary>No printer here: each call appends "sheet, from, to, copies" to print.log beside the program.</summary>
+        ''' <summary>No printer here: each call appends "sheet, from, to, copies" to print.log beside the program. Pages
+        ''' past the last print nothing, as in Excel.</summary>
         Public Function PrintOut(Optional ByVal From As Object = Nothing, Optional ByVal [To] As Object = Nothing, Optional ByVal Copies As Object = Nothing, Optional ByVal Preview As Object = Nothing, Optional ByVal ActivePrinter As Object = Nothing, Optional ByVal PrintToFile As Object = Nothing, Optional ByVal Collate As Object = Nothing) As Object
             Dim pages As Integer = Setup.Pages.Count
             Dim a As Integer = If(Excel.Range.None(From), 1, CInt(From))
             Dim b As Integer = If(Excel.Range.None([To]), pages, CInt([To]))
-            If a < 1 OrElse a > pages Then Throw Application.ExcelError("类 Worksheet 的 PrintOut 方法无效")
+            If a < 1 Then Throw Application.ExcelError("类 Worksheet 的 PrintOut 方法无效")
+            If a > pages Then Return True
             Dim line As String = String.Join(vbTab, Name, a, Math.Min(b, pages), If(Excel.Range.None(Copies), 1, CInt(Copies)))
             IO.File.AppendAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "print.log"), line & vbLf)
             Return True

@@ -43,6 +43,7 @@ Namespace Microsoft.Office.Interop.Excel
             mNew += 1
             Dim xl As New XLWorkbook()
             xl.PageOptions.PaperSize = XLPaperSize.A4Paper
+            xl.PageOptions.Margins.SetLeft(0.7).SetRight(0.7).SetTop(0.75).SetBottom(0.75).SetHeader(0.3).SetFooter(0.3)
             xl.AddWorksheet("Sheet1")
             Dim b As New Workbook(App, xl, "工作簿" & mNew, "")
             Register(b)
@@ -222,6 +223,8 @@ Namespace Microsoft.Office.Interop.Excel
                 End If
                 IO.File.WriteAllLines(full, lines)
             Else
+                ActiveSht.WS.SetTabActive()
+                SheetList.ForEach(Sub(s) s.StoreSelection())
                 Using fs As New IO.FileStream(full, IO.FileMode.Create)
                     XL.SaveAs(fs)
                 End Using

@@ -16,6 +16,21 @@ Namespace Microsoft.Office.Interop.Excel
             Me.WS = ws
             mSel = New Range(Me, 1, 1, 1, 1)
             mActive = mSel
+            ' A sheet read from a file gets back the selection and active cell saved in it (StoreSelection). ClosedXML
+            ' writes the active cell ahead of the selected areas, so an area inside another one is dropped.
+            Dim areas As List(Of Rect) = ws.SelectedRanges.Select(Function(r) New Rect(r.RangeAddress.FirstAddress.RowNumber, r.RangeAddress.FirstAddress.ColumnNumber, r.RangeAddress.LastAddress.RowNumber, r.RangeAddress.LastAddress.ColumnNumber)).ToList()
+            areas = areas.Where(Function(a) Not areas.Any(Function(b) Not b.Equals(a) AndAlso b.R1 <= a.R1 AndAlso b.C1 <= a.C1 AndAlso b.R2 >= a.R2 AndAlso b.C2 >= a.C2)).ToList()
+            If areas.Count > 0 Then mSel = New Range(Me, areas)
+            If ws.ActiveCell IsNot Nothing Then mActive = New Range(Me, ws.ActiveCell.Address.RowNumber, ws.ActiveCell.Address.ColumnNumber, ws.ActiveCell.Address.RowNumber, ws.ActiveCell.Address.ColumnNumber)
+        End Sub
+
+        ''' <summary>Puts the selection and active cell in the sheet's view, where a save keeps them.</summary>
+        Friend Sub StoreSelection()
+            WS.SelectedRanges.RemoveAll()
+            For Each a As Rect In mSel.Rects
+                WS.SelectedRanges.Add(WS.Range(a.R1, a.C1, a.R2, a.C2))
+            Next
+            WS.ActiveCell = WS.Cell(mActive.Row, mActive.Column)
         End Sub
 
         Public Property Name As String
