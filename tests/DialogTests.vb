@@ -391,12 +391,13 @@ Public Class DialogTests
         IO.File.WriteAllText(IO.Path.Combine(dir, "乙.csv"), "1")
         Harness.NewBook()
         Dim f = Open(Of Global.Excel工具.获取文件名称列表)("获取文件名称列表")
-        f.Path_Text.Text = dir
+        Harness.Answer("text:" & dir)
+        Raise(f.Path_Text, "DoubleClick", EventArgs.Empty)
         f.Suffix_Com.Text = "*.txt"
         f.IsSub_Chk.Checked = False
         f.Link_Chk.Checked = True
         Press(f.Button1)
-        Assert.That(App.Range("C4").Value, [Is].EqualTo("甲.txt"))
+        Assert.That(App.Range("B4:C4").Value, [Is].EqualTo(New Object(,) {{"文件列表", "甲.txt"}}), "the parent folder's name")
         Assert.That({App.Range("A4").Text, App.Range("A4").Value}, [Is].All.EndWith("甲.txt"), "a linked path keeps its text")
         Assert.That(App.Range("E4").Value, [Is].EqualTo(3.0))
         Assert.That(App.Range("C5").Value, [Is].Null, "only the chosen type")

@@ -367,7 +367,8 @@ Public Class DialogTests2
         App.Range("A1:A2").Value = New Object(,) {{"张"}, {"李"}}
         App.Range("A1:A2").Select()
         Dim f = Open(Of Global.Excel工具.对比单元格内容和文件名称)("对比单元格内容和文件名称")
-        f.FolderPath_Text.Text = dir.Replace("/", "\")
+        Harness.Answer("text:" & dir)
+        DialogTests.Raise(f.FolderPath_Text, "DoubleClick", EventArgs.Empty)
         f.Suffix_Com.Text = ".jpg"
         Press(f.Button1)
         Assert.That(App.ActiveSheet.Range("A2:C2").Value, [Is].EqualTo(New Object(,) {{"张", "赵.jpg", "李"}}))

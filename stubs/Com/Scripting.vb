@@ -131,7 +131,7 @@ Namespace Scripting
         End Function
 
         Public Function GetParentFolderName(ByVal Path As String) As String
-            Return IO.Path.GetDirectoryName(Local(Path).TrimEnd(IO.Path.DirectorySeparatorChar))
+            Return IO.Path.GetDirectoryName(Local(Path).TrimEnd(IO.Path.DirectorySeparatorChar)).Replace(IO.Path.DirectorySeparatorChar, "\"c)
         End Function
 
         Public Function FileExists(ByVal FileSpec As String) As Boolean
@@ -220,7 +220,7 @@ Namespace Shell32
                 f.AcceptButton = ok
                 f.CancelButton = cancel
                 If f.ShowDialog() <> DialogResult.OK OrElse Not IO.Directory.Exists(path.Text.Replace("\"c, IO.Path.DirectorySeparatorChar)) Then Return Nothing
-                Return New ShellFolder(path.Text.TrimEnd("\"c, "/"c))
+                Return New ShellFolder(path.Text.TrimEnd("\"c, "/"c).Replace("/"c, "\"c))
             End Using
         End Function
     End Class

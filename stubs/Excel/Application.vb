@@ -197,8 +197,8 @@ Namespace Microsoft.Office.Interop.Excel
                 d.Multiselect = CBool(MultiSelect)
                 If Title IsNot Nothing Then d.Title = CStr(Title)
                 If d.ShowDialog() <> DialogResult.OK Then Return False
-                If d.Multiselect Then Return d.FileNames.Cast(Of Object)().ToArray()
-                Return d.FileName
+                If d.Multiselect Then Return d.FileNames.Select(Function(f) CObj(f.Replace("/"c, "\"c))).ToArray()
+                Return d.FileName.Replace("/"c, "\"c)
             End Using
         End Function
 
@@ -208,7 +208,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If InitialFilename IsNot Nothing Then d.FileName = CStr(InitialFilename)
                 If Title IsNot Nothing Then d.Title = CStr(Title)
                 If d.ShowDialog() <> DialogResult.OK Then Return False
-                Return d.FileName
+                Return d.FileName.Replace("/"c, "\"c)
             End Using
         End Function
 

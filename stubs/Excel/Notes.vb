@@ -133,12 +133,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>What a =HYPERLINK(link, name) cell shows: the name, else the link.</summary>
-        Friend Shared Function Shown(ByVal h As XLHyperlink) As String
-            If h.Tooltip <> "" Then Return h.Tooltip
-            Return If(h.IsExternal, h.ExternalAddress.OriginalString, h.InternalAddress)
-        End Function
-
         Public ReadOnly Property SubAddress As String
             Get
                 Return If(mCell.Hyperlink.InternalAddress, "")

@@ -350,7 +350,8 @@ Namespace Microsoft.Office.Interop.Excel
             End Try
             If TypeOf v Is String AndAlso CStr(v) = "" Then Return Nothing
             If TypeOf v Is TimeSpan Then Return CType(v, TimeSpan).TotalDays
-            If TypeOf v Is XLHyperlink Then Return Hyperlink.Shown(v)
+            ' =HYPERLINK(link, name) shows the name (kept as the tooltip), else the link.
+            If TypeOf v Is XLHyperlink Then Return If(CType(v, XLHyperlink).Tooltip <> "", CType(v, XLHyperlink).Tooltip, c.Worksheet.Evaluate(Regex.Replace(c.FormulaA1, "HYPERLINK\(", "IF(TRUE,", RegexOptions.IgnoreCase)))
             If TypeOf v Is Integer OrElse TypeOf v Is Long OrElse TypeOf v Is Decimal OrElse TypeOf v Is Single Then Return CDbl(v)
             Return v
         End Function

@@ -217,14 +217,14 @@ Namespace Microsoft.Office.Core
                 Using d As New System.Windows.Forms.FolderBrowserDialog()
                     d.Description = Title
                     If d.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return 0
-                    SelectedItems.List.Add(d.SelectedPath)
+                    SelectedItems.List.Add(d.SelectedPath.Replace("/"c, "\"c))
                 End Using
             Else
                 Using d As New System.Windows.Forms.OpenFileDialog()
                     d.Title = Title
                     d.Multiselect = AllowMultiSelect
                     If d.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return 0
-                    SelectedItems.List.AddRange(d.FileNames)
+                    SelectedItems.List.AddRange(d.FileNames.Select(Function(f) f.Replace("/"c, "\"c)))
                 End Using
             End If
             Return -1
