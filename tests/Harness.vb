@@ -66,6 +66,18 @@ Public Class Harness
         Next
     End Sub
 
+    ''' <summary>A click of the mouse (right: its right button) at a point of the control, as the user gives it.</summary>
+    Public Shared Sub ClickAt(ByVal c As Control, ByVal at As Drawing.Point, Optional ByVal right As Boolean = False)
+        Dim p As Drawing.Point = c.PointToScreen(at)
+        SetCursorPos(p.X, p.Y)
+        mouse_event(If(right, 8, 2), 0, 0, 0, 0)
+        mouse_event(If(right, 16, 4), 0, 0, 0, 0)
+        For i As Integer = 1 To 5
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Next
+    End Sub
+
     ''' <summary>Holds the virtual keys down on the X keyboard while the action runs (16 Shift, 17 Ctrl, 18 Alt).</summary>
     Public Shared Sub WithKeys(ByVal action As Action, ByVal ParamArray keys() As Byte)
         For Each k As Byte In keys

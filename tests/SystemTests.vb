@@ -88,18 +88,27 @@ Public Class SystemTests
         FillTabs()
         Harness.Press(119)
         Assert.That(App.Range("A1").Value, [Is].EqualTo("ab"), "F8 runs the last tool")
+        App.Range("A5").Value = 5
+        App.Range("A2").Select()
+        Harness.Press(Ctrl, Shift, 40)
+        Assert.That(App.Selection.Address, [Is].EqualTo("$A$2:$A$5"), "Ctrl+Shift+Down selects to the last row")
     End Sub
 
     <Test>
-    Public Sub ToolAddedToTheCellMenuRunsFromIt()
+    Public Sub ToolAddedToTheRowMenuRunsFromARightClickOnTheRowHeader()
         Harness.NewBook()
         FillTabs()
-        M.mSaveSetting("Excel工具-单元格右键", "删除不可见字符")
+        App.Range("C3").Select()
+        M.mSaveSetting("Excel工具-整行右键", "删除不可见字符")
         M.RefreshMenus()
-        Dim entry = App.CommandBars("cell").Controls.Cast(Of Microsoft.Office.Core.CommandBarButton)().Single(Function(c) c.Tag = "删除不可见字符")
-        Harness.Window.RunAction(entry)
-        Assert.That(App.Range("A1").Value, [Is].EqualTo("ab"))
-        M.mSaveSetting("Excel工具-单元格右键", "")
+        Application.DoEvents()
+        Dim grid As DataGridView = Harness.Window.Grid
+        Dim at As New Drawing.Point(grid.RowHeadersWidth \ 2, grid.GetRowDisplayRectangle(0, False).Y + 5)
+        Harness.ClickAt(grid, at, True)
+        Assert.That(App.Selection.Address, [Is].EqualTo("$1:$1"), "the row is selected")
+        Harness.ClickAt(grid, at + New Drawing.Size(40, 12))
+        Assert.That(App.Range("A1").Value, [Is].EqualTo("ab"), "the row bar's tool ran")
+        M.mSaveSetting("Excel工具-整行右键", "")
         M.RefreshMenus()
     End Sub
 

@@ -89,10 +89,14 @@ Public Class ToolMoudleTests
         Dim book As Excel.Workbook = Harness.NewBook()
         book.Sheets.Add(After:=book.Sheets(1)).Name = "留"
         book.Sheets.Add(After:=book.Sheets(2)).Name = "删"
-        book.Sheets("留").Select()
+        book.Sheets.Add(After:=book.Sheets(3)).Name = "也留"
+        Harness.ClickAt(Harness.Window.Grid, New Drawing.Point(100, 100))
+        Dim tabs As ToolStrip = Harness.Window.Controls.OfType(Of ToolStrip)().First(Function(t) t.Dock = DockStyle.Bottom AndAlso Not TypeOf t Is StatusStrip)
+        Dim tab As Func(Of String, Drawing.Point) = Function(name) tabs.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = name).Bounds.Location + New Drawing.Size(8, 8)
+        Harness.ClickAt(tabs, tab("留"))
+        Harness.WithKeys(Sub() Harness.ClickAt(tabs, tab("也留")), 17)
         Run("删除未选定的工作表", "Yes")
-        Assert.That(book.Sheets.Count, [Is].EqualTo(1))
-        Assert.That(book.Sheets(1).Name, [Is].EqualTo("留"))
+        Assert.That(book.Sheets.Cast(Of Excel.Worksheet)().Select(Function(s) s.Name), [Is].EqualTo({"留", "也留"}), "Ctrl+click on a tab adds its sheet")
     End Sub
 
     <Test>

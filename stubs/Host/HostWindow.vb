@@ -46,12 +46,39 @@ Namespace ExcelHost
             AddHandler Grid.CellFormatting, AddressOf Grid_CellFormatting
             AddHandler Grid.CellPainting, AddressOf Grid_CellPainting
             AddHandler Grid.CellMouseDown, AddressOf Grid_CellMouseDown
+            AddHandler Grid.MouseDown, AddressOf Grid_MouseDown
             AddHandler KeyDown, AddressOf Host_KeyDown
             AddHandler mTimer.Tick, Sub() Refresh_IfChanged()
             AddHandler CommandBars.Popup, AddressOf ShowCommandBar
             AddHandler Microsoft.Office.Tools.CustomTaskPaneCollection.Changed, AddressOf DockPanes
             mTimer.Start()
             Refresh_IfChanged()
+        End Sub
+
+        Private Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Integer) As Short
+
+        ''' <summary>As Excel's tabs: a click selects the sheet alone, Ctrl+click adds it to the selected sheets or takes
+        ''' it out, Shift+click selects the run from the active sheet; a right-click keeps a group it falls in.</summary>
+        Private Sub TabClicked(ByVal sh As Excel.Worksheet, ByVal right As Boolean)
+            Dim win As Excel.Window = sh.Book.Win
+            Dim grouped As List(Of Excel.Worksheet) = win.SelectedSheets.List.ToList()
+            If GetKeyState(17) < 0 Then
+                If grouped.Contains(sh) AndAlso grouped.Count > 1 Then
+                    grouped.Remove(sh)
+                    If sh Is Sheet Then grouped(0).Activate()
+                    win.Selected = grouped
+                Else
+                    sh.Select(False)
+                End If
+            ElseIf GetKeyState(16) < 0 Then
+                Dim a As Integer = Sheet.Index - 1, z As Integer = sh.Index - 1
+                win.Selected = sh.Book.SheetList.GetRange(Math.Min(a, z), Math.Abs(a - z) + 1).Where(Function(x) x.Visible = -1).ToList()
+            ElseIf right AndAlso grouped.Contains(sh) Then
+                sh.Activate()
+                win.Selected = grouped
+            Else
+                sh.Select()
+            End If
         End Sub
 
 #Region "File menu"
@@ -107,12 +134,14 @@ Namespace ExcelHost
                 Grid.RowCount = 0
                 Exit Sub
             End If
+            Dim grouped As List(Of Excel.Worksheet) = book.Win.SelectedSheets.List
             For Each s As Excel.Worksheet In book.Sheets
                 If s.Visible <> -1 Then Continue For
                 Dim sh As Excel.Worksheet = s
-                Dim b As New ToolStripButton(s.Name) With {.Checked = s Is Sheet}
+                Dim b As New ToolStripButton(s.Name) With {.Checked = grouped.Contains(s)}
+                If s Is Sheet Then b.Font = New Font(b.Font, FontStyle.Bold)
                 AddHandler b.MouseDown, Sub(o, e)
-                                            Run(Sub() sh.Activate())
+                                            Run(Sub() TabClicked(sh, e.Button = MouseButtons.Right))
                                             If e.Button = MouseButtons.Right Then ShowCommandBar(App.CommandBars("ply"))
                                         End Sub
                 mTabs.Items.Add(b)
@@ -239,6 +268,13 @@ Namespace ExcelHost
             End If
             Refresh_IfChanged()
             ShowCommandBar(App.CommandBars(bar))
+        End Sub
+
+        ''' <summary>Mono raises CellMouseDown for cells only: a press on a row or column header is found by hit test, and
+        ''' handled once the grid has selected its cells.</summary>
+        Private Sub Grid_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+            Dim hit As DataGridView.HitTestInfo = Grid.HitTest(e.X, e.Y)
+            If hit.Type = DataGridViewHitTestType.RowHeader OrElse hit.Type = DataGridViewHitTestType.ColumnHeader Then BeginInvoke(New Action(Sub() Grid_CellMouseDown(sender, New DataGridViewCellMouseEventArgs(hit.ColumnIndex, hit.RowIndex, e.X, e.Y, e))))
         End Sub
 
         ''' <summary>Hot keys set with OnKey ("^+{a}", "{f8}": ^ Ctrl, + Shift, % Alt) run their macro; Ctrl+Z is Undo.</summary>

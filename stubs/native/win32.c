@@ -147,6 +147,7 @@ void keybd_event(unsigned char vk, unsigned char scan, int flags, long extra) {
     default:
         if (vk >= 'A' && vk <= 'Z') sym = XK_a + (vk - 'A');
         else if (vk >= 112 && vk <= 135) sym = XK_F1 + (vk - 112);
+        else if (vk >= 37 && vk <= 40) sym = XK_Left + (vk - 37);
         else return;
     }
     code = XKeysymToKeycode(d, sym);
@@ -163,11 +164,14 @@ int SetCursorPos(int x, int y) {
     return 1;
 }
 
-/* mouse_event: MOUSEEVENTF_LEFTDOWN (2) and LEFTUP (4) press and release the left button where the pointer is. */
+/* mouse_event: MOUSEEVENTF_LEFTDOWN (2) and LEFTUP (4) press and release the left button where the pointer is,
+ * RIGHTDOWN (8) and RIGHTUP (16) the right one. */
 void mouse_event(int flags, int dx, int dy, int data, long extra) {
     Display *d = display();
     if (!d) return;
     if (flags & 2) XTestFakeButtonEvent(d, 1, True, CurrentTime);
     if (flags & 4) XTestFakeButtonEvent(d, 1, False, CurrentTime);
+    if (flags & 8) XTestFakeButtonEvent(d, 3, True, CurrentTime);
+    if (flags & 16) XTestFakeButtonEvent(d, 3, False, CurrentTime);
     XSync(d, False);
 }
