@@ -79,7 +79,7 @@ Public Class 表格合并
             .Show()
         End With
         tmpstr = ""
-        For i = 0 To fd.SelectedItems.Count
+        For i = 1 To fd.SelectedItems.Count
             tmpstr = tmpstr & (Chr(10)) & "" & (fd.SelectedItems(i))
         Next
         ' Mid from position 2 drops the leading Chr(10) added before the first entry.
@@ -98,7 +98,7 @@ Public Class 表格合并
             xlApp.DisplayAlerts = False
             xlApp.ScreenUpdating = False
             Dim i%
-            For i = 0 To UBound(ShtArr) - 1
+            For i = 0 To UBound(ShtArr)
                 BookStr = ShtArr(i)
                 wb = xlApp.Workbooks.Open(BookStr)
                 ' The workbook is opened only to read its sheet names. Its window is hidden, and

@@ -87,7 +87,7 @@ Public Class 批量转换表格格式
             If mSub = 1 Then
                 Dim mFilePath As String
                 mFilePath = getFileN(oldExcelFilePath, 4)
-                mDistFolder = Replace(mFilePath, oldExcelFilePath, toolFolderPath)
+                mDistFolder = Replace(mFilePath, path, toolFolderPath)
 
                 If Not Dir(mDistFolder, FileAttribute.Directory) <> "" Then
                     MkDir(mDistFolder)

@@ -521,5 +521,13 @@ Public Class DialogTests
         Press(f.Button1)
         Dim made As Excel.Worksheet = App.ActiveWorkbook.Sheets(1)
         Assert.That(made.Range("A1:C3").Value, [Is].EqualTo(New Object(,) {{"原表名称", "名", "额"}, {book.Name & "|一", "甲", 1.0}, {book.Name & "|二", "乙", 2.0}}))
+        Dim path As String = IO.Path.Combine(Harness.Temp, "合并来源.xlsx")
+        book.SaveAs(path)
+        book.Close()
+        f = Open(Of Global.Excel工具.表格合并)("表格合并")
+        Harness.Answer("file:" & path)
+        f.TabControl1.SelectedIndex = 3
+        Application.DoEvents()
+        Assert.That(f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()), [Is].EqualTo({"合并来源.xlsx", "一", "二"}), "the browse tab lists the picked file's sheets")
     End Sub
 End Class

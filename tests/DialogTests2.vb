@@ -212,19 +212,23 @@ Public Class DialogTests2
     <Test>
     Public Sub WorkbooksOfAFolderAreConvertedIntoItsSubfolder()
         Dim dir As String = IO.Path.Combine(Harness.Temp, "转换")
-        IO.Directory.CreateDirectory(dir)
-        Dim b As Excel.Workbook = App.Workbooks.Add()
-        b.Sheets(1).Range("A1").Value = "旧"
-        b.SaveAs(IO.Path.Combine(dir, "旧表.xls"), 56)
-        b.Close()
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "子"))
+        For Each name As String In {"旧表.xls", IO.Path.Combine("子", "子表.xls")}
+            Dim b As Excel.Workbook = App.Workbooks.Add()
+            b.Sheets(1).Range("A1").Value = "旧"
+            b.SaveAs(IO.Path.Combine(dir, name), 56)
+            b.Close()
+        Next
         Harness.NewBook()
         Dim f = Open(Of Global.Excel工具.批量转换表格格式)("批量转换表格格式")
-        f.FolderPath_Text.Text = dir
+        Harness.Answer("text:" & dir)
+        DialogTests.Raise(f.FolderPath_Text, "DoubleClick", EventArgs.Empty)
         f.xlsToxlsx_Rab.Checked = True
-        f.Sub_Chk.Checked = False
+        f.Sub_Chk.Checked = True
         Press(f.Button1, "No")
         Dim converted As String = IO.Path.Combine(dir, "转换后", "旧表.xlsx")
         Assert.That(IO.File.Exists(converted), converted)
+        Assert.That(IO.File.Exists(IO.Path.Combine(dir, "转换后", "子", "子表.xlsx")), "a subfolder's file keeps its subfolder")
         Assert.That(App.Workbooks.Open(converted).Sheets(1).Range("A1").Value, [Is].EqualTo("旧"))
     End Sub
 

@@ -14,6 +14,8 @@ Public Class StartTests
             Dim tools = Harness.Window.MenuItem("JingdianMenuGroup1", g.Name).DropDownItems.OfType(Of ToolStripMenuItem)().Select(Function(i) i.Text)
             Assert.That(tools, [Is].EqualTo(lines.Where(Function(l) l(0) = g.Text).Select(Function(l) l(2))), g.Text)
         Next
+        Dim own = Harness.Window.MenuItem("SysGroup", "sysMenu-3").DropDownItems.OfType(Of ToolStripMenuItem)().Select(Function(i) i.Text)
+        Assert.That(own, [Is].EqualTo({"刷新菜单", "打开自己工具所在文件夹", "查看添加自己工具的方法"}), "自己的工具 on a new install")
     End Sub
 
     <Test>
