@@ -249,8 +249,7 @@ Namespace Microsoft.Office.Interop.Excel
                 values.Add(a)
             Next
             If Args IsNot Nothing Then values.AddRange(Args)
-            If i < 0 Then book = If(Workbooks.List.Select(Function(b) b.Name).FirstOrDefault(Function(n) MacroMethod(n, name) IsNot Nothing), "")
-            Dim mi As MethodInfo = MacroMethod(book, name)
+            Dim mi As MethodInfo = If(i < 0, Workbooks.List.Select(Function(b) MacroMethod(b.Name, name)).FirstOrDefault(Function(x) x IsNot Nothing), MacroMethod(book, name))
             If mi Is Nothing OrElse mi.GetParameters().Length <> values.Count Then Throw MacroError(m)
             Try
                 Return mi.Invoke(Nothing, values.ToArray())

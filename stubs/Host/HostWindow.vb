@@ -75,7 +75,6 @@ Namespace ExcelHost
                 win.Selected = sh.Book.SheetList.GetRange(Math.Min(a, z), Math.Abs(a - z) + 1).Where(Function(x) x.Visible = -1).ToList()
             ElseIf right AndAlso grouped.Contains(sh) Then
                 sh.Activate()
-                win.Selected = grouped
             Else
                 sh.Select()
             End If
