@@ -397,14 +397,14 @@ Public Class 表格合并
                         ' closed if it was opened from a path.
                         If .UsedRange.Count = 1 Then GoTo ContinueF
                         Arrto = .UsedRange.value
-                        ' EndRow is replaced by the row count of the used range, so each sheet is
-                        ' read down to its last used row.
-                        EndRow = UBound(Arrto)
+                        ' EndRow is the row count of the used range less 至倒数 N, plus 1, so each
+                        ' sheet is read down to N - 1 rows above its last used row.
+                        EndRow = UBound(Arrto) - Val(Me.EndCom.Text) + 1
                         ArrCol = UBound(Arrto, 2)
                         If (.FilterMode = True) Then .Cells.AutoFilter()
-                        ' Column A gets "book|sheet" on as many rows as the source has. For
-                        ' example, 10 rows at Bnumber1 = 5 fill A5:A14. Data goes from column B.
-                        NewWorkbook.Sheets(1).Cells(Bnumber1, 1).Resize(EndRow).Value = RowNumber & "|" & TmpStr
+                        ' Column A gets "book|sheet" on as many rows as are copied. For
+                        ' example, rows 2 to 11 at Bnumber1 = 5 fill A5:A14. Data goes from column B.
+                        NewWorkbook.Sheets(1).Cells(Bnumber1, 1).Resize(EndRow - ThisNumber + 1).Value = RowNumber & "|" & TmpStr
                         '读取
                         If Reserved_Check.Checked = True Then
                             ' Copy keeps source formatting. The other branch writes values only,

@@ -389,18 +389,21 @@ Public Class DialogTests
         IO.Directory.CreateDirectory(dir)
         IO.File.WriteAllText(IO.Path.Combine(dir, "甲.txt"), "123")
         IO.File.WriteAllText(IO.Path.Combine(dir, "乙.csv"), "1")
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "sub"))
+        IO.File.WriteAllText(IO.Path.Combine(dir, "sub", "丙.txt"), "1")
         Harness.NewBook()
         Dim f = Open(Of Global.Excel工具.获取文件名称列表)("获取文件名称列表")
         Harness.Answer("text:" & dir)
         Raise(f.Path_Text, "DoubleClick", EventArgs.Empty)
         f.Suffix_Com.Text = "*.txt"
-        f.IsSub_Chk.Checked = False
+        f.IsSub_Chk.Checked = True
         f.Link_Chk.Checked = True
         Press(f.Button1)
         Assert.That(App.Range("B4:C4").Value, [Is].EqualTo(New Object(,) {{"文件列表", "甲.txt"}}), "the parent folder's name")
         Assert.That({App.Range("A4").Text, App.Range("A4").Value}, [Is].All.EndWith("甲.txt"), "a linked path keeps its text")
         Assert.That(App.Range("E4").Value, [Is].EqualTo(3.0))
-        Assert.That(App.Range("C5").Value, [Is].Null, "only the chosen type")
+        Assert.That(App.Range("A5").Value, [Is].EqualTo(App.Range("A4").Value.Replace("甲.txt", "sub\丙.txt")), "a subfolder's file, written with \")
+        Assert.That(App.Range("C6").Value, [Is].Null, "only the chosen type")
     End Sub
 
     <Test>
@@ -507,10 +510,10 @@ Public Class DialogTests
     Public Sub TickedSheetsAreStackedIntoANewWorkbook()
         Dim book As Excel.Workbook = Harness.NewBook()
         book.Sheets(1).Name = "一"
-        book.Sheets(1).Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"甲", 1}}
+        book.Sheets(1).Range("A1:B3").Value = New Object(,) {{"名", "额"}, {"甲", 1}, {"合计", 1}}
         Dim second As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
         second.Name = "二"
-        second.Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"乙", 2}}
+        second.Range("A1:B4").Value = New Object(,) {{"名", "额"}, {"乙", 2}, {"丙", 3}, {"合计", 5}}
         Dim f = Open(Of Global.Excel工具.表格合并)("表格合并")
         f.ShtRaButton.Checked = True
         For Each item As ListViewItem In f.L1.Items
@@ -520,7 +523,7 @@ Public Class DialogTests
         f.EndCom.Text = "2"
         Press(f.Button1)
         Dim made As Excel.Worksheet = App.ActiveWorkbook.Sheets(1)
-        Assert.That(made.Range("A1:C3").Value, [Is].EqualTo(New Object(,) {{"原表名称", "名", "额"}, {book.Name & "|一", "甲", 1.0}, {book.Name & "|二", "乙", 2.0}}))
+        Assert.That(made.Range("A1:C5").Value, [Is].EqualTo(New Object(,) {{"原表名称", "名", "额"}, {book.Name & "|一", "甲", 1.0}, {book.Name & "|二", "乙", 2.0}, {book.Name & "|二", "丙", 3.0}, {Nothing, Nothing, Nothing}}), "each block labelled on its rows, 至倒数 2 leaves out 合计")
         Dim path As String = IO.Path.Combine(Harness.Temp, "合并来源.xlsx")
         book.SaveAs(path)
         book.Close()

@@ -164,23 +164,29 @@ Namespace Scripting
     End Class
 
     Public Class Folder
+        Private ReadOnly mLocal As String
+        ''' <summary>The folder written with "\", as the pickers give it.</summary>
         Public ReadOnly Property Path As String
+            Get
+                Return mLocal.Replace(IO.Path.DirectorySeparatorChar, "\"c)
+            End Get
+        End Property
         Friend Sub New(ByVal path As String)
-            Me.Path = path.TrimEnd(IO.Path.DirectorySeparatorChar)
+            mLocal = path.TrimEnd(IO.Path.DirectorySeparatorChar)
         End Sub
         Public ReadOnly Property Name As String
             Get
-                Return IO.Path.GetFileName(Path)
+                Return IO.Path.GetFileName(mLocal)
             End Get
         End Property
         Public ReadOnly Property Files As List(Of File)
             Get
-                Return IO.Directory.GetFiles(Path).OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) New File(f)).ToList()
+                Return IO.Directory.GetFiles(mLocal).OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) New File(f)).ToList()
             End Get
         End Property
         Public ReadOnly Property SubFolders As List(Of Folder)
             Get
-                Return IO.Directory.GetDirectories(Path).OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) New Folder(f)).ToList()
+                Return IO.Directory.GetDirectories(mLocal).OrderBy(Function(f) f, StringComparer.Ordinal).Select(Function(f) New Folder(f)).ToList()
             End Get
         End Property
     End Class
