@@ -398,8 +398,10 @@ Public Class 表格合并
                         If .UsedRange.Count = 1 Then GoTo ContinueF
                         Arrto = .UsedRange.value
                         ' EndRow is the row count of the used range less 至倒数 N, plus 1, so each
-                        ' sheet is read down to N - 1 rows above its last used row.
+                        ' sheet is read down to N - 1 rows above its last used row. A sheet with no
+                        ' row left between the two is skipped like an empty one.
                         EndRow = UBound(Arrto) - Val(Me.EndCom.Text) + 1
+                        If EndRow < ThisNumber Then GoTo ContinueF
                         ArrCol = UBound(Arrto, 2)
                         If (.FilterMode = True) Then .Cells.AutoFilter()
                         ' Column A gets "book|sheet" on as many rows as are copied. For

@@ -514,16 +514,19 @@ Public Class DialogTests
         Dim second As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
         second.Name = "二"
         second.Range("A1:B4").Value = New Object(,) {{"名", "额"}, {"乙", 2}, {"丙", 3}, {"合计", 5}}
+        Dim third As Excel.Worksheet = book.Sheets.Add(After:=second)
+        third.Name = "三"
+        third.Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"合计", 0}}
         Dim f = Open(Of Global.Excel工具.表格合并)("表格合并")
         f.ShtRaButton.Checked = True
         For Each item As ListViewItem In f.L1.Items
-            item.Checked = item.Text.Trim() = "一" OrElse item.Text.Trim() = "二"
+            item.Checked = item.Text.Trim() = "一" OrElse item.Text.Trim() = "二" OrElse item.Text.Trim() = "三"
         Next
         f.StartCom.Text = "2"
         f.EndCom.Text = "2"
         Press(f.Button1)
         Dim made As Excel.Worksheet = App.ActiveWorkbook.Sheets(1)
-        Assert.That(made.Range("A1:C5").Value, [Is].EqualTo(New Object(,) {{"原表名称", "名", "额"}, {book.Name & "|一", "甲", 1.0}, {book.Name & "|二", "乙", 2.0}, {book.Name & "|二", "丙", 3.0}, {Nothing, Nothing, Nothing}}), "each block labelled on its rows, 至倒数 2 leaves out 合计")
+        Assert.That(made.Range("A1:C5").Value, [Is].EqualTo(New Object(,) {{"原表名称", "名", "额"}, {book.Name & "|一", "甲", 1.0}, {book.Name & "|二", "乙", 2.0}, {book.Name & "|二", "丙", 3.0}, {Nothing, Nothing, Nothing}}), "each block labelled on its rows, 至倒数 2 leaves out 合计, and all of 三")
         Dim path As String = IO.Path.Combine(Harness.Temp, "合并来源.xlsx")
         book.SaveAs(path)
         book.Close()
@@ -531,6 +534,6 @@ Public Class DialogTests
         Harness.Answer("file:" & path)
         f.TabControl1.SelectedIndex = 3
         Application.DoEvents()
-        Assert.That(f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()), [Is].EqualTo({"合并来源.xlsx", "一", "二"}), "the browse tab lists the picked file's sheets")
+        Assert.That(f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()), [Is].EqualTo({"合并来源.xlsx", "一", "二", "三"}), "the browse tab lists the picked file's sheets")
     End Sub
 End Class
