@@ -183,8 +183,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If m Is Nothing Then
                     r = New Range(Sheet, A.R1, A.C1, A.R1, A.C1)
                 Else
-                    Dim ad As IXLRangeAddress = m.RangeAddress
-                    r = New Range(Sheet, ad.FirstAddress.RowNumber, ad.FirstAddress.ColumnNumber, ad.LastAddress.RowNumber, ad.LastAddress.ColumnNumber)
+                    r = New Range(Sheet, m.RangeAddress)
                 End If
                 If None(Index) Then Return r
                 Return r.Item(Index)
@@ -211,7 +210,7 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each p As Rect In parts
                     If p.CellCount = 1 Then Continue For
                     For Each m As IXLRange In Sheet.WS.MergedRanges.ToList()
-                        If New Range(Sheet, p.R1, p.C1, p.R2, p.C2).IntersectWith(New Range(Sheet, m.RangeAddress.FirstAddress.RowNumber, m.RangeAddress.FirstAddress.ColumnNumber, m.RangeAddress.LastAddress.RowNumber, m.RangeAddress.LastAddress.ColumnNumber)) IsNot Nothing Then m.Unmerge()
+                        If New Range(Sheet, p.R1, p.C1, p.R2, p.C2).IntersectWith(New Range(Sheet, m.RangeAddress)) IsNot Nothing Then m.Unmerge()
                     Next
                     Dim first As Object = ReadCell(Cell(p.R1, p.C1))
                     For r As Integer = p.R1 To p.R2
@@ -227,8 +226,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Sub UnMerge()
             For Each m As IXLRange In Sheet.WS.MergedRanges.ToList()
-                Dim ad As IXLRangeAddress = m.RangeAddress
-                If IntersectWith(New Range(Sheet, ad.FirstAddress.RowNumber, ad.FirstAddress.ColumnNumber, ad.LastAddress.RowNumber, ad.LastAddress.ColumnNumber)) IsNot Nothing Then m.Unmerge()
+                If IntersectWith(New Range(Sheet, m.RangeAddress)) IsNot Nothing Then m.Unmerge()
             Next
             Changed()
         End Sub

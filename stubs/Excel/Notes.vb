@@ -181,7 +181,7 @@ Namespace Microsoft.Office.Interop.Excel
             For Each a As Rect In mRange.Rects
                 Dim target As New Range(mRange.Sheet, a.R1, a.C1, a.R2, a.C2)
                 For Each dv As IXLDataValidation In mRange.Sheet.WS.DataValidations.ToList()
-                    If dv.Ranges.Any(Function(x) target.IntersectWith(New Range(mRange.Sheet, x.RangeAddress.FirstAddress.RowNumber, x.RangeAddress.FirstAddress.ColumnNumber, x.RangeAddress.LastAddress.RowNumber, x.RangeAddress.LastAddress.ColumnNumber)) IsNot Nothing) Then
+                    If dv.Ranges.Any(Function(x) target.IntersectWith(New Range(mRange.Sheet, x.RangeAddress)) IsNot Nothing) Then
                         mRange.Sheet.WS.DataValidations.Delete(Function(x) x Is dv)
                     End If
                 Next
@@ -230,7 +230,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Friend Function Formats() As List(Of IXLConditionalFormat)
-            Return mRange.Sheet.WS.ConditionalFormats.Where(Function(cf) cf.Ranges.Any(Function(x) mRange.IntersectWith(New Range(mRange.Sheet, x.RangeAddress.FirstAddress.RowNumber, x.RangeAddress.FirstAddress.ColumnNumber, x.RangeAddress.LastAddress.RowNumber, x.RangeAddress.LastAddress.ColumnNumber)) IsNot Nothing)).ToList()
+            Return mRange.Sheet.WS.ConditionalFormats.Where(Function(cf) cf.Ranges.Any(Function(x) mRange.IntersectWith(New Range(mRange.Sheet, x.RangeAddress)) IsNot Nothing)).ToList()
         End Function
 
         Public ReadOnly Property Count As Integer

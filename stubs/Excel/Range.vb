@@ -11,6 +11,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub New(ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer)
             Me.R1 = r1 : Me.C1 = c1 : Me.R2 = r2 : Me.C2 = c2
         End Sub
+        ''' <summary>The rows and columns of a ClosedXML range address.</summary>
+        Public Sub New(ByVal a As IXLRangeAddress)
+            Me.New(a.FirstAddress.RowNumber, a.FirstAddress.ColumnNumber, a.LastAddress.RowNumber, a.LastAddress.ColumnNumber)
+        End Sub
         Public ReadOnly Property CellCount As Long
             Get
                 Return CLng(R2 - R1 + 1) * (C2 - C1 + 1)
@@ -27,6 +31,10 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend Sub New(ByVal sheet As Worksheet, ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer, Optional ByVal mode As Integer = 0)
             Me.New(sheet, New List(Of Rect) From {New Rect(r1, c1, r2, c2)}, mode)
+        End Sub
+
+        Friend Sub New(ByVal sheet As Worksheet, ByVal a As IXLRangeAddress)
+            Me.New(sheet, New List(Of Rect) From {New Rect(a)})
         End Sub
 
         Friend Sub New(ByVal sheet As Worksheet, ByVal rects As List(Of Rect), Optional ByVal mode As Integer = 0)
@@ -523,7 +531,7 @@ Namespace Microsoft.Office.Interop.Excel
             If used IsNot Nothing Then used.Fill(Nothing, Sub(c, v) c.Clear())
             For Each a As Rect In Rects
                 For Each m As IXLRange In Sheet.WS.MergedRanges.ToList()
-                    If New Range(Sheet, a.R1, a.C1, a.R2, a.C2).IntersectWith(New Range(Sheet, m.RangeAddress.FirstAddress.RowNumber, m.RangeAddress.FirstAddress.ColumnNumber, m.RangeAddress.LastAddress.RowNumber, m.RangeAddress.LastAddress.ColumnNumber)) IsNot Nothing Then m.Unmerge()
+                    If New Range(Sheet, a.R1, a.C1, a.R2, a.C2).IntersectWith(New Range(Sheet, m.RangeAddress)) IsNot Nothing Then m.Unmerge()
                 Next
             Next
         End Sub

@@ -18,7 +18,7 @@ Namespace Microsoft.Office.Interop.Excel
             mActive = mSel
             ' A sheet read from a file gets back the selection and active cell saved in it (StoreSelection). ClosedXML
             ' writes the active cell ahead of the selected areas, so an area inside another one is dropped.
-            Dim areas As List(Of Rect) = ws.SelectedRanges.Select(Function(r) New Rect(r.RangeAddress.FirstAddress.RowNumber, r.RangeAddress.FirstAddress.ColumnNumber, r.RangeAddress.LastAddress.RowNumber, r.RangeAddress.LastAddress.ColumnNumber)).ToList()
+            Dim areas As List(Of Rect) = ws.SelectedRanges.Select(Function(r) New Rect(r.RangeAddress)).ToList()
             areas = areas.Where(Function(a) Not areas.Any(Function(b) Not b.Equals(a) AndAlso b.R1 <= a.R1 AndAlso b.C1 <= a.C1 AndAlso b.R2 >= a.R2 AndAlso b.C2 >= a.C2)).ToList()
             If areas.Count > 0 Then mSel = New Range(Me, areas)
             If ws.ActiveCell IsNot Nothing Then mActive = New Range(Me, ws.ActiveCell.Address.RowNumber, ws.ActiveCell.Address.ColumnNumber, ws.ActiveCell.Address.RowNumber, ws.ActiveCell.Address.ColumnNumber)
@@ -129,8 +129,7 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim u As IXLRange = WS.RangeUsed(XLCellsUsedOptions.Contents Or XLCellsUsedOptions.MergedRanges)
                 If u Is Nothing Then Return New Range(Me, 1, 1, 1, 1)
-                Dim a As IXLRangeAddress = u.RangeAddress
-                Return New Range(Me, a.FirstAddress.RowNumber, a.FirstAddress.ColumnNumber, a.LastAddress.RowNumber, a.LastAddress.ColumnNumber)
+                Return New Range(Me, u.RangeAddress)
             End Get
         End Property
 
