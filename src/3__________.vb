@@ -103,6 +103,8 @@ Public Class 根据模板批量生成表格
                 If IsReference(stringinputtemp) Then
                     If stringinputtemp.count > 1 Then
                         Msgboxa("不能选择多个区域", 1)
+                        oldsheet.activate()
+                        Me.TopMost = True
                         Exit Sub
                     End If
                     ' The tag is the 1-based list row, then the header text up to its first "】",
@@ -188,7 +190,7 @@ Public Class 根据模板批量生成表格
                 tmpCellvalue = Reg.RegexReplace(newtemp(iRow, iCol), chaifeicol, "")
                 ' Excel sheet names allow at most 31 characters. Cutting to 28 leaves room for the
                 ' duplicate number added below.
-                If Len(tmpCellvalue) > 30 Then
+                If Len(tmpCellvalue) > 28 Then
                     tmpCellvalue = .WorksheetFunction.Left(tmpCellvalue, 28)
                 End If
                 ' The first occurrence keeps the plain name; repeats get 1, 2, …, giving "名称",
@@ -226,7 +228,8 @@ Public Class 根据模板批量生成表格
         Msgboxa("批量生成完成", 1)
         Me.Dispose()
         Exit Sub
-ErrHandle: Msgboxa(Err.Description, 1)
+ErrHandle: xlApp.ScreenUpdating = True
+        Msgboxa(Err.Description, 1)
     End Sub
 
     Private Sub Column_Com_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Column_Com.SelectedIndexChanged
