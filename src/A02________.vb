@@ -55,15 +55,15 @@ Public Class 多表格分别合并
                 If dic.exists(sstr) = True Then
                     k = k + 1
                     lastRow = book_A.sheets(sstr).range("a65536").end(3).row
-                    ' A last row of 1 is taken as an empty sheet, so the first block starts at row
-                    ' 1; later blocks start one row below column A's last filled cell.
-                    If lastRow = 1 Then
+                    ' A last row of 1 with an empty A1 is taken as an empty sheet, so the first block
+                    ' starts at row 1; later blocks start one row below column A's last filled cell.
+                    If lastRow = 1 AndAlso Len(book_A.sheets(sstr).range("a1").text) = 0 Then
                         lastRow = 1
                     Else
                         lastRow = lastRow + 1
                     End If
-                    yj_r = new_Share.GetMaxR(Nothing)
-                    yj_c = new_Share.GetMaxC(Nothing)
+                    yj_r = new_Share.GetMaxR(sheetA)
+                    yj_c = new_Share.GetMaxC(sheetA)
 
                     '复制并粘贴 
                     book_A.sheets(sstr).range("a" & CStr(lastRow)).resize(yj_r).value = book_B.name
@@ -74,6 +74,7 @@ Public Class 多表格分别合并
                 End If
             Next
             book_B.close(False)
+            book_B = Nothing
         Next
         xlApp.DisplayAlerts = True '打开系统警告对话框
         xlApp.ScreenUpdating = True '打开屏幕刷新
@@ -90,6 +91,9 @@ Public Class 多表格分别合并
         Exit Sub
 myerr:
         Msgboxa(Err.Description, 1)
+        If Not book_B Is Nothing Then book_B.close(False)
+        xlApp.DisplayAlerts = True '打开系统警告对话框
+        xlApp.ScreenUpdating = True '打开屏幕刷新
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

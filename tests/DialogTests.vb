@@ -471,7 +471,7 @@ Public Class DialogTests
         src.Sheets(1).Name = "一月"
         src.Sheets(1).Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"甲", 5}}
         src.Sheets.Add(After:=src.Sheets(1)).Name = "二月"
-        src.Sheets("二月").Range("A1:B2").Value = New Object(,) {{"名", "额"}, {"乙", 7}}
+        src.Sheets("二月").Range("A1:B3").Value = New Object(,) {{"名", "额"}, {"乙", 7}, {"丙", 8}}
         src.Sheets("一月").Activate()
         src.SaveAs(path)
         src.Close()
@@ -481,7 +481,7 @@ Public Class DialogTests
         Press(f.Button1, "file:" & path)
         Dim merged As Excel.Workbook = App.ActiveWorkbook
         Assert.That(merged.Sheets("一月").Range("A1:C2").Value, [Is].EqualTo(New Object(,) {{"分公司.xlsx", "名", "额"}, {"分公司.xlsx", "甲", 5.0}}))
-        Assert.That(merged.Sheets("二月").Range("C2").Value, [Is].EqualTo(7.0))
+        Assert.That(merged.Sheets("二月").Range("C2:C3").Value, [Is].EqualTo(New Object(,) {{7.0}, {8.0}}), "a sheet's block is as tall as that sheet")
     End Sub
 
     <Test>
