@@ -313,11 +313,11 @@ err:
                 n = n + 1
                 sheetName = wb.name
                 If sheetName = nowBook Then
-                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, "●  " & sheetName, , , , sheetName, "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
+                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, "●  " & XmlAttr(sheetName), , , , XmlAttr(sheetName), "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
 
                 Else
 
-                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, sheetName, , , , sheetName, "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
+                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, XmlAttr(sheetName), , , , XmlAttr(sheetName), "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
                 End If
 
 
@@ -327,11 +327,11 @@ err:
                 n = n + 1
                 sheetName = sht.name
                 If nowSheetName = sheetName And BookName = nowBook Then
-                    xml = xml & GetXML("button ", "SysButton" & n, "●  " & sheetName, "ShtButton_onAction", , , BookName & "|" & sheetName, "ExcelButton_getImage", , , "-") & vbLf
+                    xml = xml & GetXML("button ", "SysButton" & n, "●  " & XmlAttr(sheetName), "ShtButton_onAction", , , XmlAttr(BookName & "|" & sheetName), "ExcelButton_getImage", , , "-") & vbLf
 
                 Else
 
-                    xml = xml & GetXML("button ", "SysButton" & n, sheetName, "ShtButton_onAction", , , BookName & "|" & sheetName, "ExcelButton_getImage", , , "-") & vbLf
+                    xml = xml & GetXML("button ", "SysButton" & n, XmlAttr(sheetName), "ShtButton_onAction", , , XmlAttr(BookName & "|" & sheetName), "ExcelButton_getImage", , , "-") & vbLf
                 End If
 
             Next
@@ -367,7 +367,7 @@ err:
 
                 ' The full path is the tag, which OpenFolder_onAction opens or, with Shift
                 ' held, removes from the list.
-                xml = xml & GetXML("button", "rxbtnDyna" & i, nLabel, "OpenFolder_onAction", , "Folder", Folder, , , , "-") & vbLf
+                xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(nLabel), "OpenFolder_onAction", , "Folder", XmlAttr(Folder), , , , "-") & vbLf
             Next
         End If
         xml = xml & GetXML("menuSeparator ", "menuSeparator3", , , , , , , , , "添加常用") & vbLf
@@ -396,7 +396,7 @@ err:
 
                 nLabel = Left(File, 2) & "> " & getFileN(File, 0)
 
-                xml = xml & GetXML("button", "rxbtnDyna" & i, nLabel, "OpenFile_onAction", , "FileSaveAsExcel97_2003", File, , , , "-") & vbLf
+                xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(nLabel), "OpenFile_onAction", , "FileSaveAsExcel97_2003", XmlAttr(File), , , , "-") & vbLf
             Next
         End If
         xml = xml & GetXML("menuSeparator ", "menuSeparator3", , , , , , , , , "添加常用") & vbLf
@@ -579,10 +579,10 @@ err:
                 ' A trailing backslash marks a folder. It becomes a nested dynamic menu tagged
                 ' with its path, which GetMyList_getContent recognises and lists the same way.
                 If Item Like "*\" Then
-                    xml = xml & GetXML("dynamicMenu", "rxbtnDyna" & i, nLabel, , , , Item, "getImage_Group", , "GetMyList_getContent", "-") & vbLf
+                    xml = xml & GetXML("dynamicMenu", "rxbtnDyna" & i, XmlAttr(nLabel), , , , XmlAttr(Item), "getImage_Group", , "GetMyList_getContent", "-") & vbLf
                 Else
 
-                    xml = xml & GetXML("button", "rxbtnDyna" & i, nLabel, "RunMyTool_onAction", , , Item, "getImage_File", , , "-") & vbLf
+                    xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(nLabel), "RunMyTool_onAction", , , XmlAttr(Item), "getImage_File", , , "-") & vbLf
 
                 End If
             Next
@@ -608,7 +608,7 @@ err:
                 Item = FileArr(i)
                 If FileExists(Item) Then
                     Label = getFileN(Item, 0)
-                    xml = xml & GetXML("button", "rxbtnDyna" & i, Left(Item, 2) & "> " & Label, "OpenFile_onAction", Item, , Item, "getImage_File", , , "-") & vbLf
+                    xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(Left(Item, 2) & "> " & Label), "OpenFile_onAction", XmlAttr(Item), , XmlAttr(Item), "getImage_File", , , "-") & vbLf
                 End If
 
 
@@ -921,7 +921,7 @@ err:
     Public Function getImage_Group(ByVal control As Office.IRibbonControl)
         On Error Resume Next
         Dim Imgs, n As String
-        If CDbl(control.Tag) = 1 Then
+        If IsNumeric(control.Tag) AndAlso CDbl(control.Tag) = 1 Then
             n = "快速录入多级文本内容"
         Else
             n = "Group"
@@ -1177,6 +1177,9 @@ err:
     ''' </summary>
     Private Function GetIndex(ByVal control As Office.IRibbonControl, ByVal mType As String) As Byte
         Return Val(Replace(control.Id, mType, ""))
+    End Function
+    Private Function XmlAttr(ByVal s As String) As String
+        Return Replace(Replace(Replace(s, "&", "&amp;"), "'", "&apos;"), "<", "&lt;")
     End Function
     Private Shared Function GetResourceText(ByVal resourceName As String) As String
         Dim asm As Assembly = Assembly.GetExecutingAssembly()

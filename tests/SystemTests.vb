@@ -114,7 +114,7 @@ Public Class SystemTests
 
     <Test>
     Public Sub OpenedBooksAreRecentFilesAndFavouritesCanBeAddedAndRemoved()
-        Dim path As String = IO.Path.Combine(Harness.Temp, "常用.xlsx")
+        Dim path As String = IO.Path.Combine(Harness.Temp, "R&D常用.xlsx")
         Harness.NewBook().SaveAs(path)
         App.ActiveWorkbook.Close()
         App.Workbooks.Open(path)
