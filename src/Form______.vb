@@ -54,14 +54,13 @@ Public Class 生成随机数
         ' Taken before any cell is written.
         SaveToXmlRng(xR)
         With xlApp
+            '初始化随机数生成器
+            Randomize()
             For Each nowCell In xR
 RRR:
-                '初始化随机数生成器
-                Randomize()
-                ' The span is max-min+1, so a draw can exceed max by up to 1. Text rounds it to
-                ' mTxt and the clamps pull it back, e.g. 0–100, 0 places, Rnd 0.995: 100.5, "101",
-                ' then 100.
-                rNumber = .Text((maxValue - minValue + 1) * Rnd() + minValue, mTxt)
+                ' Draws one of the evenly spaced steps (10^-places) from min to max with equal
+                ' chance; Text formats it to mTxt and the clamps keep it within min and max.
+                rNumber = .Text(Int((Math.Round((maxValue - minValue) * 10 ^ myDecimal) + 1) * Rnd()) / 10 ^ myDecimal + minValue, mTxt)
                 If rNumber > maxValue Then rNumber = maxValue
                 If rNumber < minValue Then rNumber = minValue
                 If mRepeat Then
