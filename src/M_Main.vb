@@ -129,6 +129,7 @@ L0:
                 mFiles = Split(mList, vbLf)
                 xlApp.ScreenUpdating = False
                 xlApp.DisplayAlerts = False
+                Try
                 With xlApp
                     For i = 0 To UBound(mFiles)
                         Book = .Workbooks.Open(mFiles(i), 0)
@@ -144,12 +145,17 @@ L0:
                         Next
                         Book.save()
                         Book.Close()
+                        Book = Nothing
                         .StatusBar = "正在批量运行工具，请稍等... " & mFiles(i)
                     Next
                     .StatusBar = False
                 End With
+                Finally
                 xlApp.DisplayAlerts = True
                 xlApp.ScreenUpdating = True
+                xlApp.StatusBar = False
+                If Book IsNot Nothing Then Book.Close(False)
+                End Try
                 Msgboxa("批量运行完成", 1)
             End If
         End If
@@ -252,7 +258,7 @@ L0:
                     If Asc(Right(mText, 1)) = 0 Then
                         mText = Left(mText, Len(mText) - 1)
                     End If
-                    If mText Like "*" & DeleteText Then
+                    If mText = DeleteText Then
                         mFound = True
                     Else
                         mDic(mText) = 0
@@ -463,6 +469,7 @@ L0:
         Dim mImagePath As String
         Dim soTool As Object, mToolName, mToolButtonName, mToolTips, mToolTag, mImage As String, ShowImage As Boolean
         Dim mPicture As stdole.IPictureDisp
+        Dim mIcon As System.Drawing.Image
         Dim mButton As CommandBarButton
         With xlApp
             .CommandBars(tmpt).Delete()
@@ -491,7 +498,9 @@ L0:
                             .FaceId = Val(mImage)
                             If mToolName Like "★*" Then .FaceId = 482
                         Else
-                            mPicture = CovertImage.Convert(System.Drawing.Image.FromFile(mImagePath))
+                            mIcon = System.Drawing.Image.FromFile(mImagePath)
+                            mPicture = CovertImage.Convert(mIcon)
+                            mIcon.Dispose()
                             .Picture = mPicture
                         End If
                     End With
@@ -891,6 +900,7 @@ L0:
         Dim mTag As String, mCaption As String, mImagePath As String, mMenuText As String
         Dim mList As Object
         Dim mButton As CommandBarButton
+        Dim mIcon As System.Drawing.Image
         For Each mControl In xlApp.CommandBars(MenuName).Controls
             mTag = mControl.tag
             If mTag <> "" Then
@@ -916,7 +926,9 @@ L0:
                         .Caption = mCaption
                         .Tag = mTag
                         .OnAction = "Excel工具.xla!'FastMenu'"
-                        .Picture = CovertImage.Convert(System.Drawing.Image.FromFile(mImagePath))
+                        mIcon = System.Drawing.Image.FromFile(mImagePath)
+                        .Picture = CovertImage.Convert(mIcon)
+                        mIcon.Dispose()
                     End With
                 Next
             End With
