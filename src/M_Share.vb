@@ -39,7 +39,7 @@ Public Class M_Share
             '返回选择区域
             GetSelectToRng = xlApp.Intersect(xlApp.ActiveSheet.UsedRange, xlApp.Selection)
         Else
-            GetSelectToRng = xlApp.Intersect(mSht.UsedRange, mSht.Selection)
+            GetSelectToRng = xlApp.Intersect(mSht.UsedRange, mSht.Range(xlApp.Selection.Address))
         End If
     End Function
 #End Region
@@ -138,7 +138,7 @@ Public Class M_Share
         mMaxC = GetMaxC()
         ' Starts at A1 so array indexes match sheet rows and columns. A single cell returns a
         ' plain value, not an array.
-        GetArr = mSht.range(mSht.range("A1"), mSht.cells(mMaxR, mMaxC)).value
+        GetArr = mSht.range(mSht.range("A1"), mSht.cells(Math.Max(mMaxR, 1), Math.Max(mMaxC, 1))).value
     End Function
 #End Region
     
