@@ -97,9 +97,9 @@ Public Class 插入间隔空行
         Dim zoneRow As Integer  'startRow, endRow之间的行
 
         zoneRow = endRow - startRow + 1
-        ' Pre-extend the end bound for the rows about to be added. E.g. rows 1–10, every 3, insert
-        ' 2: zoneRow 10, Round(10/3, 0)=3, newRow = 10+3*2+1 = 17.
-        newRow = endRow + xlApp.WorksheetFunction.Round(zoneRow / jgRow, 0) * rowInsertRow + 1
+        ' Start row of the last full block once the earlier rows are added. E.g. rows 1–10, every 3,
+        ' insert 2: zoneRow 10, 10\3 = 3 blocks, newRow = 1+(3-1)*(3+2) = 11.
+        newRow = startRow + (zoneRow \ jgRow - 1) * (jgRow + rowInsertRow)
         xlApp.ScreenUpdating = False
         Dim i As Integer
 
@@ -114,6 +114,7 @@ Public Class 插入间隔空行
         Exit Sub
 
 ErrHandle:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, vbInformation)
     End Sub
 
@@ -166,6 +167,7 @@ ErrHandle:
         Exit Sub
 
 ErrHandle:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, vbInformation)
     End Sub
 

@@ -83,7 +83,7 @@ Public Class DialogTests
     <Test>
     Public Sub BlankRowsAreInsertedEveryNRowsOrWhereAValueChanges()
         Harness.NewBook()
-        App.Range("A1:A4").Value = New Object(,) {{1}, {2}, {3}, {4}}
+        App.Range("A1:A8").Value = New Object(,) {{1}, {2}, {3}, {4}, {5}, {6}, {7}, {8}}
         App.Range("A1:A4").Select()
         Dim f = Open(Of Global.Excel工具.插入间隔空行)("插入间隔空行")
         f.StartRow_Com.Text = "1"
@@ -92,6 +92,7 @@ Public Class DialogTests
         f.insertRow_Nud.Value = 1
         Press(f.Button1)
         Assert.That(Column("A1:A6"), [Is].EqualTo(New Object() {1.0, 2.0, Nothing, 3.0, 4.0, Nothing}))
+        Assert.That(Column("A7:A10"), [Is].EqualTo(New Object() {5.0, 6.0, 7.0, 8.0}), "rows below the end row stay together")
         Harness.NewBook()
         App.Range("A1:A4").Value = New Object(,) {{"类"}, {"甲"}, {"甲"}, {"乙"}}
         f = Open(Of Global.Excel工具.插入间隔空行)("插入间隔空行")
