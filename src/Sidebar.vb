@@ -31,6 +31,7 @@ Public Class Sidebar
         Dim mUseToolName As String
         Dim mList
         Dim mImageStr As String
+        Dim mFileImg As Image
 
 
         mList = ExcelToolRibbon.ToolListDic
@@ -68,7 +69,9 @@ Public Class Sidebar
                     Else
                         mPicPath = M_Main.GetToolsPath & "\ico\" & mImageStr & ".jpg"
                     End If
-                    ImageList1.Images.Add(mImageStr, Image.FromFile(mPicPath))
+                    mFileImg = Image.FromFile(mPicPath)
+                    ImageList1.Images.Add(mImageStr, New Bitmap(mFileImg))
+                    mFileImg.Dispose()
                 End If
 
                 ' Entries of zero or one character, such as a blank after a trailing line feed,
