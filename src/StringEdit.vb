@@ -35,7 +35,7 @@ Public Class Edit
         ''如果不设置DelCount则只删除当前位置
         Dim mLen As Integer
         mLen = Len(mText)
-        If StartPoint + DelCount >= mLen Then
+        If StartPoint + DelCount > mLen + 1 Then
             DeleteTextPoint = ""
         Else
             ' StartPoint is 1-based. For "abcdef" with StartPoint 2 and DelCount 2: "a" & Right(3)
@@ -102,7 +102,11 @@ Public Class DeleteBlank
     End Function
     Public Function DeleteAllRedundantBlank(ByVal mText As String)
         ''删除所有多余空白
-        DeleteAllRedundantBlank = Trim(Replace(mText, "　", " "))
+        Dim s As String = Trim(Replace(mText, "　", " "))
+        Do While InStr(s, "  ") > 0
+            s = Replace(s, "  ", " ")
+        Loop
+        DeleteAllRedundantBlank = s
     End Function
     Public Function DeleteLeftBlank(ByVal mText As String)
         ''删除左侧空白
