@@ -65,6 +65,7 @@ Partial Public Class ToolMoudle
         SetOnUndo()
         Exit Sub
 Err_Handle:
+        M_Main.xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
 
     End Sub
@@ -91,7 +92,7 @@ Err_Handle:
 
         ' With the default separators the pattern is "[^;,、，；]+". For example, "a;b,a" gives the
         ' matches a, b, a, joined by tabs.
-        regexStr = "[^" & tmp_v & "]+"
+        regexStr = "[^" & Replace(tmp_v, "-", "\-") & "]+"
 
 
 
@@ -214,6 +215,7 @@ Err_Handle:
             selShts.Copy(after:=bk.Sheets(bk.Sheets.Count))
             bk.Save
             bk.Close(False)
+            bk = Nothing
             fl = Dir
         End While
         M_Main.xlApp.StatusBar = False
@@ -222,7 +224,10 @@ Err_Handle:
         Exit Sub
 
 Err_Handle:
+        M_Main.xlApp.StatusBar = False
+        M_Main.xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
+        If bk IsNot Nothing Then bk.Close(False)
     End Sub
 
     Sub m导出选区为Txt()
@@ -299,7 +304,7 @@ Err_Handle:
                 .PictureBox1.Height = selRngHeight
                 .PictureBox1.Width = selRngWidth
                 .PictureBox1.Image = CType(iData.GetData(System.Windows.Forms.DataFormats.Bitmap), System.Drawing.Bitmap)
-                .PictureBox1.Image.Save(newFileName)
+                .PictureBox1.Image.Save(newFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End With
             M_Main.xlApp.CutCopyMode = False
             Msgboxa("保存完成", 1)
@@ -318,6 +323,7 @@ Err_Handle:
         On Error GoTo Err_Handle
 
         Dim newPath, msgStr As String
+        Dim newBk As Object
 
         ' This name is used as the default file name offered in the save dialog.
         msgStr = M_Main.xlApp.ActiveSheet.Name  '默认取第一个表，
@@ -341,6 +347,7 @@ Err_Handle:
         ' Copy with no arguments creates a new workbook that becomes the active one, so the SaveAs
         ' and Close below act on the copy.
         M_Main.xlApp.ActiveWindow.SelectedSheets.Copy() '选择选中的各个工作表
+        newBk = M_Main.xlApp.ActiveWorkbook
 
         ' With alerts off, overwriting an existing file or a format check does not prompt.
         M_Main.xlApp.DisplayAlerts = False
@@ -353,6 +360,7 @@ Err_Handle:
         End If
 
         M_Main.xlApp.ActiveWorkbook.Close
+        newBk = Nothing
 
 
         M_Main.xlApp.DisplayAlerts = True
@@ -362,7 +370,10 @@ Err_Handle:
         Exit Sub
 
 Err_Handle:
+        M_Main.xlApp.DisplayAlerts = True
+        M_Main.xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
+        If newBk IsNot Nothing Then newBk.Close(False)
     End Sub
 
 
