@@ -39,6 +39,8 @@ Partial Public Class ToolMoudle
         End If
         Exit Sub
 bye1:
+        xlApp.DisplayAlerts = True
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
     '导出选区为单独工作薄
@@ -74,8 +76,8 @@ bye1:
 ' Both success and error paths reach this label, so the new workbook is always closed and the
 ' source reactivated.
 bye1:
-        w.Close(False)
-        taqq.Activate()
+        If Not w Is Nothing Then w.Close(False)
+        If Not taqq Is Nothing Then taqq.Activate()
         If Err.Number <> 0 Then
             Msgboxa(Err.Description, 1)
         Else
@@ -94,7 +96,7 @@ bye1:
             ' An unsaved workbook has an empty Path, so pictures go to the root of drive C.
             shtPath = "c:"
         End If
-        Dim lngmnu As Integer
+        Dim lngmnu As Integer, okn As Integer
         On Error Resume Next
         If MsgBox("是否导出当前工作表中的所有图片,会自动导在当前表格所在文件夹下", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "批量导出图片") = vbYes Then
             xlApp.ScreenUpdating = False
@@ -104,6 +106,7 @@ bye1:
                 Dim cht
 
                 lngmnu = lngmnu + 1
+                Err.Clear()
                 shp.Copy()
                 ' The temporary chart is sized to the shape so the exported picture keeps its
                 ' dimensions; it is deleted after export.
@@ -116,10 +119,11 @@ bye1:
                     .Export(shtPath & "\" & lngmnu & ".jpg")
                     .Parent.Delete()
                 End With
+                If Err.Number = 0 Then okn = okn + 1
             Next
             xlApp.ScreenUpdating = True
             xlApp.DisplayAlerts = True
-            Msgboxa("导出完成，共导出" & lngmnu & "张图片", 1)
+            Msgboxa("导出完成，共导出" & okn & "张图片", 1)
             OpenFolder(shtPath)
 
         End If
@@ -140,7 +144,7 @@ bye1:
             With frm
                 .PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
                 .PictureBox1.Image = CType(myShareDataObject.GetData(System.Windows.Forms.DataFormats.Bitmap), System.Drawing.Bitmap)
-                .PictureBox1.Image.Save(SaveName)
+                .PictureBox1.Image.Save(SaveName, ImageFormat.Jpeg)
             End With
             Msgboxa("保存完成", 1)
         Else
@@ -254,11 +258,11 @@ err1:
         End If
         SaveToXmlRng(myrng)
         For Each rng In myrng
-            myformula = rng.Text
+            myformula = If(TypeOf rng.Value Is String, CStr(rng.Value), "")
             If Not myformula = "" Then
                 ' Stripping "=" lets "=1+2" and "1+2" evaluate alike; -9999 means failure, so a
                 ' true result of -9999 is never written.
-                result = EEVAL(Replace(myformula, "=", ""))
+                result = EEVAL(If(myformula.StartsWith("="), myformula.Substring(1), myformula))
                 If Not result = -9999 Then rng.value = result : n = n + 1
             End If
         Next

@@ -202,9 +202,11 @@ Public Class ToolMoudleTests
     Public Sub ExpressionsInCellsAreCalculated()
         Harness.NewBook()
         App.Range("A1:A5").Value = New Object(,) {{"3×4+5"}, {"（1+2）÷3"}, {"abc"}, {"长2^3"}, {"sqrt(16)+1"}}
-        App.Range("A1:A5").Select()
+        App.Range("A6").Value = New Date(2019, 8, 1)
+        App.Range("A1:A6").Select()
         Run("计算单元格中表达式")
         Assert.That(DialogTests.Column("A1:A5"), [Is].EqualTo({17.0, 1.0, -2146826259.0, 8.0, 5.0}), "a text that is no expression gets Excel's error value")
+        Assert.That(App.Range("A6").Value, [Is].EqualTo(New Date(2019, 8, 1)), "a date is no expression")
         App.Undo()
         Assert.That(App.Range("A1").Value, [Is].EqualTo("3×4+5"))
     End Sub
