@@ -103,7 +103,9 @@ LL:     Msgboxa(Err.Description, 1)
         Msgboxa("选定范围中的内容已转换成普通文本格式" & vbLf & "<该工具还适用于公式转换成数值格式>", 1)
         SetOnUndo()
         Exit Sub
-LL:     Msgboxa(Err.Description, 1)
+LL:
+        xlApp.ScreenUpdating = True
+        Msgboxa(Err.Description, 1)
     End Sub
     Sub m数字格式转为文本格式()
         On Error GoTo LL
@@ -173,7 +175,9 @@ LL:
         Msgboxa("选定范围中的时间已转成标准的日期样式", 1)
         SetOnUndo()
         Exit Sub
-LL:     Msgboxa(Err.Description, 1)
+LL:
+        xlApp.ScreenUpdating = True
+        Msgboxa(Err.Description, 1)
     End Sub
 
 End Class
