@@ -11,7 +11,7 @@ Partial Public Class ToolMoudle
         Dim Str
         Dim StrArray As Object, NumArray As Object, NumValArray As Object, MonthArray As Object
         If mStr = "" Then
-            FormatTime = CDate("")
+            FormatTime = Nothing
             Exit Function
         End If
         StrArray = New String() {"零", "壹", "贰", "叁", "肆", "伍", "陆", "柒", "捌", "玖", "拾"}
@@ -81,7 +81,7 @@ Partial Public Class ToolMoudle
         Select Case UBound(mArray)
             Case 0
                 If mArray(0) = "" Then
-                    FormatTime = CDate("")
+                    FormatTime = Nothing
                     Exit Function
                 Else
                     mStr = mStr & "/1/1"
