@@ -63,6 +63,7 @@ Partial Public Class ToolMoudle
         M_Main.xlApp.ScreenUpdating = True
         Exit Sub
 err_:
+        M_Main.xlApp.ScreenUpdating = True
         M_Main.Msgboxa(Err.Description, 1)
     End Sub
 
@@ -111,7 +112,7 @@ err_:
         M_Main.SaveToXmlRng(tRng)
         For Each i In tRng
             With i
-                If .Hyperlinks.Count = 0 And .Value <> "" Then
+                If .Hyperlinks.Count = 0 And CStr(.Value) <> "" Then
                     .Hyperlinks.Add(i, .Value)
                 End If
             End With
@@ -121,6 +122,7 @@ err_:
         M_Main.SetOnUndo()
         Exit Sub
 myerr:
+        M_Main.xlApp.ScreenUpdating = True
         M_Main.Msgboxa(Err.Description, 1)
     End Sub
 
@@ -153,25 +155,26 @@ myerr:
             StrURL = Trim(Sp)
             ' A value with no "/" is not downloaded and counts as a failure.
             If DicLink.exists(StrURL) = False And StrURL Like "*/*" Then
-                tArr = Split(StrURL, "/")
-                ' The saved file name is the text after the last "/", so "a/b/c.pdf" is saved as
-                ' "c.pdf".
+                DicLink(StrURL) = 0
+                tArr = Split(Split(Split(StrURL, "?")(0), "#")(0).TrimEnd("/"c), "/")
+                ' The saved file name is the last part of the path without any query, so
+                ' "a/b/c.pdf?x=1" is saved as "c.pdf".
                 tempFile = tArr(UBound(tArr))
                 If DLink.DownLoadFiles(StrURL, FolderPath & "\" & tempFile) = False Then
-                    ' Dictionary keys keep each failed URL once, but n counts every failure,
-                    ' repeats included. The header count can therefore be larger than the number
-                    ' of listed rows.
+                    ' A repeated link is tried and counted once, but n counts a value without "/"
+                    ' every time it appears. The header count can therefore be larger than the
+                    ' number of listed rows.
                     DicFailed(StrURL) = 0
                     n = n + 1
                 Else
                     m = m + 1
                 End If
-            Else
+            ElseIf DicLink.exists(StrURL) = False Then
                 DicFailed(StrURL) = 0
                 n = n + 1
             End If
             i = i + 1
-            M_Main.xlApp.StatusBar = "正在下载，请稍等，共" & UBound(ArrLink) & "个 ，已下载" & i & "个"
+            M_Main.xlApp.StatusBar = "正在下载，请稍等，共" & tRng.count & "个 ，已下载" & i & "个"
         Next
         ' Setting False hands the status bar back to Excel.
         M_Main.xlApp.StatusBar = False
@@ -276,6 +279,7 @@ myerr:
         M_Main.xlApp.ScreenUpdating = True
         Exit Sub
 err_:
+        M_Main.xlApp.ScreenUpdating = True
         M_Main.Msgboxa(Err.Description, 1)
     End Sub
 
