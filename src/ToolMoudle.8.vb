@@ -11,9 +11,10 @@ Partial Public Class ToolMoudle
         Dim rngToRng As Object
         Dim rngToRngs As Object
 
-        On Error GoTo Err_Rem
+        On Error Resume Next
         ' -4123 is xlCellTypeFormulas.
         rngToRngs = xlApp.Selection.SpecialCells(-4123)
+        On Error GoTo Err_Rem
         If rngToRngs Is Nothing Then
             Msgboxa("当前表格没有公式", 1)
             Exit Sub
@@ -52,6 +53,7 @@ Partial Public Class ToolMoudle
         Msgboxa("选定范围中的公式已添加了批注", 1)
         Exit Sub
 Err_Rem:
+        xlApp.ScreenUpdating = True
         Msgboxa("出错了: " & Err.Description, 1)
     End Sub
 
@@ -60,7 +62,7 @@ Err_Rem:
 #Region "导出表格中所有批注"
     Public Sub m导出表格中所有批注()
         Dim ii As Int64
-        Dim sht As Object, rng As Object
+        Dim sht As Object, rng As Object, rngCmts As Object
         Dim sWbName As String
         Dim arr(0, 0) As Object
         sWbName = xlApp.ActiveWorkbook.Name
@@ -72,8 +74,12 @@ Err_Rem:
         xlApp.ScreenUpdating = False
         For Each sht In xlApp.Worksheets
             With sht
-                If .Cells.SpecialCells(-4144) Is Nothing = False Then
-                    For Each rng In .Cells.SpecialCells(-4144)
+                rngCmts = Nothing
+                On Error Resume Next
+                rngCmts = .Cells.SpecialCells(-4144)
+                On Error GoTo Err_Rem
+                If rngCmts Is Nothing = False Then
+                    For Each rng In rngCmts
                         arr(ii, 0) = sht.Name
                         arr(ii, 1) = rng.Address
                         arr(ii, 2) = rng.Row
