@@ -40,9 +40,9 @@ Partial Public Class ToolMoudle
                     rngHandler = xlApp.Cells(iBreakRow, iStart).MergeArea
                     With rngHandler
                         iMergeStart = .Row
-                        ' This treats the merge area as one column wide. For example, three merged
-                        ' cells starting at row 10 give an end row of 12.
-                        iMergeEnd = iMergeStart + .Count - 1
+                        ' The end row comes from the number of rows in the merge area. For example,
+                        ' a merge area of three rows starting at row 10 gives an end row of 12.
+                        iMergeEnd = iMergeStart + .Rows.Count - 1
                         ' Only merge areas that start above the break are split. An area that
                         ' starts on the break row already begins on the new page.
                         If iMergeStart < iBreakRow Then
@@ -125,6 +125,8 @@ eDone:
         SetOnUndo()
         Exit Sub
 eDone:
+        xlApp.DisplayAlerts = True
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
@@ -198,9 +200,13 @@ eDone:
             rngHand = new_Share.GetSelectColumnToRng(rngCell.column, Nothing)
             If rngHand Is Nothing Then Continue For
             ' Each area is a contiguous run of blanks, and rngItem(1)(0) is the filled cell just
-            ' above it. If a column has no blanks, SpecialCells raises an error and the handler
-            ' ends the run.
-            For Each rngItem In rngHand.SpecialCells(4).Areas
+            ' above it. If a column has no blanks, that column is skipped.
+            Dim rngBlank As Object = Nothing
+            On Error Resume Next
+            rngBlank = rngHand.SpecialCells(4)
+            On Error GoTo eDone
+            If rngBlank Is Nothing Then Continue For
+            For Each rngItem In rngBlank.Areas
                 xlApp.Range(rngItem(1)(0), rngItem).Merge()
             Next rngItem
         Next rngCell
@@ -210,6 +216,8 @@ eDone:
         SetOnUndo()
         Exit Sub
 eDone:
+        xlApp.DisplayAlerts = True
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
