@@ -83,8 +83,8 @@ Public Class 相同格式表格汇总
         End If
         Dim mNumColumns As Integer = ResultRang.count + 1
 
-        ' Row 0 holds headers and rows 1 to j hold one sheet each, so more than 3000 sheets
-        ' exceeds the array. Column 0 holds "workbook|sheet". With A1:A10, count is 10 and
+        ' Row 0 holds headers and rows 1 to j hold one sheet each; the rows grow when more
+        ' sheets are found. Column 0 holds "workbook|sheet". With A1:A10, count is 10 and
         ' mNumColumns is 11.
         Dim mData(3000, mNumColumns) '数据临时存放
         Dim BoOpen As Object '打开的表
@@ -92,10 +92,12 @@ Public Class 相同格式表格汇总
         Dim i As Long, mColumn As Integer, j As Long
         For i = 0 To UBound(mFilesPathArr)
             BoOpen = xlApp.Workbooks.Open(mFilesPathArr(i))
+            Try
             mWBName = BoOpen.Name
             For Each WKS In BoOpen.Sheets
                 ResultRang = WKS.Range(mResultAddress)
                 j = j + 1
+                If j > UBound(mData, 1) Then mData = GrowRows(mData, j * 2)
                 mColumn = 0
                 mData(j, 0) = mWBName & "|" & WKS.Name
                 For Each CellsName In ResultRang
@@ -110,8 +112,10 @@ Public Class 相同格式表格汇总
                     mData(j, mColumn) = CellsName.Text
                 Next
             Next
+            Finally
             ' Close without saving so the source workbooks stay unchanged.
             BoOpen.Close(False)
+            End Try
         Next
         If j > 0 Then
             xlApp.Workbooks.Add()
@@ -130,6 +134,12 @@ Public Class 相同格式表格汇总
             Msgboxa("提供的表格中没有数据", 1)
         End If
     End Sub
+    Private Function GrowRows(ByVal src As Object(,), ByVal newRows As Integer) As Object(,)
+        Dim dst(newRows, UBound(src, 2)) As Object
+        ' Both arrays have the same columns, so the old rows are the first elements of the new one.
+        Array.Copy(src, dst, src.Length)
+        Return dst
+    End Function
     '保存设置
     Sub saveSet()
         mSaveSetting(mToolName & "_表格路径", mPath_Text.Text)
