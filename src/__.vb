@@ -72,6 +72,7 @@ Public Class 标签
         Dim ToolstripButton1 As ToolStripButton
         With ToolStrip1
             .Items.Clear()
+            ImageList1.Images.Clear()
             Dim num As Integer
             If AllTypeName <> "" Then
 
@@ -125,7 +126,9 @@ Public Class 标签
                         Else
                             IcoPath = GetToolsPath() & "\ico\" & filename & ".jpg"
                         End If
-                        ImageList1.Images.Add(filename, System.Drawing.Bitmap.FromFile(IcoPath))
+                        Dim bmp As System.Drawing.Image = System.Drawing.Bitmap.FromFile(IcoPath)
+                        ImageList1.Images.Add(filename, New System.Drawing.Bitmap(bmp))
+                        bmp.Dispose()
 
                     End If
 
@@ -165,7 +168,7 @@ Public Class 标签
                 filename1 = GetToolShortName(filename)
 
 
-                If Reg.RegexTest(filename1, "最近使用工具列表") Then
+                If Not Reg.RegexTest(filename1, "最近使用工具列表") Then
 
                     ToolstripButton1 = New ToolStripButton
                     With ToolstripButton1
