@@ -148,6 +148,7 @@ Public Class a_快捷键
                 str = str & "】已设置了快捷键【"
                 If MsgBox(str & HotKeyDic(ToolName) & "】是否改替换为【" & HotKey & "】", vbYesNo + vbInformation, mToolName) = vbNo Then Exit Sub
                 Call DeleteListItem(ToolName)
+                Call HotKeyDic.remove(HotKeyDic(ToolName))
                 Call HotKeyDic.remove(ToolName)
             End If
         End If
@@ -158,6 +159,7 @@ Public Class a_快捷键
             str = str & "】已被设置了【"
             If MsgBox(str & HotKeyDic(HotKey) & "】是否改替换为【" & ToolName & "】", vbYesNo + vbInformation, mToolName) = vbNo Then Exit Sub
             Call DeleteListItem1(HotKey)
+            Call HotKeyDic.remove(HotKeyDic(HotKey))
             Call HotKeyDic.remove(HotKey)
         End If
         With L1.Items
