@@ -97,6 +97,10 @@ Public Class 隔行标色
 
         If ConditionalFormat_Rab.Checked Then
             With setRng
+                If .Parent.Parent.MultiUserEditing Then
+                    MsgBox("条件格式不能在共享工作簿中使用。", vbCritical, Me.Name) : Exit Sub
+                End If
+
                 If .FormatConditions.Count <> 0 Then
                     If MsgBox("选择的区域已经存在条件格式" & vbCrLf & vbCrLf & "是否删除已设置的条件格式", vbYesNo + vbQuestion, Me.Name) = vbYes Then
                         .FormatConditions.Delete
@@ -129,13 +133,9 @@ Public Class 隔行标色
                 End Select
 
 
-                If .Parent.Parent.MultiUserEditing Then
-                    MsgBox("条件格式不能在共享工作簿中使用。", vbCritical, Me.Name) : Exit Sub
-                End If
-
                 ' Type 2 is an expression-based rule.
                 .FormatConditions.Add(Type:=2, Formula1:=fml)
-                With .FormatConditions(1).Interior
+                With .FormatConditions(.FormatConditions.Count).Interior
                     .Color = fColor
                 End With
 
@@ -147,6 +147,7 @@ Public Class 隔行标色
 
         Exit Sub
 err_:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
