@@ -200,7 +200,7 @@ Public Class 快速查找
                 ' Resets Excel's remembered Find options to part-match and no case, so the user's
                 ' next Ctrl+F is not left on whole-cell matching.
                 firstAddress.Find("", lookat:=2, MatchCase:=False)
-                If a > 501 Then
+                If a > 500 Then
                     ts.Text = "搜到【" & a & "】条,显示是前500条  " & aa & "条完全匹配"
                 Else
                     ts.Text = "搜到【" & a & "】条  " & aa & "条完全匹配"
@@ -214,8 +214,10 @@ Public Class 快速查找
         End With
         Exit Sub
 Err_runsub:
-        ' On any error the same reset is made. The list keeps whatever rows were added before the
-        ' failure.
+        ' On any error the message is shown and the same reset is made. The list keeps whatever
+        ' rows were added before the failure.
+        ts.Text = Err.Description
+        ts.ForeColor = ColorTranslator.FromHtml("#FF0000")
         xlApp.Range("A1").Find("", LookAt:=2, SearchDirection:=Microsoft.Office.Interop.Excel.XlSearchDirection.xlNext, MatchCase:=False)
 
     End Sub
