@@ -123,6 +123,8 @@ Public Class 批量替换
         End If
         Exit Sub
 error_:
+        xlApp.DisplayAlerts = True
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description)
     End Sub
 
