@@ -211,6 +211,7 @@ Public Class 美化表格
         If rng1.count = 1 Then rng1 = new_Share.GetSelectToRng(Nothing)
         TitleRow = Convert.ToInt32(TitleRow_Nud.Value)
         xlApp.ScreenUpdating = False
+        Try
         For Each one_rng In rng1.areas
             With one_rng
                 rows_Num = .Rows.Count
@@ -232,16 +233,17 @@ Public Class 美化表格
                     .Borders(10).Color = BorderColor
                 End If
                 If xlInsideHorizontalLineStyle <> xlNone Then
-                    ' -1 marks a hairline: weight 1 is set first, then the marker becomes style 1
-                    ' (continuous). The parameter itself is rewritten, so later areas of the same
-                    ' selection see 1, not -1.
+                    ' -1 marks a hairline: weight 1 is set first, then the line is drawn as style 1
+                    ' (continuous). The parameter keeps -1, so every area of the same
+                    ' selection gets the hairline.
                     If xlInsideHorizontalLineStyle = -1 Then
                         .Borders(12).Weight = 1
                     End If
                     If xlInsideHorizontalLineStyle = -1 Then
-                        xlInsideHorizontalLineStyle = 1
+                        .Borders(12).LineStyle = 1
+                    Else
+                        .Borders(12).LineStyle = xlInsideHorizontalLineStyle
                     End If
-                    .Borders(12).LineStyle = xlInsideHorizontalLineStyle
                     .Borders(12).Color = BorderColor
                 End If
                 If xlInsideVerticalLineStyle <> xlNone Then
@@ -249,9 +251,10 @@ Public Class 美化表格
                         .Borders(11).Weight = 1
                     End If
                     If xlInsideVerticalLineStyle = -1 Then
-                        xlInsideVerticalLineStyle = 1
+                        .Borders(11).LineStyle = 1
+                    Else
+                        .Borders(11).LineStyle = xlInsideVerticalLineStyle
                     End If
-                    .Borders(11).LineStyle = xlInsideVerticalLineStyle
                     .Borders(11).Color = BorderColor
                 End If
                 ' The header block is always TitleRow rows deep, even when that reaches past the
@@ -292,7 +295,9 @@ Public Class 美化表格
                 End If
             End With
         Next
+        Finally
         xlApp.ScreenUpdating = True
+        End Try
     End Sub
 
     Private Sub L1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles L1.SelectedIndexChanged
