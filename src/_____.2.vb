@@ -78,6 +78,7 @@ Public Class 多功能筛选
             Case "不包含→"
                 aSearch = "<>" & "*" & aSearch & "*"
             Case "---------------"
+                Exit Sub
             ' Every non-text condition goes to 特殊筛选 and returns, so the text setting is not saved
             ' on that path.
             Case Else
