@@ -105,7 +105,7 @@ Public Class 工作表对比
         ' A multi-cell Value is a 1-based 2D array, but a single cell's Value is a scalar. This
         ' check must stay before the UBound calls.
         If rng1.Count = 1 Then Msgboxa("表1所选区域需是一个区域而不是一个单元格", 1) : Exit Sub
-        If rng1.Count <> rng2.Count Then Msgboxa("表1所选区域大小需和表2一样的大小", 1) : Exit Sub
+        If rng1.Count <> rng2.Count Or rng1.Rows.Count <> rng2.Rows.Count Then Msgboxa("表1所选区域大小需和表2一样的大小", 1) : Exit Sub
 
         Dim rng1_v = rng1.value
         Dim rng2_v = rng2.value
@@ -115,8 +115,8 @@ Public Class 工作表对比
         Dim hs_Row2 As Long = rng2.Cells(1).Row
         Dim hs_Col2 As Integer = rng2.Cells(1).Column
 
-        ' The loop takes its bounds from range 1 only; range 2 is required only to hold the same
-        ' number of cells.
+        ' The loop takes its bounds from range 1 only; range 2 is required to hold the same
+        ' number of rows and cells.
         Dim mU_Row As Long = UBound(rng1_v, 1)
         Dim mU_Col As Integer = UBound(rng1_v, 2)
 
