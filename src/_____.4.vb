@@ -122,6 +122,7 @@ Public Class 工作表排序
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Me.Close()
         Exit Sub
 std:
+        xlApp.ScreenUpdating = True     '打开屏幕刷新
         Msgboxa(Err.Description, 1)
     End Sub
 
