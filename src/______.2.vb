@@ -54,10 +54,13 @@ Public Class 批量复制图形
         End If
         Exit Sub
 ErrHanding:
-        ' Only error 1004 gets a message; any other error ends the handler silently.
+        xlApp.ScreenUpdating = True
+        ' Error 1004 gets its own message; any other error shows its description.
         Select Case Err.Number
             Case 1004
                 Msgboxa("请只选定一个图形", 1)
+            Case Else
+                Msgboxa(Err.Description, 1)
         End Select
     End Sub
 
