@@ -64,6 +64,7 @@ Public Class 获取文件名称列表
         fName = GetFolderListToStr(Path, Suffix, Isub, 1)
         If fName = "" Then
             Msgboxa("在提供的路径中未找到符合条件的文件", 1)
+            Me.Text = "获取文件名称列表"
             Exit Sub
         End If
         Me.Text = "获取文件名称列表"
@@ -126,6 +127,7 @@ Public Class 获取文件名称列表
         Me.Dispose()
         Exit Sub
 Err:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
         Exit Sub
     End Sub
