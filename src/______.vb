@@ -18,8 +18,8 @@ Public Class 列出缺失的数
             Range_Text.Text = new_Share.GetSelectColumnAddress
         End If
         Range_Text.Enabled = False
-        StartN_Nud.Value = xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text))
-        EndN_Nud.Value = xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text))
+        StartN_Nud.Value = Math.Min(StartN_Nud.Maximum, Math.Max(StartN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))))
+        EndN_Nud.Value = Math.Min(EndN_Nud.Maximum, Math.Max(EndN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))))
         TextFormat_Text.Text = "0"
     End Sub
 
@@ -28,17 +28,17 @@ Public Class 列出缺失的数
         ' Lets the Excel window come forward so cells can be picked.
         TopMost = False
         Dim rangeStr As String = new_Share.GetRangeDress("请选择计算的单元格区域", Me.Name)
+        TopMost = True
         If rangeStr <> "" Then
             Range_Text.Enabled = True
             Range_Text.Text = rangeStr
             Range_Text.Enabled = False
-            TopMost = True
             ' Only fills fields still at 0, so numbers the user typed are kept.
             If StartN_Nud.Value = 0 Then
-                StartN_Nud.Value = xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text))
+                StartN_Nud.Value = Math.Min(StartN_Nud.Maximum, Math.Max(StartN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))))
             End If
             If EndN_Nud.Value = 0 Then
-                EndN_Nud.Value = xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text))
+                EndN_Nud.Value = Math.Min(EndN_Nud.Maximum, Math.Max(EndN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))))
             End If
         End If
 
