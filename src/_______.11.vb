@@ -13,6 +13,7 @@ Public Class 选取间隔行或列
         StartRow_Nud.Value = 1
         iMaxRow = new_Share.GetMaxR(Nothing)
         ' NumericUpDown throws if the value falls outside the designer limits of 1 to 100000.
+        If iMaxRow > EndRow_Nud.Maximum Then EndRow_Nud.Maximum = iMaxRow
         EndRow_Nud.Value = iMaxRow
         iColm = xlApp.Selection.cells(1).column
         StartColumn_Nud.Value = 1
