@@ -40,15 +40,15 @@ Public Class 高亮显示关键字 : Dim mToolName As String, new_Share As New M
         Dim iSize% = Size_Nud.Value, iBold As Boolean = Bold_Chk.Checked, iItalic As Boolean = Italic_Chk.Checked, iSuperscript As Boolean = Super_Rad.Checked, iSubscript As Boolean = Sub_Rad.Checked, _
         iUnderline$ : If Underline_Chk.Checked Then iUnderline = 2 Else iUnderline = 1
         If Red_Rad.Checked Then
-            mColor = Color.Red
+            mColor = ColorTranslator.ToOle(Color.Red)
         ElseIf Green_Rad.Checked Then
-            mColor = Color.Green
+            mColor = ColorTranslator.ToOle(Color.Green)
         ElseIf Blue_Rad.Checked Then
-            mColor = Color.Blue
+            mColor = ColorTranslator.ToOle(Color.Blue)
         ElseIf Black_Rad.Checked Then
-            mColor = Color.Black
+            mColor = ColorTranslator.ToOle(Color.Black)
         ElseIf Pink_Rad.Checked Then
-            mColor = Color.Magenta
+            mColor = ColorTranslator.ToOle(Color.Magenta)
         End If
         xlApp.ScreenUpdating = False
         Dim xlCell As Object, i As Long, mStart As Integer, mLen As Integer
