@@ -49,7 +49,7 @@ Public Class 显示隐藏工作表
             For i = 0 To .Items.Count - 1
                 ' An error stops the loop here; sheets already unhidden stay visible and the form
                 ' stays open.
-                If .Items(i).Checked Then xlApp.ActiveWorkbook.Worksheets(.Items(i).Text).Visible = True
+                If .Items(i).Checked Then xlApp.ActiveWorkbook.Sheets(.Items(i).Text).Visible = True
             Next
         End With
         ' The form closes only after every ticked sheet was unhidden.
