@@ -123,8 +123,8 @@ Public Class 多功能数据统计
             End If
         Next
         ' WorksheetFunction.Average raises an error when the range has no numbers, so 0 is shown
-        ' instead when no cell text passed IsNumeric.
-        If Maxx = 0 Then
+        ' instead when WorksheetFunction.Count found no numeric cells.
+        If myAverage = 0 Then
             myAddress = 0
         Else
             myAddress = xlApp.WorksheetFunction.Average(myObj) '平均值
