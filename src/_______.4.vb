@@ -154,6 +154,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
@@ -209,6 +210,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
@@ -229,9 +231,9 @@ L0:
                 ' pattern finds nothing.
                 If s Like "*####*" Then
                     n = n + 1
-                    ' The leading \D must consume one character, so a number at the very start of
-                    ' the text does not match. "电话:138 0013 8000" yields "138 0013 8000".
-                    .Value = RegexSubMatch(s, "\D(1[3-57-9]\d\s?\d{4}\s?\d{4})(?!\d)")
+                    ' The number must follow the start of the text or a non-digit.
+                    ' "电话:138 0013 8000" yields "138 0013 8000".
+                    .Value = RegexSubMatch(s, "(?:^|\D)(1[3-57-9]\d\s?\d{4}\s?\d{4})(?!\d)")
 
                 End If
             End With
@@ -243,6 +245,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
@@ -261,7 +264,7 @@ L0:
                 s = .Value
                 If s Like "*####*" Then
                     n = n + 1
-                    .Value = RegexSubMatch(s, "\D(\d{6})(?!\d)")
+                    .Value = RegexSubMatch(s, "(?:^|\D)(\d{6})(?!\d)")
                 End If
             End With
         Next
@@ -272,6 +275,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
@@ -288,8 +292,8 @@ L0:
         For Each cl In rng
             With cl
                 s = .Value
-                ' Only cells with four consecutive digits reach the e-mail pattern.
-                If s Like "*####*" Then
+                ' Only cells containing an @ reach the e-mail pattern.
+                If s Like "*@*" Then
                     n = n + 1
                     .Value = Reg.RegexMatch(s, "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*", vbTab)
                 End If
@@ -302,6 +306,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
@@ -333,6 +338,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
@@ -365,6 +371,7 @@ L0:
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Close()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err().Description, 1)
     End Sub
 
