@@ -202,6 +202,7 @@ Public Class 快速插入云线图
 
 L0:
         Msgboxa(Err.Description, 1)
+        xlApp.ScreenUpdating = True
 
     End Sub
 
