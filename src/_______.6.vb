@@ -133,6 +133,7 @@ L0:
         Dispose()
         Exit Sub
 L0:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
