@@ -13,7 +13,9 @@ Public Class 批量插入复选框
         mToolName = Me.Name '可以直接命名(强烈建议不用改变这个名称)
 
         '读取保存的记录
+        RemoveHandler Select_Chk.CheckedChanged, AddressOf Select_Chk_CheckedChanged
         Select_Chk.Checked = mGetSetting(mToolName & "-勾选状态", True)
+        AddHandler Select_Chk.CheckedChanged, AddressOf Select_Chk_CheckedChanged
         Text_Text.Text = mGetSetting(mToolName & "-显示文本", "文本")
         Check_Rab.Checked = mGetSetting(mToolName & "-复选框", True)
 
@@ -144,14 +146,16 @@ Public Class 批量插入复选框
         Me.TopMost = False
         ' Type 8 makes the InputBox return a range reference.
         Cel = xlApp.InputBox("请选择需要做为文本的单元格", Me.Name, , , , , , 8)
-        If Not IsReference(Cel) Then Exit Sub
+        If Not IsReference(Cel) Then Me.TopMost = True : Exit Sub
         If Cel.areas.count > 1 Then
             Msgboxa("不能选择多重区域", 1)
+            Me.TopMost = True
             Exit Sub
         End If
         ' More captions than selected cells would never be used.
         If Cel.count > xlApp.Selection.count Then
             MsgBox("不能选择超过当前选定单元格的个数")
+            Me.TopMost = True
             Exit Sub
         End If
 
