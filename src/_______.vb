@@ -38,7 +38,7 @@ Public Class 二维表转一维表
         With Me.L1
             .Items.Clear()
             For i = 1 To MaxC
-                With .Items.Add(CStr(arr(1, i)))
+                With .Items.Add(CStr(If(IsArray(arr), arr(1, i), arr)))
                     ' The first C columns are the row fields and are shown in blue.
                     If i <= C Then
                         .SubItems.Add("行字段")
@@ -126,6 +126,7 @@ Public Class 二维表转一维表
         Me.Dispose()
         Exit Sub
 errorHandle:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
