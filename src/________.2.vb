@@ -44,9 +44,9 @@ Public Class 快速录入已有内容
         Dim i As String
         d = CreateObject("scripting.dictionary")
 
-        ' Exits before the list is cleared, so the previous items stay when ListArr is not an
-        ' array, as when the range holds a single cell and Value returns one value.
-        If IsArray(ListArr) = False Then Exit Sub
+        ' When the range holds a single cell, Value returns one value, so it is wrapped in an
+        ' array before the list is refilled.
+        If IsArray(ListArr) = False Then ListArr = New Object() {ListArr}
         With L1
             .Items.Clear()
             For Each i In ListArr
