@@ -171,6 +171,7 @@ List2:
     ''' </summary>
     Public Sub 按数值选取单元格()
         '按数值选择
+        On Error GoTo List2
         Dim rng As Object
         If Me.Select_Rb.Checked Then
             If xlApp.Selection.Count = 1 Then GoTo List0
@@ -286,10 +287,10 @@ List1:
                 For Each tmpRng In rng
                     With tmpRng
                         If Len(.Value) > 0 Then
-                            ' Val reads a leading number and gives 0 when there is none. For
-                            ' example, "12kg" becomes 12 and "abc" becomes 0.
+                            ' Only numeric values take part, as in the other conditions, so "12kg"
+                            ' and "abc" are skipped.
                             myNum = Val(.Value)
-                            If IsNumeric(myNum) Then
+                            If IsNumeric(.Value) Then
                                 cellNum = myNum
                                 ' Both bounds are inclusive. With 1-3, the cells holding 1, 2 and
                                 ' 3 all match.
@@ -310,7 +311,7 @@ List1:
                     With tmpRng
                         If Len(.Value) > 0 Then
                             myNum = Val(.Value)
-                            If IsNumeric(myNum) Then
+                            If IsNumeric(.Value) Then
                                 cellNum = myNum
                                 ' The match is inverted here: with 1-3, only values below 1 or
                                 ' above 3 are selected.
@@ -341,6 +342,11 @@ List1:
         xlApp.ScreenUpdating = True
         存储值()
         If mGetSetting("参数设置_窗体自动关闭", True) = True Then Me.Close()
+        Exit Sub
+List2:
+        Msgboxa(Err.Description, 1)
+        xlApp.ScreenUpdating = True
+        Exit Sub
     End Sub
 
     Public Sub 标颜色()
