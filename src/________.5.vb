@@ -174,7 +174,7 @@ Public Class 数据快速分类汇总
         Dim Sht1name As String
 
         '数据源区域引用
-        SummaryName = M_Main.xlApp.ActiveSheet.name & "!" & new_Share.GetUsedToRng(Nothing).address
+        SummaryName = "'" & Replace(M_Main.xlApp.ActiveSheet.name, "'", "''") & "'!" & new_Share.GetUsedToRng(Nothing).address
         '新表名称
         Sht1name = "数据分类汇总" & M_Main.xlApp.Sheets.Count
 
@@ -245,6 +245,12 @@ Public Class 数据快速分类汇总
         Me.Dispose()
         Exit Sub
 ErrorHandler:
+        M_Main.xlApp.ScreenUpdating = True
+        If Sht1 IsNot Nothing Then
+            M_Main.xlApp.DisplayAlerts = False
+            Sht1.Delete()
+            M_Main.xlApp.DisplayAlerts = True
+        End If
         M_Main.Msgboxa(Err.Description, 1)
     End Sub
 
