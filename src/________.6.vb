@@ -79,6 +79,7 @@ Public Class 根据内容提取文件
         ' The name lookup ignores case, so a column entry and a file name that differ only in
         ' letter case still match.
         dics.CompareMode = 1
+        ExtDic.CompareMode = 1
         Dim ArrRng, My_Arr As Object, Str, Path, Msgs, FileName, FilePath, Folder_tmp As String, Copycut, keepfolder As Boolean, i As Long, nums As Integer
 
         keepfolder = KeepFolder_Chk.Checked
@@ -143,11 +144,13 @@ Public Class 根据内容提取文件
             FileName = getFileN(FilePath, 1) '文件名
             Folder_tmp = getFileN(FilePath, 4) '全路径
             If dics.exists(FileName) = True Then
+                ' Without the folder structure only the first file of each name is extracted.
+                If keepfolder = False And ExtDic.exists(FileName) Then Continue For
                 ExtDic(FileName) = 0
                 If keepfolder = True Then
                     ' Removing the source folder keeps only the relative subfolder. For example,
                     ' source D:\a with file folder D:\a\b gives the extraction folder plus \b.
-                    moveTo = moveTop & Replace(Folder_tmp, Path, "")
+                    moveTo = moveTop & Replace(Folder_tmp, Path.TrimEnd("\"c), "", 1, 1, CompareMethod.Text)
                     If Dir$(moveTo, vbDirectory) = "" Then
                         MkDir(moveTo)
                     End If
