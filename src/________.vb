@@ -27,6 +27,7 @@ Errhand:
             .FormBorderStyle = FormBorderStyle.FixedSingle '避免拖动改变大小 留个最小最大
         End With
         Call 读取模板()
+        If Me.IsDisposed Then Exit Sub
         Call 加载标题内容(0)
     End Sub
 
@@ -37,6 +38,7 @@ Errhand:
         If Dir(mPath) = "" Then
             Call Msgboxa("工具所在路径下缺少 多级下拉.xlsx", 1)
             Me.Dispose()
+            Exit Sub
         End If
 
 
@@ -83,7 +85,7 @@ Errhand:
             If ROU >= 7 Then ROU = 7
             ' Tag carries the level count to Button2_Click, which reads it back with Val.
             Me.Tag = ROU
-            mt = .Range("a1").Resize(, ROU).value
+            mt = .Range("a1").Resize(2, ROU).value
         End With
         ' After "_Com" is stripped, both labels (T1…T7) and combo boxes (Text1…Text7) match "T*",
         ' so a level's label and box are shown or hidden together. The last character of the name
@@ -403,7 +405,9 @@ Errhand:
         xlApp.ActiveCell.Resize(, ROU).value = mt
         If Next_Chk.Checked Then xlApp.ActiveCell.Offset(1).Select()
         Call SetOnUndo() '撤销选项
+        Exit Sub
 Errhand:
+        MsgBox(Err.Description)
     End Sub
 
 
