@@ -122,6 +122,7 @@ Public Class 合并单元格分类统计
         End If
         Exit Sub
 Err_:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
