@@ -159,6 +159,7 @@ Public Class 正则表达式查找替换
         End If
         Exit Sub
 ErrHandler:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
 
@@ -275,6 +276,7 @@ ErrHandler:
         End If
         Exit Sub
 ErrHandler:
+        xlApp.ScreenUpdating = True
         Msgboxa(Err.Description, 1)
     End Sub
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
