@@ -16,7 +16,7 @@ Public Class 相同单元格分类合并
         End With
         With MergColumn_Com
             .Items.AddRange(AllColumn)
-            .Text = AllColumn(xlApp.ActiveCell.Column)
+            .Text = AllColumn(xlApp.ActiveCell.Column - 1)
             .DropDownStyle = ComboBoxStyle.DropDownList
         End With
         With JoinText_Com
@@ -80,7 +80,7 @@ Public Class 相同单元格分类合并
             rr_tmp = AllData(i, 1)
             '遍历数据表
             For jj = 0 To UBound(arrs)
-                If nn = "" Then
+                If jj = 0 Then
                     nn = OutAll(i, Val(arrs(jj)))
                 Else
                     nn = nn & vbTab & OutAll(i, Val(arrs(jj)))

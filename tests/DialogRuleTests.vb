@@ -152,7 +152,7 @@ Public Class DialogRuleTests
     <Test>
     Public Sub RowsAreGroupedByEveryTickedColumn()
         Harness.NewBook()
-        Harness.App.Range("A1:C5").Value = New Object(,) {{"组", "班", "人"}, {"一", "甲", "张"}, {"一", "乙", "王"}, {"一", "甲", "李"}, {"二", "甲", "赵"}}
+        Harness.App.Range("A1:C6").Value = New Object(,) {{"组", "班", "人"}, {"一", "甲", "张"}, {"一", "乙", "王"}, {"一", "甲", "李"}, {"二", "甲", "赵"}, {Nothing, "甲", "孙"}}
         Harness.App.Range("A1").Select()
         Dim f = DialogTests.Open(Of Global.Excel工具.相同单元格分类合并)("相同单元格分类合并")
         f.Group_Chklist.SetItemChecked(0, True)
@@ -160,7 +160,7 @@ Public Class DialogRuleTests
         f.MergColumn_Com.SelectedIndex = 2
         f.JoinText_Com.Text = "换行符"
         DialogTests.Press(f.Button1)
-        Assert.That(String.Join(";", Harness.Rows(Harness.App.ActiveSheet.UsedRange.Value, " ")), [Is].EqualTo("组 班 人;一 甲 张" & vbLf & "李;一 乙 王;二 甲 赵"))
+        Assert.That(String.Join(";", Harness.Rows(Harness.App.ActiveSheet.UsedRange.Value, " ")), [Is].EqualTo("组 班 人;一 甲 张" & vbLf & "李;一 乙 王;二 甲 赵; 甲 孙"))
     End Sub
 
     <TestCase(False, True, "90|80 【未匹配到数据】 旧 【未匹配到数据】")>

@@ -276,6 +276,7 @@ Public Class DialogTests2
         App.Range("A1:B4").Value = New Object(,) {{"组", "人"}, {"一", "张"}, {"二", "王"}, {"一", "李"}}
         App.Range("B1").Select()
         Dim f = Open(Of Global.Excel工具.相同单元格分类合并)("相同单元格分类合并")
+        Assert.That(f.MergColumn_Com.Text, [Is].EqualTo("【B】人"), "the active cell's column is chosen")
         f.Group_Chklist.SetItemChecked(0, True)
         f.MergColumn_Com.SelectedIndex = 1
         f.JoinText_Com.Text = "、"
