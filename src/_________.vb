@@ -227,6 +227,7 @@ Public Class 列与列之间数据对比
         Exit Sub
 e:
         Msgboxa(Err.Description, 1)
+        xlApp.ScreenUpdating = True
     End Sub
 
     Private Sub IgnoreCase_Chk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IgnoreCase_Chk.CheckedChanged
