@@ -192,13 +192,13 @@ Public Class 快速给单元格内容分类
     End Sub
 
     ''' <summary>
-    ''' Bounds are normalised through Val and CStr before building the key, so "0100" to "500" and
+    ''' Bounds are normalised through CDbl and CStr before building the key, so "0100" to "500" and
     ''' "100" to "500" both give "100-500" and count as one condition.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim k001 As Double, k002 As Double, k003 As String
-        k001 = Val(StartNum_Com.Text)
-        k002 = Val(EndNum_Com.Text)
+        k001 = If(IsNumeric(StartNum_Com.Text), CDbl(StartNum_Com.Text), 0)
+        k002 = If(IsNumeric(EndNum_Com.Text), CDbl(EndNum_Com.Text), 0)
         k003 = MarkNum_Text.Text
         If Not IsNumeric(StartNum_Com.Text) Then
             Msgboxa("起始数字不能填写非数字内容", 1)
@@ -240,12 +240,14 @@ Public Class 快速给单元格内容分类
             Msgboxa("结束日期不能填写非日期内容", 1)
             Exit Sub
         End If
+        k001 = CDate(k001).ToString("yyyy/M/d", System.Globalization.CultureInfo.InvariantCulture)
+        k002 = CDate(k002).ToString("yyyy/M/d", System.Globalization.CultureInfo.InvariantCulture)
         If k003 = "" Then
             Msgboxa("标记内容不能空", 1)
             Exit Sub
         End If
-        ' Date bounds are stored as typed, so "2019/8/1" and "2019/08/01" are different keys even
-        ' though they are the same day.
+        ' Date bounds are stored as yyyy/M/d, so "2019/8/1" and "2019/08/01" give the same key
+        ' as they are the same day.
         If Date_Dic.exists(k001 & "-" & k002 & Chr(9) & k003) = True Then
             Msgboxa("该条件已添加到列表", 1)
             Exit Sub
@@ -369,11 +371,12 @@ L0:
                     str_tmp = Split(Dic_item, Chr(9))
                     x005 = str_tmp(0)
                     x006 = str_tmp(1)
-                    ' Bounds are recovered by splitting on "-", which assumes neither bound itself
-                    ' contains "-".
+                    ' Bounds are recovered at the first "-" after the first character, so a
+                    ' leading minus sign on either bound is kept.
                     If str_tmp(0) Like "*-*" Then
-                        x003 = Val(Split(str_tmp(0), "-")(0))
-                        x002 = Val(Split(str_tmp(0), "-")(1))
+                        Dim p As Integer = InStr(2, str_tmp(0), "-")
+                        x003 = Val(Strings.Left(str_tmp(0), p - 1))
+                        x002 = Val(Mid(str_tmp(0), p + 1))
                         ' Both ends are inclusive: range 100-500 matches 100, 250.5 and 500.
                         Select Case x001
                             Case x003 To x002
@@ -425,8 +428,8 @@ L0:
                         str_tmp = Split(Dic_item, Chr(9))
                         x005 = str_tmp(0)
                         x006 = str_tmp(1)
-                        ' Same split rule as for numbers: dates written with "-" as the separator
-                        ' would not split back into the two bounds.
+                        ' Bounds are split on "-"; dates are stored with "/" as the separator,
+                        ' so they split back into the two bounds.
                         If str_tmp(0) Like "*-*" Then
                             x003 = DateValue(Split(str_tmp(0), "-")(0))
                             x002 = DateValue(Split(str_tmp(0), "-")(1))
