@@ -76,8 +76,8 @@ Public Class 计算多表格相同单元格
             Range_Text.Enabled = True
             Range_Text.Text = R_Dress
             Range_Text.Enabled = False
-            TopMost = True
         End If
+        TopMost = True
     End Sub
     Private Sub Range_Text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Range_Text.TextChanged
 
@@ -181,14 +181,17 @@ Public Class 计算多表格相同单元格
             Next
             mSaveSetting(mToolName & "_合并连接符", strHb)
         Else
-            ' One slot per ticked sheet, in list order, reused for every cell of the range.
+            ' One slot per ticked sheet, sized again for every cell of the range.
             ReDim dblVal(L1.CheckedItems.Count - 1)
             Dim Tvalss As String
             Dim Bls As Boolean
+            Dim nVals As Integer
             For Each aCel In R1
                 strDress = aCel.address
                 Bls = False
                 Tvalss = ""
+                nVals = 0
+                ReDim dblVal(L1.CheckedItems.Count - 1)
                 With L1
                     For i = 0 To .CheckedItems.Count - 1
                         strBooks = .CheckedItems.Item(i).ToString
@@ -200,21 +203,24 @@ Public Class 计算多表格相同单元格
                             Bls = True
                             Tvalss = StrValss
                         End If
-                        ' Val turns a blank into 0, so blanks take part in Sum, Average, Min and
-                        ' Max. CountA counts every array slot, so it always gives the number of
-                        ' ticked sheets.
-                        rd1 = Val(StrValss)
-                        dblVal(i) = rd1
+                        ' Blanks are left out, so they take no part in the calculation or count.
+                        If Len(StrValss) > 0 Then
+                            rd1 = Val(StrValss)
+                            dblVal(nVals) = rd1
+                            nVals = nVals + 1
+                        End If
                     Next
                 End With
                 If Bls Then
                     mRstSheet.range(strDress).value = Tvalss
                 Else
+                    If nVals = 0 Then dblVal(0) = 0
+                    ReDim Preserve dblVal(Max(nVals, 1) - 1)
                     Select Case CrFor
                         Case "求和"
                             mRstSheet.range(strDress).value = xlApp.WorksheetFunction.Sum(dblVal)
                         Case "计数"
-                            mRstSheet.range(strDress).value = xlApp.WorksheetFunction.CountA(dblVal)
+                            mRstSheet.range(strDress).value = nVals
                         Case "最大值"
                             mRstSheet.range(strDress).value = xlApp.WorksheetFunction.Max(dblVal)
                         Case "最小值"
