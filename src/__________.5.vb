@@ -25,10 +25,12 @@ Public Class 限制或标记重复单元格
         ' Type 8 asks for a range; a cancelled box returns False, not a reference.
         Dim myRng = M_Main.xlApp.InputBox("请选择需要处理的单元格", Me.Name, , , , , , 8)
         If IsReference(myRng) = False Then
+            Me.TopMost = True
             Exit Sub
         End If
         If myRng.areas.count > 1 Then
             M_Main.Msgboxa("不能选择多重区域", 1)
+            Me.TopMost = True
         Else
             Range_Text.Enabled = True
             Range_Text.Text = myRng.address
