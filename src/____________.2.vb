@@ -74,11 +74,12 @@ Public Class 对比单元格内容和文件名称
         Dim arr = r.value
         For Each v In arr
             If Len(v) > 0 Then
-                d1(v) = 0
-                If d2.exists(v) = True Then
-                    d3(v) = 0
+                Dim k As String = CStr(v)
+                d1(k) = 0
+                If d2.exists(k) = True Then
+                    d3(k) = 0
                 Else
-                    d4(v) = 0
+                    d4(k) = 0
                 End If
             End If
         Next
