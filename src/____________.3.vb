@@ -77,7 +77,7 @@ Public Class 导入其他表格内容到当前表
         End If
 
         With xlApp.Cells(var_ActiveSheetTitleRow, 1)
-            var_Arr = .resize(, var_ActiveSheet_MaxC).value
+            var_Arr = .resize(, var_ActiveSheet_MaxC + 1).value
         End With
 
         '对标题列表进行遍历————》确定现在表格中的标题都有哪些
@@ -106,7 +106,7 @@ Public Class 导入其他表格内容到当前表
         var_InputSheet_MaxR = new_Share.GetMaxR(var_InputSheet) + 1   '这一行 加1  是为了防止有些单元格 是隐藏的
         var_InputSheet_MaxC = new_Share.GetMaxC(var_InputSheet)
 
-        If var_InputTitleRow > var_InputSheet_MaxR Then
+        If var_InputTitleRow >= var_InputSheet_MaxR Then
             Msgboxa("要导入表格标题所在行不能大于该表格数据的最大行", 1)
             Exit Sub
         End If
