@@ -48,7 +48,7 @@ Public Class 公式批量转换相对绝对引用
                     ' Array formulas are read and written through FormulaArray so they stay array
                     ' formulas.
                     If Rng.HasArray Then
-                        Rng.FormulaArray = xlApp.ConvertFormula(Rng.FormulaArray, XlReferenceStyle.xlA1, 1, N_R1c1)
+                        Rng.CurrentArray.FormulaArray = xlApp.ConvertFormula(Rng.FormulaArray, XlReferenceStyle.xlA1, 1, N_R1c1)
                     Else
                         Rng.Formula = xlApp.ConvertFormula(Rng.Formula, XlReferenceStyle.xlA1, 1, N_R1c1)
                     End If

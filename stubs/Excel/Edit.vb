@@ -156,6 +156,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        ''' <summary>The whole array formula range that holds the first cell.</summary>
+        Public ReadOnly Property CurrentArray As Object
+            Get
+                Return New Range(Sheet, Cell(A.R1, A.C1).FormulaReference)
+            End Get
+        End Property
+
         Public Property FormulaArray As Object
             Get
                 Dim c As IXLCell = Cell(A.R1, A.C1)
