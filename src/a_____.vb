@@ -49,8 +49,7 @@ Public Class a_搜索工具
         Dim ToolsListText = GetResourceText1("Excel工具.ToolList.ini")
         If ToolsListText = "" Then
             MsgBox("Excel工具-工具列表不存在或为空", vbInformation, "Excel工具")
-            Exit Sub
-        End If
+        Else
 
         Lines = Split(ToolsListText, vbCrLf)
         For Line = 0 To UBound(Lines)
@@ -65,6 +64,7 @@ Public Class a_搜索工具
             End If
         Next
         Search_Com.Items.AddRange(Dic.keys())
+        End If
 
         ToolsListText = GetResourceText1("Excel工具.ControlIdMso.ini")
         If ToolsListText = "" Then
@@ -74,7 +74,7 @@ Public Class a_搜索工具
         For Line = 0 To UBound(Lines)
             If InStr(Lines(Line), vbTab) > 0 Then
                 Items = Split(Lines(Line), vbTab)
-                If UBound(Items) > 1 Then
+                If UBound(Items) > 2 Then
                     Dim ToolliName As String = Items(0) '工具名称
                     Dim IDMSO As String = Items(2) '工具IDMSO属性
                     Dim 菜单位置分组 As String = Items(3) '工具所在菜单位置分组
@@ -124,7 +124,7 @@ Public Class a_搜索工具
                         ' case, so "合并" matches group "数据" with name "合并单元格". Characters such as
                         ' ?, # and [ in the keyword act as Like wildcards.
                         If LCase(ToolsGroup & ToolName) Like substr Then
-                            ImageList1.Images.Add(ToolName, Image.FromFile(ToolsNamePic_Path))
+                            If Not ImageList1.Images.ContainsKey(ToolName) Then ImageList1.Images.Add(ToolName, LoadImageCopy(ToolsNamePic_Path))
                             x = x + 1
                             ' The leading space is removed again by Trim when the name is read
                             ' back.
@@ -172,6 +172,12 @@ Public Class a_搜索工具
             End If
         End With
     End Sub
+
+    Private Function LoadImageCopy(path As String) As Image
+        Using img = Image.FromFile(path)
+            Return New Bitmap(img)
+        End Using
+    End Function
 
     Private Sub Search_Com_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Search_Com.MouseDoubleClick
         ' Clearing the text raises TextChanged, which reloads the unfiltered list.
@@ -224,7 +230,7 @@ lp:
     End Function
     Private Sub L1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles L1.SelectedIndexChanged
         If L1.SelectedItems.Count = 1 Then  '如果选择多于1个高亮的话将不会显示提示
-            Dim tip As New ToolTip
+            Static tip As New ToolTip
             tip.SetToolTip(L1, L1.SelectedItems.Item(0).SubItems(2).Text) '选中行的说明作为提示
         End If
     End Sub
