@@ -99,7 +99,8 @@ Public Class a_右键菜单管理
         With L1
             For i = 0 To UBound(Tmp)
                 mStr = Tmp(i) '功能名
-                m = .FindItemWithText(mStr)
+                MyDict.RemoveAll()
+                If .Items.Count > 0 Then m = .FindItemWithText(mStr, False, 0, False) Else m = Nothing
                 If m Is Nothing Then GoTo NewItem
 
                 While Not m Is Nothing
@@ -108,7 +109,7 @@ Public Class a_右键菜单管理
                     ' FindItemWithText throws when the start index is past the last item, so the
                     ' search stops before reaching it.
                     If StarSearchIndex >= .Items.Count Then Exit While
-                    m = .FindItemWithText(mStr, False, StarSearchIndex)
+                    m = .FindItemWithText(mStr, False, StarSearchIndex, False)
                 End While
 
                 ' A tool counts as a duplicate only within this group; the same tool may appear in
@@ -150,20 +151,21 @@ NewItem:
                 If .SelectedItems.Count = 1 Then
                     Dim mStr As String, mStr_GroupKey As String, mStr_GroupKey1 As String
                     Dim I As Integer
-                    I = .SelectedItems(0).Index 'listview重排序后 index也会改变
+                    Dim G As ListViewGroup = .SelectedItems(0).Group
+                    I = G.Items.IndexOf(.SelectedItems(0)) 'listview重排序后 index也会改变
                     If I > 0 Then
 
                         ' Swapping only the texts keeps each item in its group, and only
                         ' neighbours in the same group are swapped.
                         mStr_GroupKey = .SelectedItems(0).Group.Header
-                        mStr_GroupKey1 = .Items(I - 1).Group.Header
+                        mStr_GroupKey1 = G.Items(I - 1).Group.Header
                         If mStr_GroupKey = mStr_GroupKey1 Then
 
                             mStr = .SelectedItems(0).Text
-                            .SelectedItems(0).Text = .Items(I - 1).Text
-                            .Items(I - 1).Text = mStr
-                            .Items.Item(I).Selected = False
-                            .Items.Item(I - 1).Selected = True
+                            .SelectedItems(0).Text = G.Items(I - 1).Text
+                            G.Items(I - 1).Text = mStr
+                            G.Items(I).Selected = False
+                            G.Items(I - 1).Selected = True
 
                         Else : Msgboxa("已是该项最顶层", 1)
                         End If
@@ -181,18 +183,19 @@ NewItem:
                 If .SelectedItems.Count = 1 Then
                     Dim mStr As String, mStr_GroupKey As String, mStr_GroupKey1 As String
                     Dim I As Integer
-                    I = .SelectedItems(0).Index 'listview重排序后 index也会改变
-                    If I < .Items.Count - 1 Then
+                    Dim G As ListViewGroup = .SelectedItems(0).Group
+                    I = G.Items.IndexOf(.SelectedItems(0)) 'listview重排序后 index也会改变
+                    If I < G.Items.Count - 1 Then
 
                         mStr_GroupKey = .SelectedItems(0).Group.Header
-                        mStr_GroupKey1 = .Items(I + 1).Group.Header
+                        mStr_GroupKey1 = G.Items(I + 1).Group.Header
                         If mStr_GroupKey = mStr_GroupKey1 Then
 
                             mStr = .SelectedItems(0).Text
-                            .SelectedItems(0).Text = .Items(I + 1).Text
-                            .Items(I + 1).Text = mStr
-                            .Items.Item(I).Selected = False
-                            .Items.Item(I + 1).Selected = True
+                            .SelectedItems(0).Text = G.Items(I + 1).Text
+                            G.Items(I + 1).Text = mStr
+                            G.Items(I).Selected = False
+                            G.Items(I + 1).Selected = True
 
                         Else : Msgboxa("已是该项最底层", 1)
                         End If
