@@ -184,7 +184,9 @@ L0:
         If e.IsSelected = True Then
             pic = M_Main.GetToolsPath & "help\"
             tt = e.Item.Text
+            Dim oldImg As Image = help_pic.Image
             help_pic.Image = Image.FromFile(pic & tt & ".png")
+            If oldImg IsNot Nothing Then oldImg.Dispose()
         End If
         Exit Sub
 L0:
