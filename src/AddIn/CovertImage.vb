@@ -1,4 +1,4 @@
-''' <summary>Turns an Image into the IPictureDisp that command-bar buttons take.</summary>
+''' <summary>Turns an Image into the IPictureDisp that command-bar buttons take; the picture holds its own copy, so the caller may dispose the image.</summary>
 Public Class CovertImage
     Private Class Picture
         Implements stdole.IPictureDisp
@@ -34,7 +34,7 @@ Public Class CovertImage
     End Class
 
     Public Shared Function Convert(ByVal img As System.Drawing.Image) As stdole.IPictureDisp
-        Return New Picture(img)
+        Return New Picture(New System.Drawing.Bitmap(img))
     End Function
 
     ''' <summary>The Image behind a picture made by Convert.</summary>
