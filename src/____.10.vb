@@ -56,7 +56,7 @@ Public Class 隔行标色
     Sub 开始标色()
         On Error GoTo err_
 
-        Dim fColor As Color = Color_Btn.BackColor
+        Dim fColor As Integer = ColorTranslator.ToOle(Color_Btn.BackColor)
         Dim Dk As Long, i As Long
         Dim setRng As Object = xlApp.Selection, m As Integer
 

@@ -87,10 +87,10 @@ Public Class 间隔标色
 
         If Not c1 Is Nothing Then   '颜色1不是空就处理
             ' Rows gathered while the flag is True take colour 2, the others colour 1.
-            c1.Interior.Color = ColorBtn2_Btn.BackColor   '对调了1和2
+            c1.Interior.Color = ColorTranslator.ToOle(ColorBtn2_Btn.BackColor)   '对调了1和2
         End If
         If Not c2 Is Nothing Then   '颜色2不是空就处理
-            c2.Interior.Color = ColorBtn1_Btn.BackColor   '对调了1和2
+            c2.Interior.Color = ColorTranslator.ToOle(ColorBtn1_Btn.BackColor)   '对调了1和2
         End If
     End Sub
 End Class

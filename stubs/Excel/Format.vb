@@ -17,7 +17,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>An Excel Long, a System.Drawing.Color or a numeric string, as an Excel Long.</summary>
         Friend Function ToLong(ByVal v As Object) As Integer
-            If TypeOf v Is Color Then Return ColorTranslator.ToOle(CType(v, Color))
             Return CInt(CDbl(v))
         End Function
 
