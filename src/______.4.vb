@@ -260,8 +260,8 @@ L0:
             If Len(oldstring) > 0 Then
                 Select Case i
                     Case 0  '删除所有多余空格
-                        ' Trim removes leading and trailing spaces only.
-                        oldstring = Trim(oldstring)
+                        ' Trim removes leading and trailing spaces; inner runs of spaces become one.
+                        oldstring = Trim(M_Main.Reg.RegexReplace(oldstring, " {2,}", " "))
                     Case 1  '删除首部空格
                         oldstring = LTrim(oldstring)
                     Case 2  '删除尾部空格
