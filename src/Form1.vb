@@ -131,7 +131,7 @@ Public Class 检查单元格字数
         开始检查()
     End Sub
 
-    Private Sub Len_Nud_ClientSizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Len_Nud.ValueChanged
+    Private Sub Len_Nud_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Len_Nud.ValueChanged
         If Column_Com.SelectedIndex < 0 Then Exit Sub
         开始检查()
     End Sub
