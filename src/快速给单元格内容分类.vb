@@ -137,26 +137,26 @@ Public Class 快速给单元格内容分类
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        Dim k001 As String, k002 As String
+        Dim keyword As String, mark As String
         With Me
-            k001 = Word_Text.Text
-            k002 = Mark_Text.Text
+            keyword = Word_Text.Text
+            mark = Mark_Text.Text
         End With
 
-        If k001 = "" Or k002 = "" Then
+        If keyword = "" Or mark = "" Then
             Msgboxa("条件或标记内容不能为空", 1)
             Exit Sub
         End If
         ' Duplicates are judged on keyword and label together; the same keyword with another label
         ' is a separate condition.
-        If Text_Dic.exists(k001 & Chr(9) & k002) = True Then
+        If Text_Dic.exists(keyword & Chr(9) & mark) = True Then
             Msgboxa("该条件已添加到列表", 1)
             Exit Sub
         End If
         With L1
-            .Items.Add(k001).SubItems.Add(k002)
+            .Items.Add(keyword).SubItems.Add(mark)
         End With
-        Text_Dic(k001 & Chr(9) & k002) = 0
+        Text_Dic(keyword & Chr(9) & mark) = 0
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
@@ -196,10 +196,10 @@ Public Class 快速给单元格内容分类
     ''' "100" to "500" both give "100-500" and count as one condition.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim k001 As Double, k002 As Double, k003 As String
-        k001 = If(IsNumeric(StartNum_Com.Text), CDbl(StartNum_Com.Text), 0)
-        k002 = If(IsNumeric(EndNum_Com.Text), CDbl(EndNum_Com.Text), 0)
-        k003 = MarkNum_Text.Text
+        Dim startNum As Double, endNum As Double, mark As String
+        startNum = If(IsNumeric(StartNum_Com.Text), CDbl(StartNum_Com.Text), 0)
+        endNum = If(IsNumeric(EndNum_Com.Text), CDbl(EndNum_Com.Text), 0)
+        mark = MarkNum_Text.Text
         If Not IsNumeric(StartNum_Com.Text) Then
             Msgboxa("起始数字不能填写非数字内容", 1)
             Exit Sub
@@ -209,53 +209,53 @@ Public Class 快速给单元格内容分类
             Exit Sub
         End If
         ' Equal bounds are allowed, giving a one-value range such as "5-5".
-        If k002 < k001 Then
+        If endNum < startNum Then
             Msgboxa("起始数字不能大于结束数字", 1)
             Exit Sub
         End If
-        If k003 = "" Then
+        If mark = "" Then
             Msgboxa("标记内容不能空", 1)
             Exit Sub
         End If
-        If Num_Dic.exists(CStr(k001) & "-" & k002 & Chr(9) & k003) = True Then
+        If Num_Dic.exists(CStr(startNum) & "-" & endNum & Chr(9) & mark) = True Then
             Msgboxa("该条件已添加到列表", 1)
             Exit Sub
         End If
         With L1
-            .Items.Add(CStr(k001) & "-" & k002).SubItems.Add(k003)
+            .Items.Add(CStr(startNum) & "-" & endNum).SubItems.Add(mark)
         End With
-        Num_Dic(CStr(k001) & "-" & k002 & Chr(9) & k003) = 0
+        Num_Dic(CStr(startNum) & "-" & endNum & Chr(9) & mark) = 0
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        Dim k001 As String, k002 As String, k003 As String
-        k001 = StartDate_Com.Text
-        k002 = EndDate_Com.Text
-        k003 = MarkDate_Text.Text
-        If Not IsDate(k001) Then
+        Dim startDate As String, endDate As String, mark As String
+        startDate = StartDate_Com.Text
+        endDate = EndDate_Com.Text
+        mark = MarkDate_Text.Text
+        If Not IsDate(startDate) Then
             Msgboxa("起始日期不能填写非日期内容", 1)
             Exit Sub
         End If
-        If Not IsDate(k002) Then
+        If Not IsDate(endDate) Then
             Msgboxa("结束日期不能填写非日期内容", 1)
             Exit Sub
         End If
-        k001 = CDate(k001).ToString("yyyy/M/d", System.Globalization.CultureInfo.InvariantCulture)
-        k002 = CDate(k002).ToString("yyyy/M/d", System.Globalization.CultureInfo.InvariantCulture)
-        If k003 = "" Then
+        startDate = CDate(startDate).ToString("yyyy/M/d", System.Globalization.CultureInfo.InvariantCulture)
+        endDate = CDate(endDate).ToString("yyyy/M/d", System.Globalization.CultureInfo.InvariantCulture)
+        If mark = "" Then
             Msgboxa("标记内容不能空", 1)
             Exit Sub
         End If
         ' Date bounds are stored as yyyy/M/d, so "2019/8/1" and "2019/08/01" give the same key
         ' as they are the same day.
-        If Date_Dic.exists(k001 & "-" & k002 & Chr(9) & k003) = True Then
+        If Date_Dic.exists(startDate & "-" & endDate & Chr(9) & mark) = True Then
             Msgboxa("该条件已添加到列表", 1)
             Exit Sub
         End If
         With L1
-            .Items.Add(CStr(k001) & "-" & k002).SubItems.Add(k003)
+            .Items.Add(CStr(startDate) & "-" & endDate).SubItems.Add(mark)
         End With
-        Date_Dic(k001 & "-" & k002 & Chr(9) & k003) = 0
+        Date_Dic(startDate & "-" & endDate & Chr(9) & mark) = 0
     End Sub
 
     ''' <summary>
@@ -306,7 +306,7 @@ Public Class 快速给单元格内容分类
             Exit Sub
         End If
         Dim re_col As Integer, mValue As Object
-        Dim x005 As String, x006 As String
+        Dim condition As String, mark As String
         re_col = ResultColumn_Com.SelectedIndex + 1
         mValue = data_rng.value
         xlen = UBound(mValue)
@@ -323,10 +323,10 @@ Public Class 快速给单元格内容分类
                 For Each Dic_item In Text_Dic.keys
                     Dim str_tmp As Object
                     str_tmp = Split(Dic_item, Chr(9))
-                    x005 = str_tmp(0)
-                    x006 = str_tmp(1)
-                    If Reg.RegexTest(Reg_str, x005) = True Then
-                        re_array(h3, 1) = x006
+                    condition = str_tmp(0)
+                    mark = str_tmp(1)
+                    If Reg.RegexTest(Reg_str, condition) = True Then
+                        re_array(h3, 1) = mark
                     End If
                 Next
             Next
@@ -343,10 +343,10 @@ L0:
         On Error GoTo L0
         Dim data_rng As Object
         Dim re_array(0, 0) As Object
-        Dim x001 As Double, x002 As Double
+        Dim cellValue As Double, upperBound As Double
         Dim h3 As Long
         Dim Dic_item As Object
-        Dim x003 As Double
+        Dim lowerBound As Double
 
         data_rng = GetRng()
         If IsNothing(data_rng) Then
@@ -354,7 +354,7 @@ L0:
             Exit Sub
         End If
         Dim re_col As Integer, mValue As Object
-        Dim x005 As String, x006 As String
+        Dim condition As String, mark As String
         re_col = ResultColumn_Com.SelectedIndex + 1
         mValue = data_rng.value
         Dim xlen As Long
@@ -365,22 +365,22 @@ L0:
             For h3 = 1 To xlen
                 ' Val reads leading digits only, so "12kg" counts as 12 and "abc" as 0, and text
                 ' cells fall into any range that includes 0.
-                x001 = Val(mValue(h3, 1))
+                cellValue = Val(mValue(h3, 1))
                 For Each Dic_item In Num_Dic.keys
                     Dim str_tmp As Object
                     str_tmp = Split(Dic_item, Chr(9))
-                    x005 = str_tmp(0)
-                    x006 = str_tmp(1)
+                    condition = str_tmp(0)
+                    mark = str_tmp(1)
                     ' Bounds are recovered at the first "-" after the first character, so a
                     ' leading minus sign on either bound is kept.
                     If str_tmp(0) Like "*-*" Then
                         Dim p As Integer = InStr(2, str_tmp(0), "-")
-                        x003 = Val(Strings.Left(str_tmp(0), p - 1))
-                        x002 = Val(Mid(str_tmp(0), p + 1))
+                        lowerBound = Val(Strings.Left(str_tmp(0), p - 1))
+                        upperBound = Val(Mid(str_tmp(0), p + 1))
                         ' Both ends are inclusive: range 100-500 matches 100, 250.5 and 500.
-                        Select Case x001
-                            Case x003 To x002
-                                re_array(h3, 1) = x006
+                        Select Case cellValue
+                            Case lowerBound To upperBound
+                                re_array(h3, 1) = mark
                         End Select
                     End If
             Next
@@ -398,10 +398,10 @@ L0:
         On Error GoTo L0
         Dim data_rng As Object
         Dim re_array(0, 0) As Object
-        Dim x001 As Date, x002 As Date
+        Dim cellValue As Date, upperBound As Date
         Dim h3 As Long
         Dim Dic_item As Object
-        Dim x003 As Date
+        Dim lowerBound As Date
 
         data_rng = GetRng()
         If IsNothing(data_rng) Then
@@ -409,7 +409,7 @@ L0:
             Exit Sub
         End If
         Dim re_col As Integer, mValue As Object
-        Dim x005 As String, x006 As String
+        Dim condition As String, mark As String
         re_col = ResultColumn_Com.SelectedIndex + 1
         mValue = data_rng.value
         Dim xlen As Long
@@ -422,20 +422,20 @@ L0:
                 If IsDate(mValue(h3, 1)) Then
                     ' DateValue drops any time part, so a range ending 2019/9/1 still matches
                     ' 2019/9/1 18:00.
-                    x001 = DateValue(mValue(h3, 1))
+                    cellValue = DateValue(mValue(h3, 1))
                     For Each Dic_item In Date_Dic.keys
                         Dim str_tmp As Object
                         str_tmp = Split(Dic_item, Chr(9))
-                        x005 = str_tmp(0)
-                        x006 = str_tmp(1)
+                        condition = str_tmp(0)
+                        mark = str_tmp(1)
                         ' Bounds are split on "-"; dates are stored with "/" as the separator,
                         ' so they split back into the two bounds.
                         If str_tmp(0) Like "*-*" Then
-                            x003 = DateValue(Split(str_tmp(0), "-")(0))
-                            x002 = DateValue(Split(str_tmp(0), "-")(1))
-                            Select Case x001
-                                Case x003 To x002
-                                    re_array(h3, 1) = x006
+                            lowerBound = DateValue(Split(str_tmp(0), "-")(0))
+                            upperBound = DateValue(Split(str_tmp(0), "-")(1))
+                            Select Case cellValue
+                                Case lowerBound To upperBound
+                                    re_array(h3, 1) = mark
                             End Select
                         End If
                 Next
