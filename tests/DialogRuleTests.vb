@@ -89,7 +89,7 @@ Public Class DialogRuleTests
     <TestCase("最多值", "", "3 3")>
     Public Sub NumberConditionsSelectCells(ByVal condition As String, ByVal number As String, ByVal selected As String)
         Harness.NewBook()
-        Harness.App.Range("A1:A4").Value = New Object(,) {{1}, {2}, {3}, {3}}
+        Harness.App.Range("A1:A5").Value = New Object(,) {{1}, {2}, {3}, {3}, {"abc"}}
         Dim f = DialogTests.Open(Of Global.Excel工具.按条件选取单元格)("按条件选取单元格")
         f.NumCondition_Com.Text = condition
         f.Num_Text.Text = number
