@@ -255,6 +255,7 @@ Public Class DialogTests2
         Dim second As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
         second.Name = "二"
         second.Range("B2").Value = 7
+        book.Sheets.Add(After:=second).Name = "三"
         book.Sheets(1).Activate()
         App.Range("B2").Select()
         Dim f = Open(Of Global.Excel工具.计算多表格相同单元格)("计算多表格相同单元格")
@@ -268,6 +269,15 @@ Public Class DialogTests2
         Dim result As Excel.Worksheet = App.ActiveSheet
         Assert.That(result.Name, Does.StartWith("求和"))
         Assert.That(result.Range("B3").Value, [Is].EqualTo(12.0), "under the inserted title row")
+        book.Sheets(1).Activate()
+        f = Open(Of Global.Excel工具.计算多表格相同单元格)("计算多表格相同单元格")
+        For i As Integer = 0 To 2
+            f.L1.SetItemChecked(i, True)
+        Next
+        f.Min_Rad.Checked = True
+        f.Range_Text.Text = "B2"
+        Press(f.Button1)
+        Assert.That(App.ActiveSheet.Range("B3").Value, [Is].EqualTo(5.0), "a sheet where the cell is blank takes no part")
     End Sub
 
     <Test>
