@@ -98,8 +98,8 @@ err:
     End Function
 #End Region
     ''' <summary>
-    ''' Values go into single-quoted attributes without escaping, so no argument may contain an
-    ''' apostrophe, "&lt;" or "&amp;". An empty argument omits its attribute, except title,
+    ''' Values go into single-quoted attributes; label, supertip, tag and title are escaped, so they
+    ''' may hold an apostrophe, "&lt;" or "&amp;". An empty argument omits its attribute, except title,
     ''' where "-" omits it and "" writes an empty title.
     ''' </summary>
     Function GetXML(ByVal mType As String, ByVal ID As String, Optional ByVal label As String = "", Optional ByVal onAction As String = "", Optional ByVal supertip As String = "", Optional ByVal imageMso As String = "", Optional ByVal tag As String = "", Optional ByVal getImage As String = "", Optional ByVal enabled As String = "", Optional ByVal getContent As String = "", Optional ByVal title As String = "-") As String
@@ -112,14 +112,14 @@ err:
             xml = xml & ID
         End If
         If label <> "" Then
-            xml = xml & "label='" & label & "' "
+            xml = xml & "label='" & XmlAttr(label) & "' "
         End If
 
         If onAction <> "" Then
             xml = xml & "onAction='" & onAction & "' "
         End If
         If supertip <> "" Then
-            xml = xml & "supertip='" & supertip & "' "
+            xml = xml & "supertip='" & XmlAttr(supertip) & "' "
         End If
         If imageMso <> "" Then
             xml = xml & "imageMso='" & imageMso & "' "
@@ -128,7 +128,7 @@ err:
             xml = xml & "getImage='" & getImage & "' "
         End If
         If tag <> "" Then
-            xml = xml & "tag='" & tag & "' "
+            xml = xml & "tag='" & XmlAttr(tag) & "' "
         End If
         ' Any non-empty value disables the control; the text itself is not written.
         If enabled <> "" Then
@@ -138,7 +138,7 @@ err:
             xml = xml & "getContent='" & getContent & "' "
         End If
         If title <> "-" Then
-            xml = xml & "title='" & title & "' "
+            xml = xml & "title='" & XmlAttr(title) & "' "
         End If
         xml = Trim(xml)
         ' Only the exact type "menu" gets an open tag, which the caller must close with
@@ -313,11 +313,11 @@ err:
                 n = n + 1
                 sheetName = wb.name
                 If sheetName = nowBook Then
-                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, "●  " & XmlAttr(sheetName), , , , XmlAttr(sheetName), "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
+                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, "●  " & sheetName, , , , sheetName, "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
 
                 Else
 
-                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, XmlAttr(sheetName), , , , XmlAttr(sheetName), "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
+                    xml = xml & GetXML("dynamicMenu ", "SysButton" & n, sheetName, , , , sheetName, "BookButton_getImage", , "GetBookList_getContent", "-") & vbLf
                 End If
 
 
@@ -327,11 +327,11 @@ err:
                 n = n + 1
                 sheetName = sht.name
                 If nowSheetName = sheetName And BookName = nowBook Then
-                    xml = xml & GetXML("button ", "SysButton" & n, "●  " & XmlAttr(sheetName), "ShtButton_onAction", , , XmlAttr(BookName & "|" & sheetName), "ExcelButton_getImage", , , "-") & vbLf
+                    xml = xml & GetXML("button ", "SysButton" & n, "●  " & sheetName, "ShtButton_onAction", , , BookName & "|" & sheetName, "ExcelButton_getImage", , , "-") & vbLf
 
                 Else
 
-                    xml = xml & GetXML("button ", "SysButton" & n, XmlAttr(sheetName), "ShtButton_onAction", , , XmlAttr(BookName & "|" & sheetName), "ExcelButton_getImage", , , "-") & vbLf
+                    xml = xml & GetXML("button ", "SysButton" & n, sheetName, "ShtButton_onAction", , , BookName & "|" & sheetName, "ExcelButton_getImage", , , "-") & vbLf
                 End If
 
             Next
@@ -367,7 +367,7 @@ err:
 
                 ' The full path is the tag, which OpenFolder_onAction opens or, with Shift
                 ' held, removes from the list.
-                xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(nLabel), "OpenFolder_onAction", , "Folder", XmlAttr(Folder), , , , "-") & vbLf
+                xml = xml & GetXML("button", "rxbtnDyna" & i, nLabel, "OpenFolder_onAction", , "Folder", Folder, , , , "-") & vbLf
             Next
         End If
         xml = xml & GetXML("menuSeparator ", "menuSeparator3", , , , , , , , , "添加常用") & vbLf
@@ -396,7 +396,7 @@ err:
 
                 nLabel = Left(File, 2) & "> " & getFileN(File, 0)
 
-                xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(nLabel), "OpenFile_onAction", , "FileSaveAsExcel97_2003", XmlAttr(File), , , , "-") & vbLf
+                xml = xml & GetXML("button", "rxbtnDyna" & i, nLabel, "OpenFile_onAction", , "FileSaveAsExcel97_2003", File, , , , "-") & vbLf
             Next
         End If
         xml = xml & GetXML("menuSeparator ", "menuSeparator3", , , , , , , , , "添加常用") & vbLf
@@ -579,10 +579,10 @@ err:
                 ' A trailing backslash marks a folder. It becomes a nested dynamic menu tagged
                 ' with its path, which GetMyList_getContent recognises and lists the same way.
                 If Item Like "*\" Then
-                    xml = xml & GetXML("dynamicMenu", "rxbtnDyna" & i, XmlAttr(nLabel), , , , XmlAttr(Item), "getImage_Group", , "GetMyList_getContent", "-") & vbLf
+                    xml = xml & GetXML("dynamicMenu", "rxbtnDyna" & i, nLabel, , , , Item, "getImage_Group", , "GetMyList_getContent", "-") & vbLf
                 Else
 
-                    xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(nLabel), "RunMyTool_onAction", , , XmlAttr(Item), "getImage_File", , , "-") & vbLf
+                    xml = xml & GetXML("button", "rxbtnDyna" & i, nLabel, "RunMyTool_onAction", , , Item, "getImage_File", , , "-") & vbLf
 
                 End If
             Next
@@ -608,7 +608,7 @@ err:
                 Item = FileArr(i)
                 If FileExists(Item) Then
                     Label = getFileN(Item, 0)
-                    xml = xml & GetXML("button", "rxbtnDyna" & i, XmlAttr(Left(Item, 2) & "> " & Label), "OpenFile_onAction", XmlAttr(Item), , XmlAttr(Item), "getImage_File", , , "-") & vbLf
+                    xml = xml & GetXML("button", "rxbtnDyna" & i, Left(Item, 2) & "> " & Label, "OpenFile_onAction", Item, , Item, "getImage_File", , , "-") & vbLf
                 End If
 
 
