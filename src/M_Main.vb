@@ -859,6 +859,12 @@ L0:
             Throw New ArgumentException("Image not supported")
         End If
     End Function
+    ''' <summary>A copy of the picture in a file, so the file is not kept open.</summary>
+    Public Function LoadImageCopy(ByVal path As String) As System.Drawing.Image
+        Using img = System.Drawing.Image.FromFile(path)
+            Return New System.Drawing.Bitmap(img)
+        End Using
+    End Function
     Public Sub UpdateList(ByRef oList As List(Of String), ByVal oItem As String)
         If Not oList.Contains(oItem) Then
             If oList.Count = 20 Then oList.RemoveAt(19)

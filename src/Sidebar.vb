@@ -31,7 +31,6 @@ Public Class Sidebar
         Dim mUseToolName As String
         Dim mList
         Dim mImageStr As String
-        Dim mFileImg As Image
 
 
         mList = ExcelToolRibbon.ToolListDic
@@ -69,9 +68,7 @@ Public Class Sidebar
                     Else
                         mPicPath = M_Main.GetToolsPath & "\ico\" & mImageStr & ".jpg"
                     End If
-                    mFileImg = Image.FromFile(mPicPath)
-                    ImageList1.Images.Add(mImageStr, New Bitmap(mFileImg))
-                    mFileImg.Dispose()
+                    ImageList1.Images.Add(mImageStr, M_Main.LoadImageCopy(mPicPath))
                 End If
 
                 ' Entries of zero or one character, such as a blank after a trailing line feed,

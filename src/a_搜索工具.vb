@@ -173,12 +173,6 @@ Public Class a_搜索工具
         End With
     End Sub
 
-    Private Function LoadImageCopy(path As String) As Image
-        Using img = Image.FromFile(path)
-            Return New Bitmap(img)
-        End Using
-    End Function
-
     Private Sub Search_Com_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Search_Com.MouseDoubleClick
         ' Clearing the text raises TextChanged, which reloads the unfiltered list.
         Search_Com.Text = ""

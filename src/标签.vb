@@ -126,9 +126,7 @@ Public Class 标签
                         Else
                             IcoPath = GetToolsPath() & "\ico\" & filename & ".jpg"
                         End If
-                        Dim bmp As System.Drawing.Image = System.Drawing.Bitmap.FromFile(IcoPath)
-                        ImageList1.Images.Add(filename, New System.Drawing.Bitmap(bmp))
-                        bmp.Dispose()
+                        ImageList1.Images.Add(filename, LoadImageCopy(IcoPath))
 
                     End If
 
