@@ -18,9 +18,14 @@ Public Class 列出缺失的数
             Range_Text.Text = new_Share.GetSelectColumnAddress
         End If
         Range_Text.Enabled = False
-        StartN_Nud.Value = Math.Min(StartN_Nud.Maximum, Math.Max(StartN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))))
-        EndN_Nud.Value = Math.Min(EndN_Nud.Maximum, Math.Max(EndN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))))
+        SetWithinRange(StartN_Nud, xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))
+        SetWithinRange(EndN_Nud, xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))
         TextFormat_Text.Text = "0"
+    End Sub
+
+    ''' <summary>Sets the box to the value, kept within its limits, since a value outside them throws.</summary>
+    Private Sub SetWithinRange(ByVal box As NumericUpDown, ByVal value As Decimal)
+        box.Value = Math.Min(box.Maximum, Math.Max(box.Minimum, value))
     End Sub
 
     Private Sub GetRange_Btn_Click(sender As Object, e As EventArgs) Handles GetRange_Btn.Click
@@ -35,10 +40,10 @@ Public Class 列出缺失的数
             Range_Text.Enabled = False
             ' Only fills fields still at 0, so numbers the user typed are kept.
             If StartN_Nud.Value = 0 Then
-                StartN_Nud.Value = Math.Min(StartN_Nud.Maximum, Math.Max(StartN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))))
+                SetWithinRange(StartN_Nud, xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))
             End If
             If EndN_Nud.Value = 0 Then
-                EndN_Nud.Value = Math.Min(EndN_Nud.Maximum, Math.Max(EndN_Nud.Minimum, CDec(xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))))
+                SetWithinRange(EndN_Nud, xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))
             End If
         End If
 
