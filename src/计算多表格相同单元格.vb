@@ -181,8 +181,6 @@ Public Class 计算多表格相同单元格
             Next
             mSaveSetting(mToolName & "_合并连接符", strHb)
         Else
-            ' One slot per ticked sheet, sized again for every cell of the range.
-            ReDim dblVal(L1.CheckedItems.Count - 1)
             Dim Tvalss As String
             Dim Bls As Boolean
             Dim nVals As Integer
@@ -191,6 +189,7 @@ Public Class 计算多表格相同单元格
                 Bls = False
                 Tvalss = ""
                 nVals = 0
+                ' One slot per ticked sheet, sized again for every cell of the range.
                 ReDim dblVal(L1.CheckedItems.Count - 1)
                 With L1
                     For i = 0 To .CheckedItems.Count - 1
