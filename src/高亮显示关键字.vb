@@ -40,16 +40,18 @@ Public Class 高亮显示关键字 : Dim mToolName As String, new_Share As New M
         Dim iSize% = Size_Nud.Value, iBold As Boolean = Bold_Chk.Checked, iItalic As Boolean = Italic_Chk.Checked, iSuperscript As Boolean = Super_Rad.Checked, iSubscript As Boolean = Sub_Rad.Checked, _
         iUnderline$ : If Underline_Chk.Checked Then iUnderline = 2 Else iUnderline = 1
         If Red_Rad.Checked Then
-            mColor = ColorTranslator.ToOle(Color.Red)
+            mColor = Color.Red
         ElseIf Green_Rad.Checked Then
-            mColor = ColorTranslator.ToOle(Color.Green)
+            mColor = Color.Green
         ElseIf Blue_Rad.Checked Then
-            mColor = ColorTranslator.ToOle(Color.Blue)
+            mColor = Color.Blue
         ElseIf Black_Rad.Checked Then
-            mColor = ColorTranslator.ToOle(Color.Black)
+            mColor = Color.Black
         ElseIf Pink_Rad.Checked Then
-            mColor = ColorTranslator.ToOle(Color.Magenta)
+            mColor = Color.Magenta
         End If
+        ' Excel takes the colour as an OLE number.
+        mColor = ColorTranslator.ToOle(mColor)
         xlApp.ScreenUpdating = False
         Dim xlCell As Object, i As Long, mStart As Integer, mLen As Integer
         For Each xlCell In mRng
