@@ -139,7 +139,7 @@ Public Class 单元格分列
         With CheckedListBox1
             For i = 0 To .Items.Count - 1
                 If .GetItemChecked(i) Then
-                    kk = Replace(Replace(.GetItemText(.Items(i)), "空格", " "), "换行符", "chr(10)")
+                    kk = Replace(Replace(.GetItemText(.Items(i)), "空格", " "), "换行符", "\n")
                     ' These characters are escaped so that they stay literal inside the "[^...]"
                     ' class built below.
                     If kk Like "[\[(^{|-]" Then
@@ -175,7 +175,7 @@ Public Class 单元格分列
 
     Sub 按字符拆分()
         Dim mSplit As String = SplitText.Text, mVbArr As Object, mRng As Object
-        Dim i As Integer, j As Byte, mVal As String, wArr(0, 0), mMaxVal As Object, max As Byte
+        Dim i As Integer, j As Integer, mVal As String, wArr(0, 0), mMaxVal As Object, max As Integer
         If mSplit = "" Then
             Msgboxa("请先输入做为分割的字符", 1)
             Exit Sub
@@ -197,7 +197,7 @@ Public Class 单元格分列
             Exit Sub
         End If
         mVbArr = mRng.value
-        ' Each row has room for 101 pieces (column indices 0 to 100).
+        ' Each row has room for 101 pieces (column indices 0 to 100) and grows for a cell with more.
         ReDim wArr(UBound(mVbArr, 1), 100)
         For i = 1 To UBound(mVbArr, 1)
             mVal = mVbArr(i, 1)
@@ -210,6 +210,7 @@ Public Class 单元格分列
                 If max < j Then
                     max = j
                 End If
+                If max > UBound(wArr, 2) Then ReDim Preserve wArr(UBound(mVbArr, 1), max)
                 For j = 0 To UBound(mMaxVal, 1)
                     ' The leading apostrophe makes Excel keep each piece as text, so digit pieces
                     ' are not turned into numbers or dates.
@@ -245,13 +246,13 @@ Public Class 单元格分列
 
     Sub 按字数拆分()
         Dim mNum As String, mRng As Object
-        Dim i As Integer, j As Byte, mVal As String, mVbArr, wArr(0, 0), mMaxVal As Object, max As Byte
+        Dim i As Integer, j As Integer, mVal As String, mVbArr, wArr(0, 0), mMaxVal As Object, max As Integer
         If Blank_Check.Checked Then
             ' With spaces ignored, each piece is 1 to n non-space characters, so a shorter last
-            ' piece is kept. The ".{n}" pattern matches only full n-character runs.
+            ' piece is kept. Spaces count as characters otherwise.
             mNum = "[^ ]{1," & SplitNum.Value & "}"
         Else
-            mNum = ".{" & SplitNum.Value & "}"
+            mNum = ".{1," & SplitNum.Value & "}"
         End If
         mRng = M_Share_1.GetSelectColumnToRng(0, Nothing)
         If mRng Is Nothing Then
@@ -269,6 +270,7 @@ Public Class 单元格分列
                 If max < j Then
                     max = j
                 End If
+                If max > UBound(wArr, 2) Then ReDim Preserve wArr(UBound(mVbArr, 1), max)
                 For j = 0 To UBound(mMaxVal, 1)
                     wArr(i - 1, j) = "'" & mMaxVal(j)
                 Next
@@ -299,7 +301,7 @@ Public Class 单元格分列
         End If
     End Sub
     Sub 按类型拆分()
-        Dim mRng As Object, wArr(0, 0) As Object, max As Byte, str, mRegX, mReg As String
+        Dim mRng As Object, wArr(0, 0) As Object, max As Integer, str, mRegX, mReg As String
         mReg = Cn_Com.Text
         Dim cE As String = En_Com.Text
         Dim cZ As String = Num_Com.Text
@@ -312,7 +314,7 @@ Public Class 单元格分列
         End If
 
         Dim mVbArr As Object = mRng.value, mMaxVal, mVal
-        Dim i As Integer, j As Byte, L
+        Dim i As Integer, j As Integer, L
 
         If Not Same_Check.Checked Then
             ReDim wArr(UBound(mVbArr, 1), 100)
@@ -329,6 +331,7 @@ Public Class 单元格分列
                     If max < j Then
                         max = j
                     End If
+                    If max > UBound(wArr, 2) Then ReDim Preserve wArr(UBound(mVbArr, 1), max)
                     For j = 0 To UBound(mMaxVal, 1)
                         wArr(i - 1, j) = "'" & mMaxVal(j)
                     Next
@@ -350,7 +353,9 @@ Public Class 单元格分列
                     End If
                 End If
 
+                M_Main.SaveToXmlRng(mRng.Resize(i, max + 1))
                 mRng.Resize(i, max + 1) = wArr
+                Call M_Main.SetOnUndo()
             End If
         Else
             ' The five columns are the original text, English, Chinese, digits and other. They

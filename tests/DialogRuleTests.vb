@@ -2,8 +2,8 @@ Imports Microsoft.Office.Interop
 Imports NUnit.Framework
 
 ''' <summary>The rules the dialogs rest on: the conditions of 多功能筛选 and 按条件选取单元格, the decimals of 生成随机数,
-''' the separators of 拆分成多行, the regex modes, the text extractions, the grouping of 相同单元格分类合并 and the keys
-''' of 数据查询之高级Vlookup.</summary>
+''' the separators of 拆分成多行, the regex modes, the text extractions, the grouping of 相同单元格分类合并, the keys
+''' of 数据查询之高级Vlookup and the pieces of 单元格分列.</summary>
 <TestFixture>
 Public Class DialogRuleTests
     Private Shared ReadOnly Cells As Object(,) = {{"名"}, {"苹果"}, {""}, {"apple"}, {"123"}, {"青苹果2"}}
@@ -182,5 +182,43 @@ Public Class DialogRuleTests
         f.Mark_Chk.Checked = mark
         DialogTests.Press(f.Button1)
         Assert.That(Joined("C2:C5"), [Is].EqualTo(filled))
+    End Sub
+
+    <Test>
+    Public Sub CellSplitsKeepEveryPiece()
+        Dim app As Excel.Application = Harness.App
+        Harness.NewBook()
+        app.Range("A1:A2").Value = New Object(,) {{"a" & vbLf & "b"}, {"c" & vbLf & "d" & vbLf & "e"}}
+        app.Range("A1").Select()
+        Dim f = DialogTests.Open(Of Global.Excel工具.单元格分列)("单元格分列")
+        f.CheckedListBox1.SetItemChecked(f.CheckedListBox1.Items.IndexOf("换行符"), True)
+        f.CheckedListBox1.SelectedIndex = f.CheckedListBox1.Items.IndexOf("换行符")
+        f.Result_Check.Checked = False
+        DialogTests.Press(f.Button1)
+        Assert.That(app.Range("A1:C2").Value, [Is].EqualTo(New Object(,) {{"a", "b", Nothing}, {"c", "d", "e"}}), "the ticked line feed separates")
+
+        Harness.NewBook()
+        app.Range("A1:A2").Value = New Object(,) {{"abcde"}, {New String("x"c, 205)}}
+        app.Range("A1").Select()
+        f = DialogTests.Open(Of Global.Excel工具.单元格分列)("单元格分列")
+        f.TabControl1.SelectedIndex = 1
+        f.Blank_Check.Checked = False
+        f.SplitNum.Value = 2
+        f.Result_Check.Checked = False
+        DialogTests.Press(f.Button1)
+        Assert.That(app.Range("A1:C1").Value, [Is].EqualTo(New Object(,) {{"ab", "cd", "e"}}), "a shorter last piece is kept")
+        Assert.That(app.Cells(2, 103).Value, [Is].EqualTo("x"), "more than 101 pieces")
+
+        Harness.NewBook()
+        app.Range("A1:A2").Value = New Object(,) {{"ab12"}, {"cd34"}}
+        app.Range("A1").Select()
+        f = DialogTests.Open(Of Global.Excel工具.单元格分列)("单元格分列")
+        f.TabControl1.SelectedIndex = 2
+        f.Same_Check.Checked = False
+        f.Result_Check.Checked = False
+        DialogTests.Press(f.Button1)
+        Assert.That(app.Range("A1:B2").Value, [Is].EqualTo(New Object(,) {{"ab", "12"}, {"cd", "34"}}))
+        app.Undo()
+        Assert.That(app.Range("A1:B2").Value, [Is].EqualTo(New Object(,) {{"ab12", Nothing}, {"cd34", Nothing}}), "a type split is undone")
     End Sub
 End Class
