@@ -74,6 +74,7 @@ Public Class 批量转换表格格式
         ' output) do not stop the batch.
         xlApp.DisplayAlerts = False
 
+        Try
         For i = 0 To UBound(arr)
 
             Dim oldExcelFilePath As String
@@ -97,6 +98,7 @@ Public Class 批量转换表格格式
             End If
 
             Dim mBook As Object = xlApp.Workbooks.Open(oldExcelFilePath)
+            Try
             With mBook
                 Dim NewExcelFilePath As String
 
@@ -118,14 +120,20 @@ Public Class 批量转换表格格式
                 ' Closes without saving again, since SaveAs already wrote the output.
                 .Close(False)
             End With
+            Catch
+                mBook.Close(False)
+                Throw
+            End Try
 
             xlApp.StatusBar = "正在转换  " & FileN
 
 
         Next
 
+        Finally
         xlApp.DisplayAlerts = True
         xlApp.StatusBar = False
+        End Try
 
         Msgboxa("转换完成", 1)
         OpenFolder(toolFolderPath)

@@ -230,6 +230,14 @@ Public Class DialogTests2
         Assert.That(IO.File.Exists(converted), converted)
         Assert.That(IO.File.Exists(IO.Path.Combine(dir, "转换后", "子", "子表.xlsx")), "a subfolder's file keeps its subfolder")
         Assert.That(App.Workbooks.Open(converted).Sheets(1).Range("A1").Value, [Is].EqualTo("旧"))
+        App.Workbooks("旧表.xlsx").Close()
+        IO.File.Delete(converted)
+        IO.Directory.CreateDirectory(converted)
+        Dim count As Integer = App.Workbooks.Count
+        f = Open(Of Global.Excel工具.批量转换表格格式)("批量转换表格格式")
+        f.FolderPath_Text.Text = dir
+        Assert.Catch(Sub() Press(f.Button1))
+        Assert.That(App.DisplayAlerts AndAlso App.Workbooks.Count = count, "a failed save turns alerts back on and closes its workbook")
     End Sub
 
     <Test>
