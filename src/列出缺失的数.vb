@@ -23,9 +23,11 @@ Public Class 列出缺失的数
         TextFormat_Text.Text = "0"
     End Sub
 
-    ''' <summary>Sets the box to the value, kept within its limits, since a value outside them throws.</summary>
+    ''' <summary>Sets the box to the value, kept within its limits, since a value outside them throws.
+    ''' The box's Tag keeps what was filled in.</summary>
     Private Sub SetWithinRange(ByVal box As NumericUpDown, ByVal value As Decimal)
         box.Value = Math.Min(box.Maximum, Math.Max(box.Minimum, value))
+        box.Tag = box.Value
     End Sub
 
     Private Sub GetRange_Btn_Click(sender As Object, e As EventArgs) Handles GetRange_Btn.Click
@@ -38,11 +40,11 @@ Public Class 列出缺失的数
             Range_Text.Enabled = True
             Range_Text.Text = rangeStr
             Range_Text.Enabled = False
-            ' Only fills fields still at 0, so numbers the user typed are kept.
-            If StartN_Nud.Value = 0 Then
+            ' Only fills fields still holding what was filled in, so numbers the user typed are kept.
+            If StartN_Nud.Value = StartN_Nud.Tag Then
                 SetWithinRange(StartN_Nud, xlApp.WorksheetFunction.Min(xlApp.Range(Range_Text.Text)))
             End If
-            If EndN_Nud.Value = 0 Then
+            If EndN_Nud.Value = EndN_Nud.Tag Then
                 SetWithinRange(EndN_Nud, xlApp.WorksheetFunction.Max(xlApp.Range(Range_Text.Text)))
             End If
         End If

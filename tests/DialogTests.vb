@@ -311,9 +311,12 @@ Public Class DialogTests
         Dim f = Open(Of Global.Excel工具.列出缺失的数)("列出缺失的数")
         Assert.That(f.StartN_Nud.Value, [Is].EqualTo(1))
         Assert.That(f.EndN_Nud.Value, [Is].EqualTo(7))
+        App.Range("B1:B2").Value = New Object(,) {{2}, {9}}
+        Press(f.GetRange_Btn, "text:A1:B4")
+        Assert.That(f.EndN_Nud.Value, [Is].EqualTo(9), "a range picked later fills what Load filled")
         Press(f.Button1)
         Assert.That(App.ActiveSheet.Name, [Is].EqualTo("检查结果"))
-        Assert.That(Column("A2:A4"), [Is].EqualTo(New Object() {3.0, 5.0, 6.0}))
+        Assert.That(Column("A2:A5"), [Is].EqualTo(New Object() {3.0, 5.0, 6.0, 8.0}))
     End Sub
 
     <Test>
