@@ -472,6 +472,11 @@ ErrUeserndFunc:
             xlApp.ScreenUpdating = False
             xlApp.DisplayAlerts = False
             NewWorkbook = xlApp.Workbooks.Add()
+            ' The new workbook's own sheets hold their names, so a ticked sheet of the same name
+            ' gets a suffix too.
+            For Each Xlsht In NewWorkbook.Sheets
+                s(Xlsht.Name) = 0
+            Next
             Dim i%
             For i = 0 To .Items.Count - 1
                 If .Items.Item(i).Checked = True And .Items.Item(i).SubItems(1).Text <> "" Then

@@ -540,4 +540,22 @@ Public Class DialogTests
         Application.DoEvents()
         Assert.That(f.L1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()), [Is].EqualTo({"合并来源.xlsx", "一", "二", "三"}), "the browse tab lists the picked file's sheets")
     End Sub
+
+    <Test>
+    Public Sub TickedSheetsAreCopiedIntoANewWorkbook()
+        Dim book As Excel.Workbook = Harness.NewBook()
+        book.Sheets(1).Range("A1").Value = "甲"
+        Dim second As Excel.Worksheet = book.Sheets.Add(After:=book.Sheets(1))
+        second.Name = "乙"
+        Dim f = Open(Of Global.Excel工具.表格合并)("表格合并")
+        f.BookRaButton.Checked = True
+        f.RadioButton3.Checked = True
+        For Each item As ListViewItem In f.L1.Items
+            item.Checked = item.Text.Trim() = "Sheet1" OrElse item.Text.Trim() = "乙"
+        Next
+        Press(f.Button1)
+        Dim made As Excel.Workbook = App.ActiveWorkbook
+        Assert.That(made.Sheets.Cast(Of Excel.Worksheet)().Select(Function(w) w.Name), [Is].EqualTo({"Sheet1", "Sheet1-1", "乙"}), "a sheet named as the new workbook's own keeps a suffix")
+        Assert.That(made.Sheets("Sheet1-1").Range("A1").Value, [Is].EqualTo("甲"))
+    End Sub
 End Class
